@@ -1,0 +1,81 @@
+Imports System.Reflection
+Imports TSSFL.Db
+Imports TSSFL.Utility
+
+Namespace My
+Class MyApplication
+
+    Private Sub Me_Shutdown(sender As Object, e As EventArgs) Handles Me.Shutdown
+        ' Errors are suppressed only outside Debug builds, so failures still stop in the debugger.
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        CheckMicroFiles()
+        ss.Disconnect()
+        ss = Nothing
+    End Sub
+
+
+    Private Sub Me_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        CheckMicroFiles()
+
+        '>>-----> Triggered BEFORE the application starts <-----<<
+
+        meName = [GetType].Assembly.GetName.Name
+        meTitle = [GetType].Assembly.GetCustomAttributes(GetType(AssemblyTitleAttribute), False)(0).Title
+        meVer = [GetType].Assembly.GetName.Version.ToString
+
+        '1> UPGRADE SETTINGS - Copy settings from previous version to the current
+        SelfService.UpgradeSettings() : BeginSplash()
+
+        '2> COPY THE DATABASE TO ALL USERS FOLDER - From the old version
+        Dim oldDbFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\TALMELIX\Auto Mail Sender Birthday Edition\amsbev2.db"
+        Dim newDbFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ZALVINIA\AMSBE\amsbev2.db"
+        If FileIO.FileSystem.FileExists(oldDbFile) Then
+            If Not My.Settings.copied_v41 Then
+                ' The flag is saved at once so the old database is copied only on the first run
+                ' and never overwrites later data.
+                FileSystem.FileCopy(oldDbFile, newDbFile) : My.Settings.copied_v41 = True : My.Settings.Save()
+            End If
+        End If
+
+        '3> CONNECT TO THE DATA BASE
+        With ss : .DbFile = newDbFile : If Not FileIO.FileSystem.FileExists(.DbFile) Then
+                ' End stops the process at once, because every later step needs this database.
+                MsgBox(SelfService.Nosa("database_lost") & vbCrLf & .DbFile & vbCrLf & SelfService.Nosa("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
+                End
+            End If
+            .DbPwd = "YOUR_DB_PASSWORD" : .Connect()
+        End With
+
+        '4> UPGRADE DATABASE FROM PREVIOUS VERSIONS TO CURRENT
+        SelfService.UpgradeDb()
+
+        '5> INITIALIZE THE OPTION AND VARIABLE OBJECT - Loaded into Option Form in admin mode
+        ov = New OV(ss, Nothing, "")
+
+        '6> READ SETTINGS - From current database to local variables
+        SelfService.ReadSettings()
+
+
+        '7> GET THE LATEST VERSION INFO - From the developer server via web
+        Dim checkThread As New System.Threading.Thread(AddressOf CheckConnVer)
+        ' The thread is a foreground thread by default, so it can keep the process alive after the
+        ' main form closes until its retries finish.
+        checkThread.Start()
+    End Sub
+
+    Private Sub CheckConnVer()
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        For i = 1 To 5
+            ' Waits 60 seconds after each failed check; five failures take about five minutes
+            ' before the message.
+            If Not SelfService.CheckConnection Then Threading.Thread.Sleep(60000) Else GoTo MainJob
+            If i = 5 Then checkedInternet = True : MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Question) : GoTo MainJob
+        Next
+MainJob:
+        ' Reached on success and after the fifth failure, so the version check always runs.
+        checkedInternet = True : SelfService.CheckLatestVer(True)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,15 @@
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleName(), _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+        Friend ReadOnly Property Settings() As Global.My.MySettings
+            Get
+                ' Every caller shares this one default instance, so changes are seen everywhere.
+                Return Global.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,57 @@
+Partial Class TempsManager
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ts As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbDel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsc As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents lbTemps As System.Windows.Forms.ListBox
+    Friend WithEvents ilTabs As System.Windows.Forms.ImageList
+    Friend WithEvents tt As System.Windows.Forms.ToolTip
+    Friend WithEvents tsbSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSearch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tss4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbExpand As System.Windows.Forms.ToolStripButton
+    Friend WithEvents bHide As System.Windows.Forms.Button
+    Friend WithEvents bShow As System.Windows.Forms.Button
+    Friend WithEvents pAll As System.Windows.Forms.Panel
+    Friend WithEvents pPriority As System.Windows.Forms.Panel
+    Friend WithEvents rbHigh As System.Windows.Forms.RadioButton
+    Friend WithEvents rbNormal As System.Windows.Forms.RadioButton
+    Friend WithEvents rbLow As System.Windows.Forms.RadioButton
+    Friend WithEvents tbSubject As System.Windows.Forms.TextBox
+    Friend WithEvents lAtts As System.Windows.Forms.Label
+    Friend WithEvents lSubject As System.Windows.Forms.Label
+    Friend WithEvents tbName As System.Windows.Forms.TextBox
+    Friend WithEvents lPriority As System.Windows.Forms.Label
+    Friend WithEvents lType As System.Windows.Forms.Label
+    Friend WithEvents lName As System.Windows.Forms.Label
+    Friend WithEvents rbRich As System.Windows.Forms.RadioButton
+    Friend WithEvents cbRRR As System.Windows.Forms.CheckBox
+    Friend WithEvents rbPlain As System.Windows.Forms.RadioButton
+    Friend WithEvents pHTMLToolbar As System.Windows.Forms.Panel
+    Friend WithEvents bImg As System.Windows.Forms.Button
+    Friend WithEvents bLink As System.Windows.Forms.Button
+    Friend WithEvents bRLink As System.Windows.Forms.Button
+    Friend WithEvents bRight As System.Windows.Forms.Button
+    Friend WithEvents bLeft As System.Windows.Forms.Button
+    Friend WithEvents bCenter As System.Windows.Forms.Button
+    Friend WithEvents bInc As System.Windows.Forms.Button
+    Friend WithEvents bSymbol As System.Windows.Forms.Button
+    Friend WithEvents bNum As System.Windows.Forms.Button
+    Friend WithEvents bDec As System.Windows.Forms.Button
+    Friend WithEvents bBack As System.Windows.Forms.Button
+    Friend WithEvents bUnderline As System.Windows.Forms.Button
+    Friend WithEvents bFore As System.Windows.Forms.Button
+    Friend WithEvents bItalic As System.Windows.Forms.Button
+    Friend WithEvents cbFontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents cbFontName As System.Windows.Forms.ComboBox
+    Friend WithEvents bBold As System.Windows.Forms.Button
+    Friend WithEvents tc As System.Windows.Forms.TabControl
+End Class

@@ -1,0 +1,54 @@
+Partial Class TempsManager
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tpDesign As System.Windows.Forms.TabPage
+    Friend WithEvents wbDesign As System.Windows.Forms.WebBrowser
+    Friend WithEvents tpSource As System.Windows.Forms.TabPage
+    Friend WithEvents tbSource As System.Windows.Forms.TextBox
+    Friend WithEvents tpPreview As System.Windows.Forms.TabPage
+    Friend WithEvents wbPreview As System.Windows.Forms.WebBrowser
+    Friend WithEvents tbBody As System.Windows.Forms.TextBox
+    Friend WithEvents pAtts As System.Windows.Forms.Panel
+    Friend WithEvents bCls As System.Windows.Forms.Button
+    Friend WithEvents bDel As System.Windows.Forms.Button
+    Friend WithEvents bRun As System.Windows.Forms.Button
+    Friend WithEvents bFiles As System.Windows.Forms.Button
+    Friend WithEvents ilAtts As System.Windows.Forms.ImageList
+    Friend WithEvents tlvAtts As TSSFL.UIControl.TListView
+    Friend WithEvents pColor As System.Windows.Forms.Panel
+    Friend WithEvents lMore As System.Windows.Forms.Label
+    Friend WithEvents lWh As System.Windows.Forms.Label
+    Friend WithEvents lAq As System.Windows.Forms.Label
+    Friend WithEvents lFu As System.Windows.Forms.Label
+    Friend WithEvents lBlu As System.Windows.Forms.Label
+    Friend WithEvents lYe As System.Windows.Forms.Label
+    Friend WithEvents lLi As System.Windows.Forms.Label
+    Friend WithEvents lRe As System.Windows.Forms.Label
+    Friend WithEvents lSi As System.Windows.Forms.Label
+    Friend WithEvents lGra As System.Windows.Forms.Label
+    Friend WithEvents lTe As System.Windows.Forms.Label
+    Friend WithEvents lPu As System.Windows.Forms.Label
+    Friend WithEvents lNa As System.Windows.Forms.Label
+    Friend WithEvents lOl As System.Windows.Forms.Label
+    Friend WithEvents lGr As System.Windows.Forms.Label
+    Friend WithEvents lMa As System.Windows.Forms.Label
+    Friend WithEvents lBl As System.Windows.Forms.Label
+    Friend WithEvents lWhC As System.Windows.Forms.Label
+    Friend WithEvents lAqC As System.Windows.Forms.Label
+    Friend WithEvents lFuC As System.Windows.Forms.Label
+    Friend WithEvents lBluC As System.Windows.Forms.Label
+    Friend WithEvents lYeC As System.Windows.Forms.Label
+    Friend WithEvents lLiC As System.Windows.Forms.Label
+    Friend WithEvents lReC As System.Windows.Forms.Label
+    Friend WithEvents lSiC As System.Windows.Forms.Label
+    Friend WithEvents lGraC As System.Windows.Forms.Label
+    Friend WithEvents lTeC As System.Windows.Forms.Label
+    Friend WithEvents lPuC As System.Windows.Forms.Label
+    Friend WithEvents lNaC As System.Windows.Forms.Label
+    Friend WithEvents lOlC As System.Windows.Forms.Label
+    Friend WithEvents lGrC As System.Windows.Forms.Label
+    Friend WithEvents lMaC As System.Windows.Forms.Label
+    Friend WithEvents lBlC As System.Windows.Forms.Label
+    Friend WithEvents cbDFT As System.Windows.Forms.CheckBox
+    Friend WithEvents cbDBT As System.Windows.Forms.CheckBox
+End Class

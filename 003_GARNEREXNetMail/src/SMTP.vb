@@ -1,0 +1,783 @@
+Imports Starksoft.Net.Proxy
+Imports System.Net.Mail
+Imports System.Net.Security
+Imports System.Net.Sockets
+Imports System.Security.Cryptography
+Imports GARNEREX.Utility
+Imports System.Text
+Imports System.IO
+''' <summary>
+''' Sends one message per connection over SMTP. Call Connect first, then TestLogon or SendMsg,
+''' then Disconnect. Both TestLogon and SendMsg begin by reading the server greeting, so each
+''' expects a connection on which nothing has been read yet.
+''' </summary>
+Public Class SMTP
+    Private _tcp As TcpClient = Nothing
+
+    Private _sslStream As SslStream
+    Private _proxyHost As String = String.Empty
+    Private _proxyPort As Integer
+    Private _proxyUser As String = String.Empty
+    Private _proxyPasswd As String = String.Empty
+    Private _smtpUser As String = String.Empty
+    Private _smtpPasswd As String = String.Empty
+    Private _proxyProtocol As ProxyType
+    Private _smtpServer As String = String.Empty
+    Private _protocol As SecureProtocol
+
+    ''' <summary>
+    ''' Progress ids run in order. 0 is connect, 1 to 14 are the stages of SendMsg, and 15 is
+    ''' disconnect. ErrorOccurred carries either a fixed text or the full exception text.
+    ''' </summary>
+    Public Event Progress(id As Integer, desc As String)
+    Public Event ErrorOccurred(desc As String)
+    Public Property ProxyProtocol() As ProxyType
+        Get
+            Return _proxyProtocol
+        End Get
+        Set(ByVal value As ProxyType)
+            _proxyProtocol = value
+        End Set
+    End Property
+    Public Property Protocol() As SecureProtocol
+        Get
+            Return _protocol
+        End Get
+        Set(ByVal value As SecureProtocol)
+            _protocol = value
+        End Set
+    End Property
+    Public Property ProxyHost() As String
+        Get
+            Return _proxyHost
+        End Get
+        Set(ByVal value As String)
+            _proxyHost = value
+        End Set
+    End Property
+    Public Property ProxyPort() As Integer
+        Get
+            ' An unset port of 0 reads back as 1080, the usual SOCKS port. A port set to any
+            ' other value is returned unchanged.
+            If _proxyPort = 0 Then Return 1080
+            Return _proxyPort
+        End Get
+        Set(ByVal value As Integer)
+            _proxyPort = value
+        End Set
+    End Property
+    Public Property ProxyUser() As String
+        Get
+            Return _proxyUser
+        End Get
+        Set(ByVal value As String)
+            _proxyUser = value
+        End Set
+    End Property
+
+    Public Property ProxyPasswd() As String
+        Get
+            Return _proxyPasswd
+        End Get
+        Set(ByVal value As String)
+            _proxyPasswd = value
+        End Set
+    End Property
+
+
+    Public Property SMTPServer() As String
+        Get
+            Return _smtpServer
+        End Get
+        Set(ByVal value As String)
+            _smtpServer = value
+        End Set
+    End Property
+    Public Property SMTPUser() As String
+        Get
+            Return _smtpUser
+        End Get
+        Set(ByVal value As String)
+            _smtpUser = value
+        End Set
+    End Property
+    Public Property SMTPPasswd() As String
+        Get
+            Return _smtpPasswd
+        End Get
+        Set(ByVal value As String)
+            _smtpPasswd = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' Disconnects this instance.
+    ''' </summary>
+    Public Sub Disconnect()
+        ' Each close runs even if an earlier one fails. On a plain connection _sslStream is
+        ' Nothing, and _tcp must still be closed.
+        On Error Resume Next
+        RaiseEvent Progress(15, "Disconnecting from the SMTP server...")
+        _sslStream.Close()
+        _sslStream = Nothing
+        _tcp.Close()
+        _tcp = Nothing
+    End Sub
+    ''' <summary>
+    ''' Tests the logon.
+    ''' </summary>
+    ''' <returns>True if logon successfully,otherwise returns False.</returns>
+    Public Function TestLogon() As Boolean
+        ' This runs the same greeting, EHLO, STARTTLS and AUTH LOGIN sequence as SendMsg, but
+        ' sends no mail.
+        Dim msg As String = String.Empty
+        Try
+
+            If Protocol = SecureProtocol.Ssl Then
+                If Not _sslStream.IsAuthenticated Then
+                    Return False
+                End If
+            Else
+                If Not _tcp.Connected Then Return False
+            End If
+
+            ' Only the first character of a reply is checked. Any reply of class 2 passes.
+            If Not Left(ReceiveData, 1) = "2" Then Return False
+            If SMTPUser.Length > 0 Then
+
+
+                ' EHLO is sent here only when a user is set. Without a user, the single EHLO
+                ' is sent below and its reply is checked at the end.
+                SendData("EHLO " & SMTPServer & vbCrLf)
+
+                If Not Left(ReceiveData, 1) = "2" Then Return False
+                If Protocol = SecureProtocol.Tls Then
+                    SendData("STARTTLS" & vbCrLf)
+                    msg = ReceiveData()
+                    If Not (Left(msg, 1) = "2" Or Left(msg, 1) = "3") Then
+
+                        Return False
+                    End If
+                    ' Create an SSL stream that will close the client's stream.
+
+                    _sslStream = New SslStream(_tcp.GetStream(), False, AddressOf ValidateServerCertificate)
+                    ' Once this handshake succeeds, SendData and ReceiveData switch to the
+                    ' encrypted stream because IsAuthenticated is now True.
+                    _sslStream.AuthenticateAsClient(SMTPServer)
+
+                    ' The session starts over after STARTTLS, so EHLO is sent again. Its reply
+                    ' is read but not checked.
+                    SendData("EHLO " & SMTPServer & vbCrLf)
+                    ReceiveData()
+
+                End If
+                SendData("AUTH LOGIN" & vbCrLf)
+                msg = ReceiveData()
+                If Not (Left(msg, 1) = "2" Or Left(msg, 1) = "3") Then
+
+                    Return False
+                End If
+
+                ' The user name and password go as Base64 of their UTF-8 bytes. For example,
+                ' "user" is sent as "dXNlcg==".
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(SMTPUser)) & vbCrLf)
+                msg = ReceiveData()
+                If Not (Left(msg, 1) = "2" Or Left(msg, 1) = "3") Then
+
+                    Return False
+                End If
+
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(SMTPPasswd)) & vbCrLf)
+
+            Else
+                SendData("EHLO " & SMTPServer & vbCrLf)
+            End If
+
+            ' This reads the reply to the password when logging in, or the reply to EHLO
+            ' otherwise. Either 2xx or 3xx is accepted.
+            msg = ReceiveData()
+            If Not (Left(msg, 1) = "2" Or Left(msg, 1) = "3") Then
+
+                Return False
+            End If
+
+        Catch ex As Exception
+            RaiseEvent ErrorOccurred(ex.ToString)
+            Return False
+        End Try
+
+        Return True
+
+    End Function
+    ''' <summary>
+    ''' Connects the specified SMTP server.
+    ''' </summary>
+    ''' <param name="smtpServer">The SMTP server.</param>
+    ''' <param name="smtpPort">The SMTP port.</param>
+    ''' <returns>True if connects successfully,otherwise returns False.</returns>
+    Public Function Connect(smtpServer As String, Optional smtpPort As Integer = 25) As Boolean
+        RaiseEvent Progress(0, "Searching and connecting to the SMTP server...")
+        Dim smtpPo As Integer
+        ' A port outside 1 to 65535 falls back to 25.
+        If smtpPort < 1 Or smtpPort > 65535 Then
+            smtpPo = 25
+        Else
+            smtpPo = smtpPort
+        End If
+        Try
+
+            If ProxyHost.Length > 0 Then
+                Dim proxyClient As IProxyClient = Nothing
+                Dim ptcp As ProxyClientFactory = New ProxyClientFactory()
+                ' The proxy client uses credentials only when ProxyUser is non-empty.
+                ' ProxyPasswd is otherwise ignored.
+                If ProxyUser.Length > 0 Then
+                    proxyClient = ptcp.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort, ProxyUser, ProxyPasswd)
+                Else
+                    proxyClient = ptcp.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort)
+                End If
+
+                _tcp = proxyClient.CreateConnection(smtpServer, smtpPo)
+            Else
+                _tcp = New TcpClient(smtpServer, smtpPo)
+            End If
+
+            ' Both timeouts are in milliseconds.
+            _tcp.SendTimeout = 142222
+            _tcp.ReceiveTimeout = 16000
+            ' The host given here replaces SMTPServer. It is the name later sent in EHLO and
+            ' checked against the server certificate.
+            _smtpServer = smtpServer
+
+            ' In Ssl mode the TLS handshake happens right after connecting, before the
+            ' greeting is read. In Tls mode the connection stays plain until STARTTLS.
+            If Protocol = SecureProtocol.Ssl Then
+                ' Create an SSL stream that will close the client's stream.
+
+                _sslStream = New SslStream(_tcp.GetStream(), False, AddressOf ValidateServerCertificate)
+                _sslStream.AuthenticateAsClient(smtpServer)
+                Return _sslStream.IsAuthenticated
+            Else
+                Return _tcp.Connected
+            End If
+
+
+        Catch ex As Exception
+            RaiseEvent ErrorOccurred(ex.ToString)
+            Return False
+        End Try
+
+
+    End Function
+    ''' <summary>
+    ''' Sends the MSG.
+    ''' </summary>
+    ''' <param name="msg">The message.</param>
+    ''' <returns>True if send successfully,otherwise return False.</returns>
+    Public Function SendMsg(ByVal msg As TMailMessage) As Boolean
+
+        Dim msgtmp As String = String.Empty
+        Dim bfstStr As String
+        Dim bscStr As String
+        Dim isxt As Integer
+        Dim icstr As String = String.Empty
+        Dim iczt As Integer
+        Dim iZT2 As Integer
+        Dim iindex As Integer
+        icstr = String.Empty
+        Dim icfiles As New Collection()
+        bfstStr = String.Empty
+        bscStr = String.Empty
+        Dim OrigStr As String = String.Empty
+        ' HTML processing below rewrites msg.Body in place. This copy is put back on every
+        ' exit path, so the caller's message is unchanged afterwards.
+        If msg IsNot Nothing Then OrigStr = msg.Body
+        Try
+            If Protocol = SecureProtocol.Ssl Then
+                If Not _sslStream.IsAuthenticated Then
+                    RaiseEvent ErrorOccurred("Lost SMTP connection.")
+                    GoTo failed
+                End If
+            Else
+                If Not _tcp.Connected Then
+                    RaiseEvent ErrorOccurred("Lost SMTP connection.")
+                    GoTo failed
+                End If
+            End If
+
+            ' The greeting must be class 2.
+            If Not Left(ReceiveData, 1) = "2" Then
+                RaiseEvent ErrorOccurred("Received error message after connected.")
+                GoTo failed
+            End If
+            RaiseEvent Progress(1, "Authenticating the logon information...")
+            If SMTPUser.Length > 0 Then
+
+
+                SendData("EHLO " & SMTPServer & vbCrLf)
+
+                If Not Left(ReceiveData, 1) = "2" Then
+                    RaiseEvent ErrorOccurred("Received error message after sent EHLO command.")
+                    GoTo failed
+                End If
+                If Protocol = SecureProtocol.Tls Then
+                    SendData("STARTTLS" & vbCrLf)
+                    msgtmp = ReceiveData()
+                    If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
+                        RaiseEvent ErrorOccurred("Received error message after sent STARTTLS command.")
+                        GoTo failed
+                    End If
+                    ' Create an SSL stream that will close the client's stream.
+
+                    _sslStream = New SslStream(_tcp.GetStream(), False, AddressOf ValidateServerCertificate)
+                    _sslStream.AuthenticateAsClient(SMTPServer)
+
+
+                    SendData("EHLO " & SMTPServer & vbCrLf)
+                    ReceiveData()
+                End If
+                SendData("AUTH LOGIN" & vbCrLf)
+                msgtmp = ReceiveData()
+                If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
+                    RaiseEvent ErrorOccurred("Received error message after sent AUTH LOGIN command.")
+                    GoTo failed
+                End If
+
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(SMTPUser)) & vbCrLf)
+                msgtmp = ReceiveData()
+                If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
+                    RaiseEvent ErrorOccurred("Received error message after encrypted user name.")
+                    GoTo failed
+                End If
+
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(SMTPPasswd)) & vbCrLf)
+
+
+            Else
+                SendData("EHLO " & SMTPServer & vbCrLf)
+            End If
+
+            msgtmp = ReceiveData()
+            If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
+                RaiseEvent ErrorOccurred("Received error message after logged in.")
+                GoTo failed
+            End If
+
+            With msg
+                OrigStr = .Body
+
+                RaiseEvent Progress(2, "Sending the envelope...")
+                SendData("MAIL FROM: <" & .Sender.Address & ">" & vbCrLf)
+
+                If Not Left(ReceiveData, 1) = "2" Then
+                    RaiseEvent ErrorOccurred("Received error message after sent MAIL FROM command.")
+                    GoTo failed
+                End If
+
+                ' To, CC and Bcc all get RCPT TO, but Bcc addresses never appear in any
+                ' header. One rejected recipient aborts the whole send.
+                For Each mts As MailAddress In .To
+
+                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+
+                    If Not Left(ReceiveData, 1) = "2" Then
+                        RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (To) command.")
+                        GoTo failed
+                    End If
+
+                Next
+                For Each mts As MailAddress In .CC
+
+                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+
+                    If Not Left(ReceiveData, 1) = "2" Then
+                        RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (CC) command.")
+                        GoTo failed
+                    End If
+
+                Next
+                For Each mts As MailAddress In .Bcc
+
+                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+
+                    If Not Left(ReceiveData, 1) = "2" Then
+                        RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (BCC) command.")
+                        GoTo failed
+                    End If
+
+                Next
+
+
+                SendData("DATA" & vbCrLf)
+                msgtmp = ReceiveData()
+                ' DATA normally answers with a 3xx code, so class 3 is accepted here as well
+                ' as class 2.
+                If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
+                    RaiseEvent ErrorOccurred("Received error message after sent DATA command.")
+                    GoTo failed
+                End If
+
+                RaiseEvent Progress(3, "Sending mail header...")
+
+                msgtmp = ""
+                If .ReplyTo.Address.Length > 0 Then
+                    ' Display names go as UTF-8 Base64 encoded words. An empty name falls back
+                    ' to the User part of the address. For example, "Ann" becomes
+                    ' =?UTF-8?B?QW5u?=.
+                    msgtmp = "Reply-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.ReplyTo.DisplayName.Trim.Length = 0, .ReplyTo.User, .ReplyTo.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .ReplyTo.Address & ">" & vbCrLf
+                    SendData(msgtmp)
+                    msgtmp = ""
+                End If
+
+                If .From.Address.Length > 0 Then
+                    msgtmp = "From: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
+                    SendData(msgtmp)
+                    msgtmp = ""
+                End If
+                If .To.Count > 0 Then
+                    msgtmp &= "To: "
+                    For Each mts As MailAddress In .To
+
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(mts.DisplayName.Trim.Length = 0, mts.User, mts.DisplayName).ToString)) & "?=" & Chr(34) & " <" & mts.Address & ">, "
+                    Next
+                    ' This drops the ", " left after the last address.
+                    msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
+                    SendData(msgtmp)
+                Else
+                    msgtmp &= "To: <Undisclosed-Recipient>" & vbCrLf
+                    SendData(msgtmp)
+                End If
+                msgtmp = ""
+                If .CC.Count > 0 Then
+                    msgtmp &= "Cc: "
+                    For Each mts As MailAddress In .CC
+
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(mts.DisplayName.Trim.Length = 0, mts.User, mts.DisplayName).ToString)) & "?=" & Chr(34) & " <" & mts.Address & ">, "
+                    Next
+                    msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
+                    SendData(msgtmp)
+                    msgtmp = ""
+                End If
+                If .SendTime.Trim.Length = 0 Then
+                    ' The Date line is built from the current local time as weekday, day,
+                    ' month name, year and HH:mm:ss. Weekday counts Sunday as 1.
+                    msgtmp &= "Date: " & TDateTime.GetEnglishWeekdayName(Weekday(Now, FirstDayOfWeek.Sunday)) & ", " & Now.Day & " " & TDateTime.GetEnglishMonthName(Month(Now)) & " " & Year(Now) & " " & Format(Now, "HH:mm:ss") & vbCrLf
+                Else
+                    msgtmp &= "Date: " & .SendTime & vbCrLf
+                End If
+                SendData(msgtmp)
+                If .Subject.Trim.Length > 0 Then
+                    msgtmp = "Subject: " & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(.Subject)) & "?=" & vbCrLf
+                    SendData(msgtmp)
+                End If
+                msgtmp = "Message-ID: <9669037@TALMELIX.Net.Mail.SMTP@TALMELIX>" & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "MIME-Version: 1.0" & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "Content-Type: multipart/mixed;" & vbCrLf
+                ' This boundary text must match every part delimiter below and the closing
+                ' delimiter that ends in "--". Change all of them together.
+                msgtmp &= vbTab & "boundary=" & Chr(34) & "====000TALMELIX.Net.Mail.SMTPSeparator====" & Chr(34) & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "X-Priority: " & .Priority & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "X-Mailer: TALMELIX.Net.Mail.SMTP" & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "X-CompanyURL: http://www.vendor.example" & vbCrLf
+                SendData(msgtmp)
+                If .Receipt Then
+
+                    If .ReceiptReceiver.Address.Trim.Length = 0 Then
+                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
+                    Else
+                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.ReceiptReceiver.DisplayName.Trim.Length = 0, .ReceiptReceiver.User, .ReceiptReceiver.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .ReceiptReceiver.Address & ">" & vbCrLf
+                    End If
+                    SendData(msgtmp)
+                End If
+
+                ' The empty line ends the header block.
+                SendData(vbCrLf)
+
+
+                RaiseEvent Progress(4, "Sending mail body...")
+
+                msgtmp = "This is a multi-part message in MIME format." & vbCrLf & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf
+                SendData(msgtmp)
+                If .IsBodyHtml() Then
+                    msgtmp = "Content-Type: text/html; "
+                Else
+                    msgtmp = "Content-Type: text/plain; "
+                    ' Plain text skips all resource rewriting. msgtmp still holds the partial
+                    ' Content-Type, which the charset line completes.
+                    GoTo processes
+                End If
+
+
+                RaiseEvent Progress(5, "Processing inner resources...")
+                iindex = 0
+                icstr = ""
+                Do
+                    ' Each <img ... src="path" has its path replaced by a cid reference. The
+                    ' removed path is queued in icfiles in order. Consumed text builds up in
+                    ' icstr, and the rest of the body is appended after the loop. Positions
+                    ' found in LCase(.Body) index .Body directly because lower-casing keeps
+                    ' the length.
+                    iczt = InStr(1, LCase(.Body), "<img", CompareMethod.Binary)
+                    If iczt < 1 Then Exit Do
+                    icstr &= Mid(.Body, 1, iczt + 3)
+                    .Body = Mid(.Body, iczt + 4)
+                    iczt = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
+                    If iczt < 1 Then Exit Do
+                    icstr &= Mid(.Body, 1, iczt + 2)
+                    .Body = Mid(.Body, iczt + 3)
+                    iczt = InStr(1, LCase(.Body), "http://", CompareMethod.Binary)
+                    If iczt > 0 And iczt < InStr(1, .Body, ">", CompareMethod.Binary) Then Continue Do
+                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    If iczt < 1 Then Exit Do
+                    icstr &= Mid(.Body, 1, iczt - 1)
+                    .Body = Mid(.Body, iczt + 1)
+                    ' The index counts from 00. The third local image therefore becomes
+                    ' cid:TNMSINNERRESOURCES02 and matches the Content-ID written for
+                    ' icfiles(3).
+                    icstr &= "cid:TNMSINNERRESOURCES" & Format(iindex, "00")
+                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    If iczt < 1 Then Exit Do
+                    icfiles.Add(New FileInfo(Mid(.Body, 1, iczt - 1)))
+                    .Body = Mid(.Body, iczt + 1)
+                    iindex += 1
+                Loop
+                ' Whatever was scanned before the loop stopped comes back in front of the
+                ' unscanned rest.
+                .Body = icstr & .Body
+
+
+                RaiseEvent Progress(6, "Processing the background picture...")
+                icstr = ""
+                ' Only the first background attribute is handled. The quoted form is tried
+                ' first, then the unquoted form.
+                iczt = InStr(1, LCase(.Body), "background=" & Chr(34), CompareMethod.Binary)
+                If iczt < 1 Then
+                    iczt = InStr(1, LCase(.Body), "background=", CompareMethod.Binary)
+                    If iczt < 1 Then GoTo last1
+
+                    icstr &= Mid(.Body, 1, iczt + 10)
+                    .Body = Mid(.Body, iczt + 11)
+                    iczt = InStr(1, .Body, " ", CompareMethod.Binary)
+
+                    iZT2 = InStr(1, .Body, ">", CompareMethod.Binary)
+                    ' An unquoted value ends at the next space, or at ">" when no space comes
+                    ' before it.
+                    If iczt < 1 Or iczt > iZT2 Then
+                        bfstStr = Mid(.Body, 1, iZT2 - 1)
+                        .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iZT2)
+                    Else
+                        bfstStr = Mid(.Body, 1, iczt - 1)
+                        .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iczt)
+                    End If
+
+
+                Else
+                    icstr &= Mid(.Body, 1, iczt + 10)
+                    ' The opening and closing quotes are both dropped. For example,
+                    ' background="bg.jpg"> becomes background=cid:TNMSBACKGROUNDPICTURE>.
+                    .Body = Mid(.Body, iczt + 12)
+                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    bfstStr = Mid(.Body, 1, iczt - 1)
+                    .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iczt + 1)
+                End If
+last1:
+                RaiseEvent Progress(7, "Processing the background sound...")
+                icstr = ""
+                ' Only the first <BGSOUND tag is handled, and only a double-quoted src. The
+                ' quotes are dropped as they are for the background.
+                iczt = InStr(1, UCase(.Body), "<BGSOUND", CompareMethod.Binary)
+                If iczt < 1 Then GoTo lxlast
+                icstr &= Mid(.Body, 1, iczt + 7)
+                .Body = Mid(.Body, iczt + 8)
+                iczt = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
+                If iczt < 1 Then GoTo lxlast
+                icstr &= Mid(.Body, 1, iczt + 2)
+                .Body = Mid(.Body, iczt + 3)
+                iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                If iczt < 1 Then GoTo lxlast
+                icstr &= Mid(.Body, 1, iczt - 1)
+                .Body = Mid(.Body, iczt + 1)
+                icstr &= "cid:TNMSBACKGROUNDSOUND"
+                iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                If iczt < 1 Then GoTo lxlast
+                bscStr = Mid(.Body, 1, iczt - 1)
+                .Body = icstr & Mid(.Body, iczt + 1)
+lxlast:
+processes:
+                RaiseEvent Progress(8, "Sending the content...")
+                msgtmp &= "charset=" & Chr(34) & "utf-8" & Chr(34) & vbCrLf
+                SendData(msgtmp)
+                msgtmp = "Content-Transfer-Encoding: base64" & vbCrLf & vbCrLf
+                SendData(msgtmp)
+
+
+                ' The body, now holding cid references, is sent as a single Base64 string of
+                ' its UTF-8 bytes.
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(.Body)))
+                RaiseEvent Progress(9, "Sending the inner resources...")
+                isxt = icfiles.Count
+                For iczt = 1 To isxt
+                    SendData(vbCrLf)
+                    SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
+                    SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
+                    SendData("Content-Transfer-Encoding: base64" & vbCrLf)
+                    ' Collection indexes start at 1, so icfiles(1) gets
+                    ' <TNMSINNERRESOURCES00>. This matches the numbering in the image loop.
+                    SendData("Content-ID: <TNMSINNERRESOURCES" & Format(iczt - 1, "00") & ">" & vbCrLf)
+                    SendData(vbCrLf)
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(icfiles(iczt), FileInfo)).FullName)))
+                    SendData(vbCrLf)
+                Next
+                RaiseEvent Progress(10, "Sending the background picture...")
+                If bfstStr.Length > 0 Then
+                    SendData(vbCrLf)
+                    SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
+                    SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
+                    SendData("Content-Transfer-Encoding: base64" & vbCrLf)
+                    SendData("Content-ID: <TNMSBACKGROUNDPICTURE>" & vbCrLf)
+                    SendData(vbCrLf)
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bfstStr)))
+                    SendData(vbCrLf)
+                End If
+                RaiseEvent Progress(11, "Sending the backgroud sound...")
+                If Len(bscStr) > 0 Then
+                    SendData(vbCrLf)
+                    SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
+                    SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
+                    SendData("Content-Transfer-Encoding: base64" & vbCrLf)
+                    SendData("Content-ID: <TNMSBACKGROUNDSOUND>" & vbCrLf)
+                    SendData(vbCrLf)
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bscStr)))
+                    SendData(vbCrLf)
+                End If
+                RaiseEvent Progress(12, "Sending the attachments...")
+                msgtmp = ""
+                If Not .Attachments Is Nothing Then
+                    For Each fi As FileInfo In .Attachments
+                        SendData(vbCrLf)
+                        SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
+                        SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(fi.Name)) & "?=" & Chr(34) & vbCrLf)
+                        SendData("Content-Transfer-Encoding: base64" & vbCrLf)
+                        SendData("Content-Disposition: attachment; filename=" & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(fi.Name)) & "?=" & Chr(34) & vbCrLf & vbCrLf)
+                        SendData(Convert.ToBase64String(IO.File.ReadAllBytes(fi.FullName)))
+                        SendData(vbCrLf)
+                    Next
+                End If
+                SendData(vbCrLf)
+                ' The boundary followed by "--" ends the multipart body.
+                SendData(vbCrLf & "--====000TALMELIX.Net.Mail.SMTPSeparator====--")
+                RaiseEvent Progress(13, "Sending the end tag...")
+                ' A line holding only "." ends DATA. The server's 2xx reply to it means the
+                ' message was accepted.
+                SendData(vbCrLf & "." & vbCrLf)
+                If Not Left(ReceiveData, 1) = "2" Then
+                    RaiseEvent ErrorOccurred("Received error message after sent END tag.")
+                    GoTo failed
+                End If
+                RaiseEvent Progress(14, "Finished!")
+                ' The reply to QUIT is not read. The socket stays open until Disconnect.
+                SendData("QUIT" & vbCrLf)
+            End With
+        Catch ex As Exception
+            RaiseEvent ErrorOccurred(ex.ToString)
+            msg.Body = OrigStr
+            Return False
+        End Try
+        ' Body is restored on the success path here, in the Catch block above, and at failed
+        ' below. GoTo failed is the only way to reach that label.
+        msg.Body = OrigStr
+        Return True
+failed:
+        msg.Body = OrigStr
+        Return False
+    End Function
+    ' The following method is invoked by the RemoteCertificateValidationDelegate.
+    Private Shared Function ValidateServerCertificate(ByVal sender As Object, ByVal certificate As X509Certificates.X509Certificate, ByVal chain As X509Certificates.X509Chain, ByVal sslPolicyErrors As SslPolicyErrors) As Boolean
+        ' Any policy error, such as a name mismatch or an untrusted chain, rejects the
+        ' certificate. AuthenticateAsClient then throws, and the caller returns False.
+        If sslPolicyErrors = SslPolicyErrors.None Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Private Sub SendData(ByVal data As String)
+        Try
+            ' Writes go through the TLS stream only after its handshake has succeeded. Before
+            ' that, or with no TLS at all, they go to the raw socket. This is what lets
+            ' STARTTLS be sent in the clear.
+            If Not _sslStream Is Nothing Then
+                If _sslStream.IsAuthenticated Then
+
+                    _sslStream.Write(System.Text.Encoding.UTF8.GetBytes(data))
+                    _sslStream.Flush()
+                    Return
+
+                End If
+            End If
+            _tcp.Client.Send(Encoding.UTF8.GetBytes(data))
+
+        Catch ex As Exception
+            ' A failed write is reported but not rethrown. The caller carries on and sees the
+            ' failure only at the next reply check.
+            RaiseEvent ErrorOccurred(ex.ToString)
+        End Try
+
+    End Sub
+    Private Sub SendData(ByVal data() As Byte)
+        Try
+            If Not _sslStream Is Nothing Then
+                If _sslStream.IsAuthenticated Then
+
+                    _sslStream.Write(data)
+                    _sslStream.Flush()
+                    Return
+
+                End If
+            End If
+            _tcp.Client.Send(data)
+
+        Catch ex As Exception
+            RaiseEvent ErrorOccurred(ex.ToString)
+        End Try
+
+    End Sub
+    Private Function ReceiveData() As String
+
+        ' The upper bound 1024 gives 1025 bytes. A single read returns whatever arrived, and
+        ' callers only look at its first character.
+        Dim buffer(1024) As Byte
+        Dim ret As String
+        Dim ireturn As Integer
+        Try
+            If Not _sslStream Is Nothing Then
+                If _sslStream.IsAuthenticated Then
+                    ireturn = _sslStream.Read(buffer, 0, 1024)
+                    ret = Encoding.UTF8.GetString(buffer, 0, ireturn)
+                    Return ret
+                End If
+            End If
+
+
+            ' The socket Receive can fill all 1025 bytes. The TLS path above reads at most
+            ' 1024.
+            ireturn = _tcp.Client.Receive(buffer)
+            ret = Encoding.UTF8.GetString(buffer, 0, ireturn)
+            Return ret
+
+        Catch ex As Exception
+            ' An empty string makes every reply check fail, because Left("", 1) is neither "2"
+            ' nor "3".
+            RaiseEvent ErrorOccurred(ex.ToString)
+            Return ""
+        End Try
+
+    End Function
+End Class
