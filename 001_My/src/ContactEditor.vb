@@ -260,7 +260,7 @@ Public Class ContactEditor
                         tbEmail.Text = .SubItems(1).Text
                         ' The birthday column must use the current culture's short date pattern.
                         ' If it does not, parsing fails and the picker keeps its previous value.
-                        dtp.Value = DateTime.ParseExact(.SubItems(2).Text, "d", Application.CurrentCulture)
+                        dtp.Value = DateTime.ParseExact(.SubItems(2).Text, "d", System.Windows.Forms.Application.CurrentCulture)
                         tbNickname.Text = .SubItems(4).Text
                         tbTitle.Text = .SubItems(5).Text
                         cbGender.Text = .SubItems(6).Text

@@ -34,7 +34,7 @@ Friend Module Emailer
         Dim sendTo As MailAddress
         Dim ccTo As MailAddress
         Dim boTo As MailAddress
-        Dim srBase As SQLite.SQLiteDataReader, sqldr As SQLite.SQLiteDataReader
+        Dim srBase As DataTableReader, sqldr As DataTableReader
         Dim curAttach As String = String.Empty
         Dim template As String = String.Empty
         Dim content As String = String.Empty
@@ -52,7 +52,7 @@ Friend Module Emailer
             '開始處理
             srBase = Declarer.ss.RetrieveSet(String.Format("{0} WHERE state = 'W' OR (state = 'F' AND times < {1} AND senttime < '{2}')",
                                                         "SELECT sn, senttime, account, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo FROM queuelog",
-                                                        Declarer.tryTimes + 1, Format(Now.AddMinutes(0 - Declarer.tryInterval), "yyyy-MM-dd HH:mm:ss")))
+                                                        Declarer.tryTimes + 1, Format(Now.AddMinutes(0 - Declarer.tryInterval), "yyyy-MM-dd HH:mm:ss"))).CreateDataReader()
 
             ' The query picks waiting rows ('W') and failed rows ('F') with times at most tryTimes
             ' whose last attempt is older than tryInterval minutes. With tryTimes 3 and
@@ -161,7 +161,7 @@ Friend Module Emailer
 
                     ' Template names match case-insensitively. Single quotes are doubled to keep
                     ' the literal valid.
-                    sqldr = Declarer.ss.RetrieveSet("SELECT name, subject, attachs, type, priority, receipt, content FROM templates WHERE TOLOWER(name) = '" & template.Replace("'", "''").ToLower & "'")
+                    sqldr = Declarer.ss.RetrieveSet("SELECT name, subject, attachs, type, priority, receipt, content FROM templates WHERE TOLOWER(name) = '" & template.Replace("'", "''").ToLower & "'").CreateDataReader()
 
                     If sqldr.HasRows Then
                         sqldr.Read()

@@ -107,7 +107,7 @@ Public Class EnterStruc
                     MsgBox(Nosa("del_enter"), vbInformation)
                     Exit Sub
                 End If
-                Select Case MsgBox(Nosa("del_all_dept"), vbYesNoCancel + vbQuestion)
+                Select Case MsgBox(Nosa("del_all_dept"), vbYesNoCancel Or vbQuestion)
                     Case vbYes
                         ' Child ids start with their parent's id, so this prefix match also
                         ' removes every sub department.

@@ -286,7 +286,7 @@ Partial Public Class TempsManager
         Dim ff As New FontFamily(Declarer.defFont)
         ' This falls back to Italic for fonts without a Regular style, since creating a Font with
         ' a missing style throws.
-        tbBody.Font = New Font(ff, Declarer.defSize, IIf(ff.IsStyleAvailable(FontStyle.Regular), FontStyle.Regular, FontStyle.Italic))
+        tbBody.Font = New Font(ff, Declarer.defSize, If(ff.IsStyleAvailable(FontStyle.Regular), FontStyle.Regular, FontStyle.Italic))
         cbFontName.Text = Declarer.defFont
         cbFontSize.Text = Declarer.defSize
 

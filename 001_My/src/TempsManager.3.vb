@@ -228,7 +228,7 @@ Partial Public Class TempsManager
 
         Dim ft As New FontFamily(defFont)
         ' Falls back to italic for font families that have no regular style.
-        tbBody.Font = New Font(ft, defSize, IIf(ft.IsStyleAvailable(FontStyle.Regular), FontStyle.Regular, FontStyle.Italic))
+        tbBody.Font = New Font(ft, defSize, If(ft.IsStyleAvailable(FontStyle.Regular), FontStyle.Regular, FontStyle.Italic))
         tbBody.Text = ""
         Dim sSize As String = String.Empty
         Select Case defSize

@@ -2,7 +2,7 @@ Partial Public Class TempsManager
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents tsddbInsert As ToolStripDropDownButton
-    Friend WithEvents zalvinia3 As ToolStripSeparator
+    Friend WithEvents tss3 As ToolStripSeparator
     Friend WithEvents tsmiSign As ToolStripMenuItem
     Friend WithEvents tsmiMacro As ToolStripMenuItem
     Friend WithEvents tsmiText As ToolStripMenuItem
@@ -19,7 +19,7 @@ Partial Public Class TempsManager
     Friend WithEvents tsmiPic As ToolStripMenuItem
     Friend WithEvents tsmiCol As ToolStripMenuItem
     Friend WithEvents tsmiSound As ToolStripMenuItem
-    Friend WithEvents zalvinia As ToolStripSeparator
+    Friend WithEvents tss As ToolStripSeparator
     Friend WithEvents tsmiRPic As ToolStripMenuItem
     Friend WithEvents tsmiRCol As ToolStripMenuItem
     Friend WithEvents tsmiRSound As ToolStripMenuItem
@@ -37,6 +37,7 @@ Partial Public Class TempsManager
     Friend WithEvents tsmiCancelS As ToolStripMenuItem
     Friend WithEvents tsmiHelpS As ToolStripMenuItem
 
+    Private components As System.ComponentModel.IContainer
     Private _lastTab As Integer = -1
     Private _action As String = String.Empty
     Private _needLoadContent As Boolean = True

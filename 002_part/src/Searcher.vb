@@ -205,6 +205,7 @@ Module Searcher
                     End If
                 Next
             End If
+            doneJobs = True
             Threading.Thread.Sleep(60000)
         Loop
     End Sub

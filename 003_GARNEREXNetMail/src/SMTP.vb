@@ -9,7 +9,8 @@ Imports System.IO
 ''' <summary>
 ''' Sends one message per connection over SMTP. Call Connect first, then TestLogon or SendMsg,
 ''' then Disconnect. Both TestLogon and SendMsg begin by reading the server greeting, so each
-''' expects a connection on which nothing has been read yet.
+''' expects a connection on which nothing has been read yet. SendMsgOnly instead sends several
+''' messages over one connection.
 ''' </summary>
 Public Class SMTP
     Private _tcp As TcpClient = Nothing
@@ -24,6 +25,10 @@ Public Class SMTP
     Private _proxyProtocol As ProxyType
     Private _smtpServer As String = String.Empty
     Private _protocol As SecureProtocol
+    ' SendMsgOnly sets _oneByOne for its call. _loggedOn is set once such a call has logged
+    ' on, so later calls on the same connection start at MAIL FROM. Connect clears it.
+    Private _oneByOne As Boolean
+    Private _loggedOn As Boolean
 
     ''' <summary>
     ''' Progress ids run in order. 0 is connect, 1 to 14 are the stages of SendMsg, and 15 is
@@ -216,6 +221,7 @@ Public Class SMTP
     ''' <returns>True if connects successfully,otherwise returns False.</returns>
     Public Function Connect(smtpServer As String, Optional smtpPort As Integer = 25) As Boolean
         RaiseEvent Progress(0, "Searching and connecting to the SMTP server...")
+        _loggedOn = False
         Dim smtpPo As Integer
         ' A port outside 1 to 65535 falls back to 25.
         If smtpPort < 1 Or smtpPort > 65535 Then
@@ -303,6 +309,7 @@ Public Class SMTP
                     GoTo failed
                 End If
             End If
+            If _loggedOn Then GoTo envelope
 
             ' The greeting must be class 2.
             If Not Left(ReceiveData, 1) = "2" Then
@@ -361,7 +368,8 @@ Public Class SMTP
                 RaiseEvent ErrorOccurred("Received error message after logged in.")
                 GoTo failed
             End If
-
+            _loggedOn = _oneByOne
+envelope:
             With msg
                 OrigStr = .Body
 
@@ -682,7 +690,7 @@ processes:
                 End If
                 RaiseEvent Progress(14, "Finished!")
                 ' The reply to QUIT is not read. The socket stays open until Disconnect.
-                SendData("QUIT" & vbCrLf)
+                If Not _oneByOne Then SendData("QUIT" & vbCrLf)
             End With
         Catch ex As Exception
             RaiseEvent ErrorOccurred(ex.ToString)
@@ -694,8 +702,20 @@ processes:
         msg.Body = OrigStr
         Return True
 failed:
+        ' A one-by-one send that failed at a reply clears the transaction for the next message.
+        If _loggedOn Then SendData("RSET" & vbCrLf) : ReceiveData()
         msg.Body = OrigStr
         Return False
+    End Function
+    ''' <summary>
+    ''' Sends the message as SendMsg does but without QUIT, so several messages go over the one
+    ''' connection opened by Connect. The first call after Connect reads the greeting and logs on,
+    ''' so nothing may have been read before it (no TestLogon); later calls start at MAIL FROM.
+    ''' </summary>
+    Public Function SendMsgOnly(ByVal msg As TMailMessage) As Boolean
+        _oneByOne = True
+        SendMsgOnly = SendMsg(msg)
+        _oneByOne = False
     End Function
     ' The following method is invoked by the RemoteCertificateValidationDelegate.
     Private Shared Function ValidateServerCertificate(ByVal sender As Object, ByVal certificate As X509Certificates.X509Certificate, ByVal chain As X509Certificates.X509Chain, ByVal sslPolicyErrors As SslPolicyErrors) As Boolean
@@ -751,25 +771,23 @@ failed:
     End Sub
     Private Function ReceiveData() As String
 
-        ' The upper bound 1024 gives 1025 bytes. A single read returns whatever arrived, and
-        ' callers only look at its first character.
+        ' The upper bound 1024 gives 1025 bytes. Callers only look at the first character.
         Dim buffer(1024) As Byte
-        Dim ret As String
+        Dim ret As String = String.Empty
         Dim ireturn As Integer
         Try
-            If Not _sslStream Is Nothing Then
-                If _sslStream.IsAuthenticated Then
+            ' A reply may come in several reads. It is whole once its last line ends with CRLF and
+            ' has a space, not "-", after the code.
+            Do
+                If Not _sslStream Is Nothing AndAlso _sslStream.IsAuthenticated Then
                     ireturn = _sslStream.Read(buffer, 0, 1024)
-                    ret = Encoding.UTF8.GetString(buffer, 0, ireturn)
-                    Return ret
+                Else
+                    ' The socket Receive can fill all 1025 bytes. The TLS path reads at most
+                    ' 1024.
+                    ireturn = _tcp.Client.Receive(buffer)
                 End If
-            End If
-
-
-            ' The socket Receive can fill all 1025 bytes. The TLS path above reads at most
-            ' 1024.
-            ireturn = _tcp.Client.Receive(buffer)
-            ret = Encoding.UTF8.GetString(buffer, 0, ireturn)
+                ret &= Encoding.UTF8.GetString(buffer, 0, ireturn)
+            Loop Until ireturn = 0 OrElse (ret.EndsWith(vbCrLf) AndAlso Mid(ret.TrimEnd.Split(CChar(vbLf)).Last, 4, 1) <> "-")
             Return ret
 
         Catch ex As Exception

@@ -1,0 +1,29 @@
+Namespace Global.TSSFL.UIControl
+    ''' <summary>The list view the program's screens use.</summary>
+    Public Class TListView
+        Inherits ListView
+    End Class
+
+    ''' <summary>Orders list items by the text of one column, reversed when descending.</summary>
+    Public Class ListViewItemComparer
+        Implements IComparer
+
+        Private ReadOnly _column As Integer
+        Private ReadOnly _order As SortOrder
+
+        Public Sub New(column As Integer, order As SortOrder)
+            _column = column
+            _order = order
+        End Sub
+
+        Public Function Compare(x As Object, y As Object) As Integer Implements IComparer.Compare
+            Dim r As Integer = String.Compare(ColumnText(x), ColumnText(y))
+            If _order = SortOrder.Descending Then Return -r Else Return r
+        End Function
+
+        Private Function ColumnText(item As Object) As String
+            Dim lvi As ListViewItem = CType(item, ListViewItem)
+            If _column < lvi.SubItems.Count Then Return lvi.SubItems(_column).Text Else Return ""
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,137 @@
+''' <summary>SMTP as 001_My's Emailer uses it (Connect, TestLogon/SendMsg/SendMsgOnly, Disconnect), against SmtpListener.</summary>
+Public Class SMTPTests
+    Private Shared Function B64(text As String) As String
+        Return Convert.ToBase64String(Encoding.UTF8.GetBytes(text))
+    End Function
+
+    Private Shared Function NewMessage(body As String) As TMailMessage
+        Dim m As New TMailMessage()
+        m.Sender = New MailAddress("me@test.example")
+        m.From = New MailAddress("me@test.example", "Me")
+        m.ReplyTo = New MailAddress("me@test.example")
+        m.To.Add(New MailAddress("ann@test.example", "Ann"))
+        m.Subject = "Happy birthday"
+        m.Body = body
+        Return m
+    End Function
+
+    Private Shared Function Connected(server As SmtpListener, Optional errors As List(Of String) = Nothing) As SMTP
+        Dim smtp As New SMTP()
+        If errors IsNot Nothing Then AddHandler smtp.ErrorOccurred, Sub(d) errors.Add(d)
+        Assert.True(smtp.Connect("127.0.0.1", server.Port))
+        Return smtp
+    End Function
+
+    <Fact>
+    Public Sub PlainMessageGoesToEveryAddress()
+        Using server As New SmtpListener()
+            Dim m = NewMessage("Many happy returns!")
+            m.CC.Add(New MailAddress("bob@test.example"))
+            m.Bcc.Add(New MailAddress("cy@test.example"))
+            Dim smtp = Connected(server)
+            Assert.True(smtp.SendMsg(m))
+            smtp.Disconnect()
+
+            Assert.Equal({"EHLO 127.0.0.1", "MAIL FROM: <me@test.example>", "RCPT TO: <ann@test.example>",
+                          "RCPT TO: <bob@test.example>", "RCPT TO: <cy@test.example>", "DATA"}, server.Commands.Take(6))
+            Dim data = Assert.Single(server.Messages)
+            Assert.Contains("From: """ & "=?UTF-8?B?" & B64("Me") & "?="" <me@test.example>", data)
+            Assert.Contains("To: ""=?UTF-8?B?" & B64("Ann") & "?="" <ann@test.example>", data)
+            Assert.Contains("Cc: ""=?UTF-8?B?" & B64("bob") & "?="" <bob@test.example>", data)
+            Assert.DoesNotContain("cy@test.example", data)
+            Assert.Contains("Subject: =?UTF-8?B?" & B64("Happy birthday") & "?=", data)
+            Assert.Matches("Date: (Sun|Mon|Tue|Wed|Thu|Fri|Sat), \d{1,2} (Jan|Feb|Mar|Apr|May|Jun|Jul|Aug|Sep|Oct|Nov|Dec) \d{4} \d\d:\d\d:\d\d\r\n", data)
+            Assert.Contains("Content-Type: text/plain; charset=""utf-8""", data)
+            Assert.Contains(B64("Many happy returns!"), data)
+            Assert.EndsWith("--====000TALMELIX.Net.Mail.SMTPSeparator====--" & vbCrLf, data)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HtmlImageGoesAsCidPart()
+        Dim img = Path.GetTempFileName()
+        Dim bytes As Byte() = {&H89, &H50, &H4E, &H47, 1, 2, 3, 255}
+        File.WriteAllBytes(img, bytes)
+        Try
+            Using server As New SmtpListener()
+                Dim m = NewMessage("<p>Hi</p><img src=""" & img & """ alt=""cake"">")
+                m.IsBodyHtml = True
+                Dim smtp = Connected(server)
+                Assert.True(smtp.SendMsg(m))
+                smtp.Disconnect()
+
+                Dim data = Assert.Single(server.Messages)
+                Assert.Contains("Content-Type: text/html; charset=""utf-8""", data)
+                ' SendMsg drops the quotes around the src value, as it does for background=.
+                Assert.Contains(B64("<p>Hi</p><img src=cid:TNMSINNERRESOURCES00 alt=""cake"">"), data)
+                Assert.Contains("Content-ID: <TNMSINNERRESOURCES00>" & vbCrLf & vbCrLf & Convert.ToBase64String(bytes) & vbCrLf, data)
+                Assert.Contains(img, m.Body)
+            End Using
+        Finally
+            File.Delete(img)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RejectedRecipientFailsTheSend()
+        Using server As New SmtpListener() With {.RejectAddress = "ann@test.example"}
+            Dim errors As New List(Of String)
+            Dim smtp = Connected(server, errors)
+            Assert.False(smtp.SendMsg(NewMessage("Hi")))
+            smtp.Disconnect()
+
+            Assert.Equal("Received error message when sending RCPT TO (To) command.", Assert.Single(errors))
+            Assert.Empty(server.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TestLogonSendsAuthLogin()
+        Using server As New SmtpListener()
+            Dim smtp = Connected(server)
+            smtp.SMTPUser = "user"
+            smtp.SMTPPasswd = "pässword"
+            Assert.True(smtp.TestLogon())
+            smtp.Disconnect()
+
+            Assert.Equal({"EHLO 127.0.0.1", "AUTH LOGIN", "dXNlcg==", B64("pässword")}, server.Commands)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SendMsgOnlySendsSeveralOverOneConnection()
+        Using server As New SmtpListener() With {.RejectAddress = "bad@test.example"}
+            Dim smtp = Connected(server)
+            smtp.SMTPUser = "user"
+            smtp.SMTPPasswd = "pass"
+            Dim m = NewMessage("Hi")
+            Assert.True(smtp.SendMsgOnly(m))
+            m.To.Clear()
+            m.To.Add(New MailAddress("bad@test.example"))
+            Assert.False(smtp.SendMsgOnly(m))
+            m.To.Clear()
+            m.To.Add(New MailAddress("bob@test.example"))
+            Assert.True(smtp.SendMsgOnly(m))
+            smtp.Disconnect()
+
+            Assert.Equal(1, server.Connections)
+            Assert.Equal(2, server.Messages.Count)
+            Assert.Contains("<bob@test.example>", server.Messages(1))
+            Assert.Equal({"EHLO 127.0.0.1", "AUTH LOGIN", "dXNlcg==", "cGFzcw==",
+                          "MAIL FROM: <me@test.example>", "RCPT TO: <ann@test.example>", "DATA",
+                          "MAIL FROM: <me@test.example>", "RCPT TO: <bad@test.example>", "RSET",
+                          "MAIL FROM: <me@test.example>", "RCPT TO: <bob@test.example>", "DATA"},
+                         server.Commands)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WeekdayOrdinalIsASixCharacterCode()
+        ' 2026-05-10 is the second Sunday of May (Mother's Day), 2026-05-31 the fifth Sunday.
+        Assert.Equal("05-2-1", TDateTime.GetWeekdayOrdinal(#5/10/2026#))
+        Assert.Equal("05-5-1", TDateTime.GetWeekdayOrdinal(#5/31/2026#))
+        Assert.Equal("12-1-7", TDateTime.GetWeekdayOrdinal(#12/5/2026#))
+        Assert.Equal({"Sun", "Sat", "Jan", "Dec"}, {TDateTime.GetEnglishWeekdayName(1), TDateTime.GetEnglishWeekdayName(7),
+                                                    TDateTime.GetEnglishMonthName(1), TDateTime.GetEnglishMonthName(12)})
+    End Sub
+End Class
