@@ -121,7 +121,6 @@ Partial Class Main
         Me.lLT.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.lLT.Location = New System.Drawing.Point(0, 96)
         Me.lLT.Name = "lLT"
-        Me.lLT.Padding = New System.Windows.Forms.Padding(8, 0, 0, 0)
         Me.lLT.Size = New System.Drawing.Size(760, 24)
         Me.lLT.TabIndex = 1
         Me.lLT.TextAlign = System.Drawing.ContentAlignment.MiddleLeft

@@ -77,5 +77,20 @@ MainJob:
         checkedInternet = True : SelfService.CheckLatestVer(True)
     End Sub
 
+    ''' <summary>
+    ''' Shows the splash screen while the start goes on. It is shown once; a later call does nothing.
+    ''' </summary>
+    Private Sub BeginSplash()
+        ShowSplashScreen()
+    End Sub
+
+    ''' <summary>
+    ''' Lays lang.ini beside the program again when it is gone, with the language in use.
+    ''' </summary>
+    Private Sub CheckMicroFiles()
+        Dim iniFile As String = IO.Path.Combine(Windows.Forms.Application.StartupPath, "lang.ini")
+        If Not IO.File.Exists(iniFile) Then IO.File.WriteAllText(iniFile, "[Language]" & vbCrLf & "lang=" & If(My.Settings.lang.Length > 0, My.Settings.lang, "en") & vbCrLf)
+    End Sub
+
 End Class
 End Namespace

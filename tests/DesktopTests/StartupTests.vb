@@ -1,0 +1,58 @@
+Public Class StartupTests
+    <Fact>
+    Public Sub FreshDatabaseGivesTheSeededSettings()
+        TestDb.Fresh()
+        SelfService.UpgradeDb()
+        SelfService.ReadSettings()
+        Assert.Equal("BUILDIN_BIRTHDAY_TEMP", defBT)
+        Assert.Equal("BUILDIN_FEST_TEMP", defFT)
+        Assert.Equal("B", festSM)
+        Assert.Equal(96, recQty)
+        Assert.Equal(60, tryInterval)
+        Assert.True(weekend2Friday)
+        Assert.False(sendFest)
+        Assert.Equal(SelfService.Nosa("_mr_"), mr)
+        Assert.NotEqual("_mr_", mr)
+        ' UpgradeDb finds nothing to upgrade on the shipped schema.
+        Assert.Equal(1, ss.Count("appsettings", "property = 'SEND_FEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub NosaReadsTheLanguageFileAndGivesBackAMissingKey()
+        TestDb.Fresh()
+        Assert.Equal(xeL("ok").GetAttribute("text"), SelfService.Nosa("OK"))
+        Assert.NotEqual("ok", SelfService.Nosa("ok"))
+        Assert.Equal("no_such_key_here", SelfService.Nosa("no_such_key_here"))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateMacrosFillsTheEmptyOwnMacrosFromTheDefaultAccount()
+        TestDb.Fresh()
+        ss.Modify("INSERT INTO smtps VALUES('127.0.0.1', 25, 'N', 'N', '', '', 'Jane Q Doe', 'Jane.Doe@Example.com', '', '', '', '', '', '')")
+        ss.Modify("UPDATE macros SET text = 'Kept' WHERE name = '_my_last_'")
+        defSMTP = "jane.doe@EXAMPLE.com"
+        SelfService.UpdateMacros()
+        Assert.Equal("Jane", ss.Retrieve1V("SELECT text FROM macros WHERE name = '_my_first_'"))
+        Assert.Equal("Kept", ss.Retrieve1V("SELECT text FROM macros WHERE name = '_my_last_'"))
+        Assert.Equal("Jane Q Doe", ss.Retrieve1V("SELECT text FROM macros WHERE name = '_my_full_'"))
+        Assert.Equal("Jane.Doe@Example.com", ss.Retrieve1V("SELECT text FROM macros WHERE name = '_my_email_'"))
+    End Sub
+
+    <Fact>
+    Public Sub LoadEnterStrucBuildsTheTreeFromTheRows()
+        TestDb.Fresh()
+        ss.Modify("INSERT INTO enterstruc VALUES('01', 'Sales', '0'), ('0101', 'North', '01'), ('010101', 'Town', '0101'), ('02', 'Office', '0')")
+        Dim tv As New TreeView
+        SelfService.LoadEnterStruc(tv)
+        Assert.Equal(SelfService.Nosa("_my_com_"), tv.Nodes("0").Text)
+        Assert.Equal(2, tv.Nodes("0").Nodes.Count)
+        Assert.Equal("Town", tv.Nodes("0").Nodes("01").Nodes("0101").Nodes("010101").Text)
+    End Sub
+
+    <Fact>
+    Public Sub LimitsAreZeroForAnExecutableOfAnotherSize()
+        TestDb.Fresh()
+        Assert.Equal(0, SelfService.GetMaxContacts())
+        Assert.Equal(0, SelfService.GetMaxEmps())
+    End Sub
+End Class
