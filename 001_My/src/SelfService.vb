@@ -389,11 +389,10 @@ Module SelfService
 	''' <param name="newEmail">new contact email</param>
 	Public Sub UpdateContact(type As String, oldName As String, oldEmail As String, Optional newName As String = "", Optional newEmail As String = "")
 		If Not startPath Like "*Debug" Then On Error Resume Next
-		Dim s1 As String = vbTab & oldName.Replace("'", "''").ToLower & " <" & oldEmail.Replace("'", "''").ToLower & ">" & vbTab
-		' Quotes are doubled before going into the SQL literals. Both old and new values are
-		' lowercased, so the caller's casing never matters and replaced entries are stored
-		' lowercase.
-		Dim s2 As String = vbTab & newName.Replace("'", "''").ToLower & " <" & newEmail.Replace("'", "''").ToLower & ">" & vbTab
+		Dim s1 As String = vbTab & oldName.Replace("'", "''") & " <" & oldEmail.Replace("'", "''") & ">" & vbTab
+		' Quotes are doubled before going into the SQL literals. Entries match in the case the
+		' lists hold them, as SelectPersons and the queue write them from the stored names.
+		Dim s2 As String = vbTab & newName.Replace("'", "''") & " <" & newEmail.Replace("'", "''") & ">" & vbTab
 		' first update from contacts by setting or deleting
 		If type = "D" Then
 			ss.Modify(String.Format("UPDATE contacts SET cc = REPLACE(cc, '{0}', x'09')", s1))
@@ -416,7 +415,7 @@ Module SelfService
 			ss.Modify(String.Format("UPDATE queuelog SET cobo = REPLACE(cobo, '{0}', '{1}')", s1, s2))
 			' typedate holds a tab, "BC", a tab, then the entry without its trailing tab, so it
 			' gets its own pattern.
-			ss.Modify(String.Format("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'BC' || x'09' || '{0}', x'09' || 'BC' || x'09' || '{1}')", oldName.Replace("'", "''").ToLower & " <" & oldEmail.Replace("'", "''").ToLower & ">", newName.Replace("'", "''").ToLower & " <" & newEmail.Replace("'", "''").ToLower & ">"))
+			ss.Modify(String.Format("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'BC' || x'09' || '{0}', x'09' || 'BC' || x'09' || '{1}')", oldName.Replace("'", "''") & " <" & oldEmail.Replace("'", "''") & ">", newName.Replace("'", "''") & " <" & newEmail.Replace("'", "''") & ">"))
 		End If
 	End Sub
 
