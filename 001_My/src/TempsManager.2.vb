@@ -328,7 +328,7 @@ Partial Public Class TempsManager
             lbTemps.Text = IIf(stmp = SelfService.Nosa("dbt"),
                               IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
                               IIf(stmp = SelfService.Nosa("dft"),
-                                  IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.Nosa("bft"), SelfService.Nosa("dft")),
+                                  IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.Nosa("bft"), Declarer.defFT),
                                   stmp)).ToString
         End If
 
