@@ -164,8 +164,8 @@ Partial Public Class TempsManager
         End If
 
         Dim sHTML As String = String.Empty
-        ' The clipboard's previous content is replaced. The target control gets focus before the
-        ' Ctrl+V keystroke so the paste lands there.
+        ' The clipboard's previous content is replaced. A text box pastes it itself; the design
+        ' view gets focus before a Ctrl+V keystroke so the paste lands there.
         Clipboard.Clear()
 
         If Strings.Left(sContent, 1) = "T" Then
@@ -198,11 +198,11 @@ Partial Public Class TempsManager
 
         If rbPlain.Checked Then
             tbBody.Select()
+            tbBody.Paste()
         Else
             wbDesign.Select()
+            SendKeys.Send("^v")
         End If
-
-        SendKeys.Send("^v")
     End Sub
 
     Private Sub Macros_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles _
@@ -224,13 +224,14 @@ Partial Public Class TempsManager
         ' When the subject box has focus it keeps it, so the placeholder is pasted into the
         ' subject instead of the body.
         If tbSubject.Focused Then
+            tbSubject.Paste()
         ElseIf rbPlain.Checked Then
             tbBody.Select()
+            tbBody.Paste()
         Else
             wbDesign.Select()
+            SendKeys.Send("^v")
         End If
-
-        SendKeys.Send("^v")
     End Sub
 
     Private Sub tsmiText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiText.Click
@@ -267,12 +268,12 @@ Partial Public Class TempsManager
 
         If rbPlain.Checked Then
             tbBody.Select()
+            tbBody.Paste()
         Else
 
             wbDesign.Select()
+            SendKeys.Send("^v")
         End If
-
-        SendKeys.Send("^v")
     End Sub
 
     Private Sub cms_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles cms.ItemClicked
