@@ -136,6 +136,8 @@ Partial Public Class TempsManager
             Case "tc"
                 ' Insert works only on the Design tab, and only while a template is being edited.
                 tsddbInsert.Enabled = tc.SelectedIndex = 0 AndAlso tsbSave.Enabled
+                ' Without an HTML engine (Mono) the source box keeps the text.
+                If wbDesign.Document Is Nothing Then Exit Sub
                 Select Case tc.SelectedIndex
                     Case 0
                         wbDesign.AllowNavigation = True
@@ -276,6 +278,8 @@ Partial Public Class TempsManager
                 End If
             End If
         End If
+        ' Without an HTML engine the source box starts from the plain text.
+        If wbDesign.Document Is Nothing Then tbSource.Text = tbBody.Text
         tbName.Select()
     End Sub
 
@@ -340,8 +344,8 @@ Partial Public Class TempsManager
                 sSQL &= tbBody.Text.Trim.Replace("'", "''") & "'"
             Else
                 ' The Source tab's text is copied into the Design view only on a tab change. So
-                ' while Source is active, it holds the latest markup.
-                sSQL &= (IIf(tc.SelectedIndex = 1, tbSource.Text, wbDesign.DocumentText)).ToString.Replace("'", "''") & "'"
+                ' while Source is active, or when there is no HTML engine, it holds the latest markup.
+                sSQL &= (IIf(tc.SelectedIndex = 1 OrElse wbDesign.Document Is Nothing, tbSource.Text, wbDesign.DocumentText)).ToString.Replace("'", "''") & "'"
             End If
         Else
             If tbName.Enabled Then
@@ -356,7 +360,7 @@ Partial Public Class TempsManager
             If rbPlain.Checked Then
                 sSQL &= tbBody.Text.Trim.Replace("'", "''") & "'"
             Else
-                sSQL &= (IIf(tc.SelectedIndex = 1, tbSource.Text, wbDesign.DocumentText)).ToString.Replace("'", "''") & "'"
+                sSQL &= (IIf(tc.SelectedIndex = 1 OrElse wbDesign.Document Is Nothing, tbSource.Text, wbDesign.DocumentText)).ToString.Replace("'", "''") & "'"
             End If
             If tbName.Enabled Then
                 ' The old name is lowercased to match TOLOWER(name), so the row is found whatever

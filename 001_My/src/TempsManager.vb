@@ -82,6 +82,8 @@ Partial Public Class TempsManager
 
         If _needExchangeText Then
             If rbRich.Checked Then
+                ' Without an HTML engine (Mono) the source box takes the plain text instead.
+                If wbDesign.Document Is Nothing Then tbSource.Text = tbBody.Text
                 ' InnerText puts the plain text in as literal text, so any markup-like characters
                 ' in it are not parsed as HTML.
                 wbDesign.Document.Body.InnerText = tbBody.Text
