@@ -1,0 +1,41 @@
+Imports System.Reflection
+
+Public Class LicenseTests
+    ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
+    Private ReadOnly Forms As Object = GetType(About).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+
+    <Fact>
+    Public Sub TheLicenceScreenShowsTheLicenceAndTheLicenseeAndGrantsNothing()
+        TestDb.Fresh()
+        licensedUser = "Ann" : licensedCompany = "Acme"
+        Try
+            Forms.ViewUpgradeLicense = Nothing
+            Dim v As ViewUpgradeLicense = Forms.ViewUpgradeLicense
+            v.Show()
+            Assert.Equal(SelfService.Nosa("free6"), v.lLicenseType.Text)
+            Assert.Equal("Ann@Acme", v.lCUName.Text)
+            Assert.Equal(SelfService.Nosa("buy_license"), v.bPurchase.Text)
+            Assert.Equal("", licenseType)
+            v.Close()
+        Finally
+            licensedUser = "" : licensedCompany = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndTheLicence()
+        TestDb.Fresh()
+        licensedCompany = "Acme"
+        Try
+            Forms.About = Nothing
+            Dim a As About = Forms.About
+            a.Show()
+            Assert.Equal(SelfService.Nosa("version") & "14.0 (" & SelfService.Nosa("build") & "052)", a.lVer.Text)
+            Assert.Equal(SelfService.Nosa("free6"), a.lLicenseType.Text)
+            Assert.Equal("Acme", a.lCUName.Text)
+            a.Close()
+        Finally
+            licensedCompany = ""
+        End Try
+    End Sub
+End Class
