@@ -430,8 +430,8 @@ Module SelfService
 	''' <param name="newEmail">new emp email</param>
 	Public Sub UpdateEmp(type As String, oldName As String, oldEmail As String, Optional newName As String = "", Optional newEmail As String = "")
 		If Not startPath Like "*Debug" Then On Error Resume Next
-		Dim s1 As String = vbTab & oldName.Replace("'", "''").ToLower & " <" & oldEmail.Replace("'", "''").ToLower & ">" & vbTab
-		Dim s2 As String = vbTab & newName.Replace("'", "''").ToLower & " <" & newEmail.Replace("'", "''").ToLower & ">" & vbTab
+		Dim s1 As String = vbTab & oldName.Replace("'", "''") & " <" & oldEmail.Replace("'", "''") & ">" & vbTab
+		Dim s2 As String = vbTab & newName.Replace("'", "''") & " <" & newEmail.Replace("'", "''") & ">" & vbTab
 		' first update from emps by setting or deleting
 		If type = "D" Then
 			ss.Modify(String.Format("UPDATE emps SET cc = REPLACE(cc, '{0}', x'09')", s1))
@@ -452,7 +452,7 @@ Module SelfService
 			ss.Modify(String.Format("UPDATE queuelog SET ecc = REPLACE(ecc, '{0}', '{1}')", s1, s2))
 			ss.Modify(String.Format("UPDATE queuelog SET ebcc = REPLACE(ebcc, '{0}', '{1}')", s1, s2))
 			ss.Modify(String.Format("UPDATE queuelog SET eobo = REPLACE(eobo, '{0}', '{1}')", s1, s2))
-			ss.Modify(String.Format("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'BE' || x'09' || '{0}', x'09' || 'BE' || x'09' || '{1}')", oldName.Replace("'", "''").ToLower & " <" & oldEmail.Replace("'", "''").ToLower & ">", newName.Replace("'", "''").ToLower & " <" & newEmail.Replace("'", "''").ToLower & ">"))
+			ss.Modify(String.Format("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'BE' || x'09' || '{0}', x'09' || 'BE' || x'09' || '{1}')", oldName.Replace("'", "''") & " <" & oldEmail.Replace("'", "''") & ">", newName.Replace("'", "''") & " <" & newEmail.Replace("'", "''") & ">"))
 		End If
 	End Sub
 

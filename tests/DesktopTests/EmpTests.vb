@@ -15,7 +15,7 @@ Public Class EmpTests
         ss.Modify("INSERT INTO enterstruc VALUES('01', 'Sales', '0'), ('0101', 'North', '01'), ('02', 'Office', '0')")
         If people Then ss.Modify("INSERT INTO emps VALUES('Ann Lee', 'ann@example.com', '1990-03-04', 'Ann', '', 'Lee', '', 'Clerk', 0, '01', 'BUILDIN_BIRTHDAY_TEMP', '', ''), " &
                                  "('Cy Doe', 'cy@example.com', '1975-01-02', 'Cy', '', 'Doe', '', '', 1, '0101', '{DEFAULT}', '', ''), " &
-                                 "('Bob Ray', 'bob@example.com', '1980-05-06', 'Bob', '', 'Ray', '', '', 1, '02', '{DEFAULT}', ?, '')", vbTab & "ann lee <ann@example.com>" & vbTab)
+                                 "('Bob Ray', 'bob@example.com', '1980-05-06', 'Bob', '', 'Ray', '', '', 1, '02', '{DEFAULT}', ?, '')", vbTab & "Ann Lee <ann@example.com>" & vbTab)
         Forms.EmpsManager = Nothing
         Dim m As EmpsManager = Forms.EmpsManager
         m.Show()
@@ -82,9 +82,9 @@ Public Class EmpTests
     <Fact>
     Public Sub EditSavesTheCCAndANewAddressGoesOnToListsFestivalsAndTheQueueLog()
         Dim m = Open(True)
-        Dim ann = vbTab & "ann lee <ann@example.com>" & vbTab
+        Dim ann = vbTab & "Ann Lee <ann@example.com>" & vbTab
         ss.Modify("INSERT INTO festivals(name, employees) VALUES('F', ?)", ann)
-        ss.Modify("INSERT INTO queuelog(sn, eto, typedate, state) VALUES(1, ?, ?, 'S')", ann, "2026-03-04" & vbTab & "BE" & vbTab & "ann lee <ann@example.com>")
+        ss.Modify("INSERT INTO queuelog(sn, eto, typedate, state) VALUES(1, ?, ?, 'S')", ann, "2026-03-04" & vbTab & "BE" & vbTab & "Ann Lee <ann@example.com>")
         Dim e = Editor(m, "E", "Ann Lee")
         Assert.Equal(SelfService.Nosa("ee") & "Ann Lee <ann@example.com>", e.Text)
         Assert.Equal("Clerk|Sales|" & SelfService.Nosa("bbt"), e.tbTitle.Text & "|" & e.tbDept.Text & "|" & e.cbTemp.Text)
@@ -97,12 +97,12 @@ Public Class EmpTests
         sp.Close()
         e.tbEmail.Text = "ann.lee@example.com"
         e.bSC.PerformClick()
-        Dim annNew = vbTab & "ann lee <ann.lee@example.com>" & vbTab
+        Dim annNew = vbTab & "Ann Lee <ann.lee@example.com>" & vbTab
         Assert.Equal("Ann Lee|ann.lee@example.com|0|01|BUILDIN_BIRTHDAY_TEMP|" & vbTab & "Bob Ray <bob@example.com>" & vbTab & "|Clerk", ss.Retrieve1V(Row, "ann.lee@example.com"))
         Assert.Equal(3, ss.Count("emps"))
         Assert.Equal(annNew, ss.Retrieve1V("SELECT cc FROM emps WHERE fullname = 'Bob Ray'"))
         Assert.Equal(annNew, ss.Retrieve1V("SELECT employees FROM festivals WHERE name = 'F'"))
-        Assert.Equal(annNew & "|2026-03-04" & vbTab & "BE" & vbTab & "ann lee <ann.lee@example.com>", ss.Retrieve1V("SELECT eto || '|' || typedate FROM queuelog"))
+        Assert.Equal(annNew & "|2026-03-04" & vbTab & "BE" & vbTab & "Ann Lee <ann.lee@example.com>", ss.Retrieve1V("SELECT eto || '|' || typedate FROM queuelog"))
         Assert.Equal("ann.lee@example.com", m.tlv.Items(0).SubItems(1).Text)
         Assert.True(e.IsDisposed)
         m.Close()
@@ -202,11 +202,11 @@ Public Class EmpTests
     <Fact>
     Public Sub DeletingAnEmployeeTakesThemOffListsAndFestivalsButNotTheQueueLog()
         TestDb.Fresh()
-        Dim ann = vbTab & "ann lee <ann@example.com>" & vbTab
+        Dim ann = vbTab & "Ann Lee <ann@example.com>" & vbTab
         ss.Modify("INSERT INTO emps(fullname, email, dept, cc, bcc) VALUES('Bob Ray', 'bob@example.com', '0', ?, ?)", ann & "Cy Doe <cy@example.com>" & vbTab, ann)
         ss.Modify("INSERT INTO festivals(name, employees) VALUES('F', ?)", ann)
         ss.Modify("INSERT INTO queuelog(sn, eto) VALUES(1, ?)", ann)
-        SelfService.UpdateEmp("D", "Ann Lee", "ANN@example.com", "", "")
+        SelfService.UpdateEmp("D", "Ann Lee", "ann@example.com", "", "")
         Assert.Equal(vbTab & "Cy Doe <cy@example.com>" & vbTab & "|" & vbTab, ss.Retrieve1V("SELECT cc || '|' || bcc FROM emps"))
         Assert.Equal(vbTab, ss.Retrieve1V("SELECT employees FROM festivals WHERE name = 'F'"))
         Assert.Equal(ann, ss.Retrieve1V("SELECT eto FROM queuelog"))
