@@ -112,8 +112,10 @@ Module Searcher
                     If signifdatedt Like "_*_" Then signifdatedt = SelfService.Nosa(signifdatedt)
 
                     If dr.Item(1).ToString.Length > 0 Then
+                        md = dr.Item(1).ToString
+                        If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
                         For Each d As String In col
-                            If dr.Item(1).ToString = Right(d, 5) Then
+                            If md = Right(d, 5) Then
                                 typedates = d & vbTab & "F" & vbTab & signifdatedt.Replace("'", "''")
                                 Exit For
                             End If
