@@ -77,7 +77,7 @@ Public Class Options
                 If Not SaveSettings() Then Exit Sub
                 Dim lang As String = cbLang.Text
                 Close()
-                If lang = My.Settings.lang Then Exit Sub
+                If lang.Length = 0 OrElse lang = My.Settings.lang Then Exit Sub
                 ' The new language is read as Splash reads it; then every window, this one too, is
                 ' built again in it once this dialog has closed (under Mono a menu made while a
                 ' dialog runs is owned by that dialog, which is disposed by then).
