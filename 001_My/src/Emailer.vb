@@ -37,7 +37,7 @@ Friend Module Emailer
         Dim srBase As DataTableReader, sqldr As DataTableReader
         Dim curAttach As String = String.Empty
         Dim template As String = String.Empty
-        Dim content As String = String.Empty
+        Dim content As String = String.Empty, subj As String = String.Empty
         Dim lastSent As String = String.Empty
         Dim tmpRec As MailAddress
 
@@ -216,9 +216,9 @@ Friend Module Emailer
                             End If
                         End If
 
-                        ' The body is kept so the one-by-one loop can restore the unreplaced text
-                        ' for each recipient.
-                        content = .Body
+                        ' The body and subject are kept so the one-by-one loop can restore the
+                        ' unreplaced text for each recipient.
+                        content = .Body : subj = .Subject
                     End If
 
                     sqldr.Close()
@@ -233,9 +233,9 @@ Friend Module Emailer
                         For Each sendTo In SelfService.GetRecipients(srBase.GetValue(11).ToString() & srBase.GetValue(15).ToString())
                             .To.Clear()
                             .To.Add(sendTo)
-                            ' Body is reset to the saved template text before each macro pass, so
-                            ' replacements for one recipient do not carry into the next.
-                            .Body = content
+                            ' Body and Subject are reset to the saved template text before each
+                            ' macro pass, so replacements for one recipient do not carry into the next.
+                            .Body = content : .Subject = subj
                             SelfService.MacrosReplace(_curSN, outMail)
                             If Declarer.ccMe Then
                                 ' CC is cleared first so the copy-to-self address is not added

@@ -68,7 +68,7 @@ Module Searcher
                     + "'" + vbTab + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">" + vbTab + "', " _
                     + "'" + dr.Item(12).ToString.Replace("'", "''") + "', " _
                     + "'" + dr.Item(13).ToString.Replace("'", "''") + "', " _
-                    + "'', '', '', '', '', ''"
+                    + "'', '', '', '', ''"
                     ss.Modify(sql)
                 End If
             Next

@@ -22,12 +22,13 @@ Public Class Service
 
     Private Sub StartThread()
         On Error Resume Next
-        startPath = System.AppDomain.CurrentDomain.BaseDirectory
+        ' mono-service gives the base folder without its closing separator.
+        startPath = System.AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & IO.Path.DirectorySeparatorChar
         dataPath = TSSFL.Utility.TFile.ReadIni(startPath & "path.ini", "Path", "data")
         If Not FileIO.FileSystem.FileExists(dataPath & "\service.log") Then SelfService.WriteLog("")
         Do
             ' Re-read every pass so the suffix added next does not pile up on a previous value.
-            cfgPath = TSSFL.Utility.TFile.ReadIni(AppDomain.CurrentDomain.BaseDirectory & "path.ini", "Path", "settings")
+            cfgPath = TSSFL.Utility.TFile.ReadIni(startPath & "path.ini", "Path", "settings")
             cfgPath &= "\ZaldaNor_Software\"
             If FileIO.FileSystem.DirectoryExists(cfgPath) Then
                 Dim di As New IO.DirectoryInfo(cfgPath)
