@@ -1,5 +1,3 @@
-Imports System.Xml
-
 ''' <summary>
 ''' The program's globals, shared by the desktop program and the service.
 ''' </summary>
@@ -10,8 +8,8 @@ Public Module Declarer
     Public cfgPath As String = String.Empty
     Public ss As New TSSFL.Db.TSQLite
     Public ov As TSSFL.Utility.OV
-    Public xd As New XmlDocument
-    Public xeL As XmlElement
+    Public xd As New Xml.XmlDocument
+    Public xeL As Xml.XmlElement
 
     ' Settings that ReadSettings fills from the appsettings table
     Public defSMTP, defProxy, defDF, defSign, mr, miss, defFont, festSM, startPos, defMailType As String

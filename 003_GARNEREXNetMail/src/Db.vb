@@ -1,5 +1,3 @@
-Imports System.Data.SQLite
-
 Namespace Global.TSSFL.Db
     ''' <summary>
     ''' The program's SQLite database. One connection is shared by every caller; calls are

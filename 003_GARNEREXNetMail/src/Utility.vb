@@ -1,5 +1,3 @@
-Imports System.Runtime.CompilerServices
-
 Namespace Global.TSSFL.Utility
     ''' <summary>Reads and writes the program's settings in the appsettings table.</summary>
     Public Class OV

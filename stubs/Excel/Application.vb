@@ -1,7 +1,6 @@
 ' Stand-in for Excel's COM automation object "Excel.Application", which this machine lacks. Mono's
 ' CreateObject("Excel.Application") finds this class by its ProgId among the program folder's DLLs.
 ' Only the members EmpsManager's import and export call are here; ClosedXML reads and writes the files.
-Imports System.Runtime.InteropServices
 
 <ProgId("Excel.Application")>
 Public Class Application

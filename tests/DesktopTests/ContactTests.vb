@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class ContactTests
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
     Private ReadOnly Forms As Object = GetType(ContactsManager).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class EmpTests
     Private Const Row As String = "SELECT fullname || '|' || email || '|' || gender || '|' || dept || '|' || template || '|' || cc || '|' || title FROM emps WHERE email = ?"
 

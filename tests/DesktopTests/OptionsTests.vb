@@ -1,7 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-
 ''' <summary>
 ''' The Options window's jobs through its handlers and the editors it opens, then the rules they
 ''' rest on: TestSMTP against a local listener, and the saved settings as both programs read them.

@@ -1,10 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Net.Mail
-Imports System.Net.Sockets
-Imports System.Text.RegularExpressions
-Imports GARNEREX.Net.Mail
-
 ''' <summary>
 ''' The service's jobs as Service.StartThread joins them (Searcher.Start, then Emailer.Start, on threads against a
 ''' fresh database and a listener on 127.0.0.1), then the rules they rest on.
