@@ -232,4 +232,48 @@ Public Class EmpTests
         Assert.Equal(3, m.tlv.Items.Count)
         m.Close()
     End Sub
+    ''' <summary>
+    ''' Answers the import's dialogs as a person would: Continue in ImportExplain, the file typed into
+    ''' the open-file dialog, OK in the closing message.
+    ''' </summary>
+    Private Function AnswerImport(file As String) As Timer
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Visible Then Continue For
+                                   If TypeOf f Is ImportExplain Then CType(f, ImportExplain).bContinue.PerformClick() : Exit For
+                                   Dim all = AllControls(f)
+                                   Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                   If name IsNot Nothing AndAlso f.GetType.Name <> "EmpsManager" Then
+                                       name.Text = file
+                                       all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                   ElseIf f.GetType.Name = "MessageBoxForm" Then
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Function AllControls(c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each x As Control In c.Controls : l.Add(x) : l.AddRange(AllControls(x)) : Next
+        Return l
+    End Function
+
+    <Fact>
+    Public Sub ImportFindsTheDepartmentByNameInAnyCaseAndStopsAtTheLimit()
+        Dim m = Open(False)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
+        IO.File.WriteAllLines(file, {String.Join(vbTab, "Ann Lee", "ann@example.com", "1990-03-04", "Ann", "", "Lee", "", "Clerk", "0", "NORTH"),
+                                     String.Join(vbTab, "Cy Doe", "cy@example.com", "1975-01-02", "Cy", "", "Doe", "", "", "1", "Office")})
+        Dim t = AnswerImport(file)
+        m.ts_ItemClicked(m.ts, New ToolStripItemClickedEventArgs(m.tsbImport))
+        t.Stop()
+        ' The limit (0 for this executable) lets the first row in, then stops the import.
+        Assert.Equal("Ann Lee|ann@example.com|0|0101|{DEFAULT}||Clerk", ss.Retrieve1V(Row, "ann@example.com"))
+        Assert.Equal(1, ss.Count("emps"))
+        m.Close()
+    End Sub
 End Class
