@@ -244,7 +244,7 @@ Public Class EmpTests
                                    If TypeOf f Is ImportExplain Then CType(f, ImportExplain).bContinue.PerformClick() : Exit For
                                    Dim all = AllControls(f)
                                    Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                   If name IsNot Nothing AndAlso f.GetType.Name <> "EmpsManager" Then
+                                   If name IsNot Nothing AndAlso f.GetType.Name = "DialogForm" Then
                                        name.Text = file
                                        all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
                                    ElseIf f.GetType.Name = "MessageBoxForm" Then
