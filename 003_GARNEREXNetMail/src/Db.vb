@@ -6,6 +6,10 @@ Namespace Global.TSSFL.Db
     Public Class TSQLite
         Private _con As SQLiteConnection
 
+        Shared Sub New()
+            SQLiteFunction.RegisterFunction(GetType(TOLOWER))
+        End Sub
+
         Public Property DbFile As String = String.Empty
         ''' <summary>Kept for the callers; the provider has no encryption codec, so it is not applied.</summary>
         Public Property DbPwd As String = String.Empty
@@ -14,7 +18,6 @@ Namespace Global.TSSFL.Db
             SyncLock Me
                 _con = New SQLiteConnection("Data Source=" & DbFile & ";Default Timeout=30")
                 _con.Open()
-                _con.BindFunction(TOLOWER.Attribute, New TOLOWER())
             End SyncLock
         End Sub
 
@@ -81,7 +84,6 @@ Namespace Global.TSSFL.Db
         <SQLiteFunction(Name:="TOLOWER", Arguments:=1, FuncType:=FunctionType.Scalar)>
         Private Class TOLOWER
             Inherits SQLiteFunction
-            Public Shared ReadOnly Attribute As SQLiteFunctionAttribute = CType(GetType(TOLOWER).GetCustomAttributes(GetType(SQLiteFunctionAttribute), False)(0), SQLiteFunctionAttribute)
             Public Overrides Function Invoke(args() As Object) As Object
                 If args(0) Is Nothing OrElse IsDBNull(args(0)) Then Return args(0)
                 Return args(0).ToString.ToLower

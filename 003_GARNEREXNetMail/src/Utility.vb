@@ -20,7 +20,6 @@ Namespace Global.TSSFL.Utility
     Public Class TFile
         Public Enum IconSize
             Small
-            Large
         End Enum
 
         ''' <summary>A key's value in a section of an .ini file; "" when the file, section or key is missing.</summary>

@@ -2,7 +2,6 @@
 Public Class ProxyClientFactory
     ''' <summary>A client for an HTTP (CONNECT) or SOCKS5 proxy. A user, when given, logs on to the proxy.</summary>
     Public Function CreateProxyClient(type As ProxyType, proxyHost As String, proxyPort As Integer, Optional proxyUsername As String = "", Optional proxyPassword As String = "") As IProxyClient
-        If type = ProxyType.None Then Throw New ArgumentException("A proxy type is needed.", NameOf(type))
         Return New ProxyClient(type, proxyHost, proxyPort, proxyUsername, proxyPassword)
     End Function
 End Class

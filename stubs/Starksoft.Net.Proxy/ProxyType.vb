@@ -1,6 +1,5 @@
 ' Stand-in for the outside Starksoft.Net.Proxy library: the proxy kinds SMTP can go through.
 Public Enum ProxyType
-    None
     Http
     Socks5
 End Enum

@@ -2,7 +2,7 @@ Public Class EmpTests
     Private Const Row As String = "SELECT fullname || '|' || email || '|' || gender || '|' || dept || '|' || template || '|' || cc || '|' || title FROM emps WHERE email = ?"
 
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(EmpsManager).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     ''' <summary>
     ''' A fresh database with Sales (01) > North (0101) and Office (02), Ann in Sales, Cy in North and

@@ -2,7 +2,7 @@ Public Class FestTests
     Private Const Fest As String = "SELECT fixeddate || '|' || variabledate || '|' || template || '|' || rectype || '|' || contacts || '|' || employees || '|' || age || '|' || gender || '|' || category FROM festivals WHERE name = ?"
 
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(FestsManager).Assembly.GetType("My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     ''' <summary>A fresh database with two contacts and two employees, and FestsManager shown as Main shows it.</summary>
     Private Function Open() As FestsManager
@@ -141,14 +141,9 @@ Public Class FestTests
         f.Close()
         ss.Modify("UPDATE appsettings SET value = 'Y' WHERE property = 'SEND_FEST'")
 
-        Dim svc = Reflection.Assembly.LoadFrom(IO.Path.Combine(TestDb.Base.Replace(IO.Path.Combine("tests", "DesktopTests"), IO.Path.Combine("002_part", "src")), "amsbe_service.exe"))
+        Dim svc = ServiceAssembly.Joined()
         Dim dcl = svc.GetType("Declarer")
-        dcl.GetField("startPath").SetValue(Nothing, startPath)
-        dcl.GetField("xeL").SetValue(Nothing, xeL)
-        dcl.GetField("ss").SetValue(Nothing, ss)
-        dcl.GetField("ov").SetValue(Nothing, ov)
         dcl.GetField("doneJobs").SetValue(Nothing, False)
-        svc.GetType("SelfService").GetMethod("ReadSettings").Invoke(Nothing, Nothing)
         Dim th As New Threading.Thread(Sub() svc.GetType("Searcher").GetMethod("Start").Invoke(Nothing, Nothing)) With {.IsBackground = True}
         th.Start()
         Dim until = Now.AddSeconds(30)

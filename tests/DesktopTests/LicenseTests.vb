@@ -1,6 +1,6 @@
 Public Class LicenseTests
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(About).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     <Fact>
     Public Sub TheLicenceScreenShowsTheLicenceAndTheLicenseeAndGrantsNothing()

@@ -1,6 +1,6 @@
 Public Class MacroTests
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(MacrosManager).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     ''' <summary>MacrosManager as Main opens it, on a fresh database after the given SQL.</summary>
     Private Function Open(Optional sql As String = "") As MacrosManager

@@ -112,28 +112,10 @@ Public Class OptionsTests
                      {useProxy, addSign, sendTime, aheadDays, weekend2Friday, tryTimes, tryInterval, recQty, oboInterval, sendFest, festSM, ccMe, ccEmail, defDF, mr, miss, defFont, defSize, defMailType, startPos}.Select(Function(v) CStr(v)))
         ' The shown default title is stored as its key, so it follows the language.
         Assert.Equal("_ms_", ov.GetAppSetting("FEMALE_TITLE"))
-        Dim svc = ServiceReadSettings()
+        Dim svc = ServiceAssembly.Joined().GetType("Declarer")
         Assert.Equal({"True", "07:30", "3", "False", "2", "30", "10", "5", "True", "O", "True", "me@test.example", "dd.MM.", "Herr"},
                      {"useProxy", "sendTime", "aheadDays", "weekend2Friday", "tryTimes", "tryInterval", "recQty", "oboInterval", "sendFest", "festSM", "ccMe", "ccEmail", "defDF", "mr"}.Select(Function(n) CStr(svc.GetField(n).GetValue(Nothing))))
     End Sub
-
-    ''' <summary>
-    ''' Runs the service's own ReadSettings (002, a separate assembly, loaded from its build output)
-    ''' over this test's database and gives back its globals module.
-    ''' </summary>
-    Private Shared Function ServiceReadSettings() As Type
-        Dim config = New IO.DirectoryInfo(TestDb.Base).Parent.Name
-        Dim exe = IO.Path.GetFullPath(IO.Path.Combine(TestDb.Base, "..", "..", "..", "..", "..", "002_part", "src", "bin", config, "net48", "amsbe_service.exe"))
-        Dim asm = Reflection.Assembly.LoadFrom(exe)
-        Dim decl = asm.GetType("Declarer", True)
-        Dim db = decl.GetField("ss").GetValue(Nothing)
-        db.Disconnect()
-        db.DbFile = ss.DbFile
-        db.Connect()
-        decl.GetField("ov").SetValue(Nothing, Activator.CreateInstance(decl.GetField("ov").FieldType, db, Nothing, ""))
-        asm.GetType("SelfService", True).GetMethod("ReadSettings").Invoke(Nothing, Nothing)
-        Return decl
-    End Function
 
     <Fact>
     Public Sub RestoreBringsBackTheDefaults()
@@ -186,7 +168,7 @@ Public Class OptionsTests
     Public Sub TestSmtpLogsOnWithAndWithoutAUserAndRefusesAnotherRecord()
         TestDb.Fresh()
         Dim port As Integer
-        Using server As New Listener()
+        Using server As New SmtpListener() With {.Password = "secret"}
             port = server.Port
             Dim rec = Function(auth As String, user As String, pw As String) _
                 String.Join(vbTab, "127.0.0.1", port, "N", auth, user, pw, "Me", "me@test.example", "", "", "", "", "", "")
@@ -208,75 +190,4 @@ Public Class OptionsTests
     Private Shared Function B64(text As String) As String
         Return Convert.ToBase64String(Encoding.UTF8.GetBytes(text))
     End Function
-
-    ''' <summary>
-    ''' A tiny SMTP server on 127.0.0.1: each connection is served on its own thread (TestSMTP leaves
-    ''' its connection open), its lines are recorded, and AUTH LOGIN takes only the password "secret".
-    ''' </summary>
-    Private Class Listener
-        Implements IDisposable
-
-        Private ReadOnly _listener As New TcpListener(IPAddress.Loopback, 0)
-        Public ReadOnly Sessions As New List(Of List(Of String))
-
-        Public Sub New()
-            _listener.Start()
-            Dim t As New Threading.Thread(AddressOf Accept) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Public ReadOnly Property Port As Integer
-            Get
-                Return CType(_listener.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        Private Sub Accept()
-            Try
-                Do
-                    Dim c As TcpClient = _listener.AcceptTcpClient()
-                    Dim lines As New List(Of String)
-                    SyncLock Sessions
-                        Sessions.Add(lines)
-                    End SyncLock
-                    Dim t As New Threading.Thread(Sub() Serve(c, lines)) With {.IsBackground = True}
-                    t.Start()
-                Loop
-            Catch ex As SocketException
-                ' The listener was stopped.
-            End Try
-        End Sub
-
-        Private Sub Serve(c As TcpClient, lines As List(Of String))
-            Try
-                Using s As NetworkStream = c.GetStream(), r As New IO.StreamReader(s, Encoding.ASCII)
-                    Dim reply = Sub(text As String)
-                                    Dim b = Encoding.ASCII.GetBytes(text & vbCrLf)
-                                    s.Write(b, 0, b.Length)
-                                End Sub
-                    reply("220 test ESMTP")
-                    Do
-                        Dim line = r.ReadLine()
-                        If line Is Nothing Then Return
-                        SyncLock Sessions
-                            lines.Add(line)
-                        End SyncLock
-                        If line = "AUTH LOGIN" OrElse lines.Count = 3 AndAlso lines(1) = "AUTH LOGIN" Then
-                            reply("334 OK")
-                        ElseIf lines.Count = 4 AndAlso lines(1) = "AUTH LOGIN" Then
-                            reply(If(line = B64("secret"), "235 OK", "535 No"))
-                        Else
-                            reply("250 OK")
-                        End If
-                    Loop
-                End Using
-            Catch ex As IO.IOException
-                ' The client went away.
-            End Try
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _listener.Stop()
-        End Sub
-    End Class
 End Class

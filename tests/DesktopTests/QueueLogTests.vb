@@ -1,6 +1,6 @@
 Public Class QueueLogTests
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(QueueLogManager).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     Private Function Sns(q As QueueLogManager) As String
         Return String.Join(",", q.tlv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))

@@ -1,6 +1,6 @@
 Public Class TemplateTests
     ''' <summary>The desktop program's My.Forms (the test project has a My of its own).</summary>
-    Private ReadOnly Forms As Object = GetType(TempsManager).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    Private ReadOnly Forms As Object = Global.My.MyProject.Forms
 
     Private Const Row As String = "SELECT subject || '|' || attachs || '|' || type || '|' || priority || '|' || receipt || '|' || content FROM templates WHERE name = ?"
 

@@ -3,70 +3,16 @@
 ''' fresh database and a listener on 127.0.0.1), then the rules they rest on.
 ''' </summary>
 Public Class QueueTests
-    ''' <summary>An SMTP listener that serves each connection on its own thread (SelectSMTP leaves its test connection
-    ''' open), records the envelope recipients and the messages, and with Reject answers 554 at the end of DATA.</summary>
-    Private Class Listener
-        Implements IDisposable
-        Private ReadOnly _l As New TcpListener(IPAddress.Loopback, 0)
-        Public ReadOnly Rcpts As New List(Of String), Messages As New List(Of String)
-        Public Reject As Boolean
+    ''' <summary>The listener's messages with the base64 subject and text decoded, for the asserts.</summary>
+    Private Shared Function Readable(smtp As SmtpListener) As List(Of String)
+        SyncLock smtp.Messages
+            Return smtp.Messages.Select(Function(m) Regex.Replace(Regex.Replace(m, "=\?UTF-8\?B\?([^?]*)\?=", AddressOf Decode), "(?<=base64\r\n\r\n)[A-Za-z0-9+/=]+", AddressOf Decode)).ToList
+        End SyncLock
+    End Function
 
-        Public Sub New()
-            _l.Start()
-            Dim t As New Threading.Thread(Sub()
-                                              Try
-                                                  Do
-                                                      Dim c = _l.AcceptTcpClient()
-                                                      Dim s As New Threading.Thread(Sub() Session(c)) With {.IsBackground = True}
-                                                      s.Start()
-                                                  Loop
-                                              Catch
-                                              End Try
-                                          End Sub) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Public ReadOnly Property Port As Integer
-            Get
-                Return CType(_l.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        Private Sub Session(c As TcpClient)
-            Try
-                Using s = c.GetStream(), r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
-                    w.WriteLine("220 test")
-                    Do
-                        Dim line = r.ReadLine()
-                        If line Is Nothing OrElse line = "QUIT" Then Return
-                        If line.StartsWith("RCPT TO") Then SyncLock Rcpts : Rcpts.Add(line.Split("<"c, ">"c)(1)) : End SyncLock
-                        If line <> "DATA" Then w.WriteLine("250 OK") : Continue Do
-                        w.WriteLine("354 Go ahead")
-                        Dim msg As New Text.StringBuilder
-                        line = r.ReadLine()
-                        Do Until line Is Nothing OrElse line = "."
-                            msg.Append(line).Append(vbCrLf)
-                            line = r.ReadLine()
-                        Loop
-                        ' Subject and text come base64-encoded; kept readable for the asserts.
-                        SyncLock Messages
-                            Messages.Add(Regex.Replace(Regex.Replace(msg.ToString, "=\?UTF-8\?B\?([^?]*)\?=", AddressOf Decode), "(?<=base64\r\n\r\n)[A-Za-z0-9+/=]+", AddressOf Decode))
-                        End SyncLock
-                        w.WriteLine(If(Reject, "554 Rejected", "250 Queued"))
-                    Loop
-                End Using
-            Catch
-            End Try
-        End Sub
-
-        Private Shared Function Decode(m As Match) As String
-            Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(If(m.Groups.Count > 1 AndAlso m.Groups(1).Success, m.Groups(1).Value, m.Value)))
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _l.Stop()
-        End Sub
-    End Class
+    Private Shared Function Decode(m As Match) As String
+        Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(If(m.Groups.Count > 1 AndAlso m.Groups(1).Success, m.Groups(1).Value, m.Value)))
+    End Function
 
     Private Shared ReadOnly Day As String = Format(Today, "yyyy-MM-dd")
 
@@ -124,7 +70,7 @@ Public Class QueueTests
 
     <Fact>
     Public Sub BirthdaysTodayAreQueuedOncePerPersonAndSentWithTheMacrosReplaced()
-        Using smtp As New Listener()
+        Using smtp As New SmtpListener()
             TestDb.Fresh()
             Account(smtp.Port)
             ss.Modify("INSERT INTO templates VALUES('Family', 'Hi {First name of recipient}', '', 'P', 'H', 'N', '{Title of recipient} {Last name of recipient}, {Male/female title}. {My first name}')")
@@ -142,17 +88,17 @@ Public Class QueueTests
                 Assert.Equal({"S", "1", "mia@firm.example"}, {r(1).ToString, r(2).ToString, r(3).ToString})
                 Assert.StartsWith(Day, r(4).ToString)
             Next
-            Assert.Equal(3, smtp.Messages.Count)
-            Dim ann = smtp.Messages.Single(Function(m) m.Contains("Subject: Happy birthday, Ann Lee!"))
+            Assert.Equal(3, Readable(smtp).Count)
+            Dim ann = Readable(smtp).Single(Function(m) m.Contains("Subject: Happy birthday, Ann Lee!"))
             Assert.Contains("carl@x.example", ann)
             Assert.DoesNotContain("bea@x.example", ann)
             Assert.Contains("bea@x.example", smtp.Rcpts)
             Assert.Contains("Dear Ann Lee," & vbCrLf, ann)
             Assert.Contains("Best wishes," & vbCrLf & "Mia", ann)
-            Dim bob = smtp.Messages.Single(Function(m) m.Contains("Subject: Hi Bob"))
+            Dim bob = Readable(smtp).Single(Function(m) m.Contains("Subject: Hi Bob"))
             Assert.Contains("Dr. Ray, " & mr & ". Mia", bob)
             Assert.Contains("X-Priority: 2", bob)
-            Assert.Contains(smtp.Messages, Function(m) m.Contains("Subject: Happy birthday, Cy Dale!"))
+            Assert.Contains(Readable(smtp), Function(m) m.Contains("Subject: Happy birthday, Cy Dale!"))
 
             ' A later pass on the same day queues nobody again.
             RunPass(AddressOf Searcher.Start, Function() doneJobs)
@@ -165,7 +111,7 @@ Public Class QueueTests
     <InlineData("B")>
     <InlineData("O")>
     Public Sub FestivalTodayGoesToTheChosenListInChunksOfRecQty(method As String)
-        Using smtp As New Listener()
+        Using smtp As New SmtpListener()
             TestDb.Fresh()
             Account(smtp.Port)
             ss.Modify("DELETE FROM festivals")
@@ -183,24 +129,24 @@ Public Class QueueTests
             Assert.Equal(Day & vbTab & "F" & vbTab & "Winter Party", ss.Retrieve1V("SELECT typedate FROM queuelog"))
             Assert.Equal("S", ss.Retrieve1V("SELECT state FROM queuelog"))
             Assert.Equal({"ann@x.example", "bob@x.example", "cy@x.example"}, smtp.Rcpts.OrderBy(Function(a) a))
-            Assert.All(smtp.Messages, Sub(m) Assert.Contains("For Winter Party", m))
+            Assert.All(Readable(smtp), Sub(m) Assert.Contains("For Winter Party", m))
             Select Case method
                 Case "T"
-                    Assert.Equal(2, smtp.Messages.Count)
-                    Assert.Contains("bob@x.example", smtp.Messages(0))
-                    Assert.Contains("cy@x.example", smtp.Messages(1))
+                    Assert.Equal(2, Readable(smtp).Count)
+                    Assert.Contains("bob@x.example", Readable(smtp)(0))
+                    Assert.Contains("cy@x.example", Readable(smtp)(1))
                 Case "B"
-                    Assert.Equal(2, smtp.Messages.Count)
-                    Assert.All(smtp.Messages, Sub(m) Assert.DoesNotContain("@x.example", m))
+                    Assert.Equal(2, Readable(smtp).Count)
+                    Assert.All(Readable(smtp), Sub(m) Assert.DoesNotContain("@x.example", m))
                 Case "O"
-                    Assert.Equal({"Ann", "Bob", "Cy"}, smtp.Messages.Select(Function(m) Regex.Match(m, "Subject: Happy Winter Party, (\w+)").Groups(1).Value))
+                    Assert.Equal({"Ann", "Bob", "Cy"}, Readable(smtp).Select(Function(m) Regex.Match(m, "Subject: Happy Winter Party, (\w+)").Groups(1).Value))
             End Select
         End Using
     End Sub
 
     <Fact>
     Public Sub FailedSendTurnsFAndIsRetriedAfterTryIntervalUpToTryTimes()
-        Using smtp As New Listener() With {.Reject = True}
+        Using smtp As New SmtpListener() With {.RejectData = True}
             TestDb.Fresh()
             Account(smtp.Port)
             Contact("Ann Lee", "2000-" & Format(Today.AddDays(100), "MM-dd"))
@@ -219,13 +165,13 @@ Public Class QueueTests
             Assert.Equal(3, CInt(Row(2)(1)))
             Assert.Equal(1, CInt(Row(3)(1)))
             Assert.Equal(3, CInt(Row(4)(1)))
-            Assert.Equal(2, smtp.Messages.Count)
+            Assert.Equal(2, Readable(smtp).Count)
         End Using
     End Sub
 
     <Fact>
     Public Sub SendTimeLaterThanNowHoldsTheMail()
-        Using smtp As New Listener()
+        Using smtp As New SmtpListener()
             TestDb.Fresh()
             Account(smtp.Port)
             Contact("Ann Lee", "2000-" & Format(Today, "MM-dd"))
@@ -233,18 +179,18 @@ Public Class QueueTests
             ov.SetAppSetting("SEND_TIME", "24:00")
             RunService()
             Assert.Equal({"W", "0"}, {Row(1)(0).ToString, Row(1)(1).ToString})
-            Assert.Empty(smtp.Messages)
+            Assert.Empty(Readable(smtp))
 
             sendTime = "00:00"
             RunPass(AddressOf Emailer.Start)
             Assert.Equal("S", Row(1)(0).ToString)
-            Assert.Single(smtp.Messages)
+            Assert.Single(Readable(smtp))
         End Using
     End Sub
 
     <Fact>
     Public Sub RowWhoseTemplateOrPersonIsGoneFailsWithTheCheckersReason()
-        Using smtp As New Listener()
+        Using smtp As New SmtpListener()
             TestDb.Fresh()
             Account(smtp.Port)
             Contact("Ann Lee", "2000-" & Format(Today.AddDays(100), "MM-dd"))
@@ -253,7 +199,7 @@ Public Class QueueTests
             RunService()
             Assert.Equal({"F", "1", SelfService.Nosa("temp_no_exist")}, {Row(1)(0).ToString, Row(1)(1).ToString, Row(1)(2).ToString})
             Assert.Equal({"F", "1", SelfService.Nosa("no_con")}, {Row(2)(0).ToString, Row(2)(1).ToString, Row(2)(2).ToString})
-            Assert.Empty(smtp.Messages)
+            Assert.Empty(Readable(smtp))
         End Using
     End Sub
 
@@ -331,7 +277,7 @@ Public Class QueueTests
 
     <Fact>
     Public Sub SelectSMTPFallsBackFromADeadDefaultAccountToAWorkingOne()
-        Using smtp As New Listener()
+        Using smtp As New SmtpListener()
             TestDb.Fresh()
             Dim closed As New TcpListener(IPAddress.Loopback, 0)
             closed.Start()
