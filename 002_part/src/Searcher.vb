@@ -151,7 +151,7 @@ Module Searcher
                             If quettos = vbTab Then
                                 quettos = ""
                                 If quetccos = vbTab Then
-                                    quetccos = vbTab
+                                    quetccos = ""
                                 Else
                                 End If
                             Else

@@ -116,6 +116,8 @@ Public Class QueueTests
             Account(smtp.Port)
             ss.Modify("DELETE FROM festivals")
             ss.Modify("INSERT INTO festivals VALUES('Winter Party', ?, '', 'Fest', 'A', '', '', 'BETWEEN 0 AND 169', 2, 'A')", Format(Today, "MM-dd"))
+            ' A festival for all whose filter matches nobody.
+            ss.Modify("INSERT INTO festivals VALUES('Nobody Day', ?, '', 'Fest', 'A', '', '', 'BETWEEN 500 AND 600', 2, 'A')", Format(Today, "MM-dd"))
             ss.Modify("INSERT INTO templates VALUES('Fest', 'Happy {Festival name}, {First name of recipient}', '', 'P', 'N', 'N', 'For {Festival name}')")
             Dim other = "2000-" & Format(Today.AddDays(100), "MM-dd")
             Contact("Ann Lee", other)
@@ -126,8 +128,9 @@ Public Class QueueTests
             ov.SetAppSetting("REC_QTY", "2")
             RunService()
 
-            Assert.Equal(Day & vbTab & "F" & vbTab & "Winter Party", ss.Retrieve1V("SELECT typedate FROM queuelog"))
-            Assert.Equal("S", ss.Retrieve1V("SELECT state FROM queuelog"))
+            Assert.Equal({Day & vbTab & "F" & vbTab & "Winter Party", Day & vbTab & "F" & vbTab & "Nobody Day"}, ss.RetrieveSet("SELECT typedate FROM queuelog ORDER BY sn").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+            Assert.Equal("S", Row(1)(0).ToString)
+            Assert.Equal({"F", SelfService.Nosa("no_reci")}, {Row(2)(0).ToString, Row(2)(2).ToString})
             Assert.Equal({"ann@x.example", "bob@x.example", "cy@x.example"}, smtp.Rcpts.OrderBy(Function(a) a))
             Assert.All(Readable(smtp), Sub(m) Assert.Contains("For Winter Party", m))
             Select Case method
