@@ -9,9 +9,9 @@ Public Class EnterStruc
         If EmpsManager.Visible Then
             With EmpsManager
                 SelfService.LoadEnterStruc(.tv)
-                ' The reload drops the search node and the counts; both come back, and the list shows the root.
+                ' The reload drops the search node and the counts; both come back with the last search rerun, and the list shows the root.
                 .tv.Nodes.Add("sr", Nosa("found"), 2, 2).ToolTipText = Nosa("found")
-                .CountEmps() : .tv.SelectedNode = .tv.Nodes("0")
+                .Search() : .CountEmps() : .tv.SelectedNode = .tv.Nodes("0")
             End With
         End If
     End Sub

@@ -78,8 +78,8 @@ Public Class MultiUpdate
                                 IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP",
                                     cbTemp.Text)).ToString.Replace("'", "''") & "' WHERE ("
                 ss.Modify(sql & where)
-                ' Only a template change reruns Search and the count. Reloading the tree can
-                ' change its selection, so the node is captured first and restored afterwards.
+                ' Every update reruns Search and the count. Reloading the tree can change its
+                ' selection, so the node is captured first and restored afterwards.
                 If EmpsManager.Visible Then
                     EmpsManager.Search()
                     EmpsManager.CountEmps()
@@ -114,12 +114,14 @@ Public Class MultiUpdate
                 End If
                 ss.Modify(sql & where)
                 If EmpsManager.Visible Then
+                    EmpsManager.Search() : EmpsManager.CountEmps()
                     With EmpsManager.tv
                         Dim tvn = .SelectedNode
                         EmpsManager.LoadEmps(tvn)
                         .SelectedNode = tvn
                     End With
                 Else
+                    ContactsManager.Search() : ContactsManager.CountContacts()
                     With ContactsManager.tv
                         Dim tvn = .SelectedNode
                         ContactsManager.LoadContacts(tvn)
@@ -142,12 +144,14 @@ Public Class MultiUpdate
                 End If
                 ss.Modify(sql & where)
                 If EmpsManager.Visible Then
+                    EmpsManager.Search() : EmpsManager.CountEmps()
                     With EmpsManager.tv
                         Dim tvn = .SelectedNode
                         EmpsManager.LoadEmps(tvn)
                         .SelectedNode = tvn
                     End With
                 Else
+                    ContactsManager.Search() : ContactsManager.CountContacts()
                     With ContactsManager.tv
                         Dim tvn = .SelectedNode
                         ContactsManager.LoadContacts(tvn)

@@ -132,7 +132,7 @@ Public Class ContactTests
     End Sub
 
     <Fact>
-    Public Sub SearchByMonthAndDayRangesWrapsOverTheYearsEnd()
+    Public Sub SearchByMonthAndDayRangesWrapsOverTheYearsEndAndAMultiUpdateReachesIt()
         Dim m = Open(False)
         ss.Modify("INSERT INTO contacts(fullname, email, birthday, gender, category) VALUES('Dec 30', 'a@example.com', '1980-12-30', 1, 0), ('Jan 02', 'b@example.com', '1981-01-02', 1, 0), " &
                   "('Dec 15', 'c@example.com', '1980-12-15', 1, 0), ('Jun 30', 'd@example.com', '1980-06-30', 1, 0), ('Jan 05', 'e@example.com', '1981-01-05', 1, 0)")
@@ -144,7 +144,17 @@ Public Class ContactTests
         Assert.Equal("tnSR", m.tv.SelectedNode.Name)
         Assert.Equal("Dec 30,Jan 02", Names(m))
         Assert.Equal("Search Results (2)", m.tv.Nodes("tnSR").Text)
-        m.Close()
+        ' A BCC saved by Multi-update is what the editor then opens from the search results.
+        For Each i As ListViewItem In m.tlv.Items : i.Selected = True : Next
+        Dim t = EmpTests.Answer()
+        Dim mu As MultiUpdate = Forms.MultiUpdate
+        mu.Show()
+        mu.tbBCC.Text = Tab & "Ann Lee <ann@example.com>" & Tab
+        mu.bSaveBCC.PerformClick()
+        t.Stop()
+        Dim e = Editor(m, "E", "Jan 02")
+        Assert.Equal(Tab & "Ann Lee <ann@example.com>" & Tab, e.tbBCC.Text)
+        e.Close() : m.Close()
     End Sub
 
     <Fact>

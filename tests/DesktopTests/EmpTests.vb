@@ -163,7 +163,7 @@ Public Class EmpTests
     End Sub
 
     <Fact>
-    Public Sub SearchFillsTheSearchNode()
+    Public Sub SearchFillsTheSearchNodeAndAMultiUpdateReachesIt()
         Dim m = Open(True)
         Dim es As EmpsSearcher = Forms.EmpsSearcher
         es.Show()
@@ -172,7 +172,16 @@ Public Class EmpTests
         Assert.Equal("sr", m.tv.SelectedNode.Name)
         Assert.Equal("Bob Ray", Names(m))
         Assert.Equal(SelfService.Nosa("found") & " (1)", m.tv.Nodes("sr").Text)
-        m.Close()
+        ' A CC saved by Multi-update is what the editor then opens from the search results.
+        Dim t = Answer()
+        Dim mu As MultiUpdate = Forms.MultiUpdate
+        mu.Show()
+        mu.tbCC.Text = vbTab & "Cy Doe <cy@example.com>" & vbTab
+        mu.bSaveCC.PerformClick()
+        t.Stop()
+        Dim e = Editor(m, "E", "Bob Ray")
+        Assert.Equal(vbTab & "Cy Doe <cy@example.com>" & vbTab, e.tbCC.Text)
+        e.Close() : m.Close()
     End Sub
 
     <Fact>
@@ -223,20 +232,31 @@ Public Class EmpTests
     <Fact>
     Public Sub ClosingEnterStrucReloadsTheTreeWithCountsAndTheSearchNode()
         Dim m = Open(True)
+        Dim searcher As EmpsSearcher = Forms.EmpsSearcher
+        searcher.Show()
+        searcher.tbLName.Text = "Doe"
+        searcher.bSearch.PerformClick()
         ss.Modify("INSERT INTO enterstruc VALUES('03', 'Lab', '0')")
         Dim es As EnterStruc = Forms.EnterStruc
         es.Show()
+        ' Cy's department goes; Cy moves up to Sales.
+        es.tv.SelectedNode = es.tv.Nodes.Find("0101", True)(0)
+        Dim t = Answer()
+        GetType(EnterStruc).GetMethod("ts_ItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(es, {es.ts, New ToolStripItemClickedEventArgs(es.tsbDel)})
+        t.Stop()
         es.Close()
         Assert.Equal("Lab (0)", m.tv.Nodes("0").Nodes("03").Text)
-        Assert.Equal(SelfService.Nosa("found") & " (0)", m.tv.Nodes("sr").Text)
+        Assert.Equal(SelfService.Nosa("found") & " (1)", m.tv.Nodes("sr").Text)
         Assert.Equal(3, m.tlv.Items.Count)
+        m.tv.SelectedNode = m.tv.Nodes("sr")
+        Assert.Equal("Sales|01", m.tlv.Items(0).SubItems(7).Text & "|" & m.tlv.Items(0).SubItems(7).Tag.ToString)
         m.Close()
     End Sub
     ''' <summary>
-    ''' Answers the import's dialogs as a person would: Continue in ImportExplain, the file typed into
-    ''' the open-file dialog, OK in the closing message.
+    ''' Answers dialogs as a person would: Continue in ImportExplain, the file typed into the
+    ''' open-file dialog, the first button (Yes or OK) in a message.
     ''' </summary>
-    Private Function AnswerImport(file As String) As Timer
+    Friend Shared Function Answer(Optional file As String = "") As Timer
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
@@ -248,7 +268,7 @@ Public Class EmpTests
                                        name.Text = file
                                        all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
                                    ElseIf f.GetType.Name = "MessageBoxForm" Then
-                                       f.Close()
+                                       all.OfType(Of Button).First.PerformClick()
                                    End If
                                Next
                            End Sub
@@ -256,7 +276,7 @@ Public Class EmpTests
         Return t
     End Function
 
-    Private Function AllControls(c As Control) As List(Of Control)
+    Private Shared Function AllControls(c As Control) As List(Of Control)
         Dim l As New List(Of Control)
         For Each x As Control In c.Controls : l.Add(x) : l.AddRange(AllControls(x)) : Next
         Return l
@@ -268,7 +288,7 @@ Public Class EmpTests
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
         IO.File.WriteAllLines(file, {String.Join(vbTab, "Ann Lee", "ann@example.com", "1990-03-04", "Ann", "", "Lee", "", "Clerk", "0", "NORTH"),
                                      String.Join(vbTab, "Cy Doe", "cy@example.com", "1975-01-02", "Cy", "", "Doe", "", "", "1", "Office")})
-        Dim t = AnswerImport(file)
+        Dim t = Answer(file)
         m.ts_ItemClicked(m.ts, New ToolStripItemClickedEventArgs(m.tsbImport))
         t.Stop()
         ' The limit (0 for this executable) lets the first row in, then stops the import.
