@@ -4,7 +4,10 @@ Namespace Global.TSSFL.UIControl
         Inherits ListView
     End Class
 
-    ''' <summary>Orders list items by the text of one column, reversed when descending.</summary>
+    ''' <summary>
+    ''' Orders list items by one column, reversed when descending: two numbers or two dates by value,
+    ''' other cells by their text.
+    ''' </summary>
     Public Class ListViewItemComparer
         Implements IComparer
 
@@ -17,7 +20,14 @@ Namespace Global.TSSFL.UIControl
         End Sub
 
         Public Function Compare(x As Object, y As Object) As Integer Implements IComparer.Compare
-            Dim r As Integer = String.Compare(ColumnText(x), ColumnText(y))
+            Dim a As String = ColumnText(x), b As String = ColumnText(y), r As Integer
+            If IsNumeric(a) AndAlso IsNumeric(b) Then
+                r = CDbl(a).CompareTo(CDbl(b))
+            ElseIf IsDate(a) AndAlso IsDate(b) Then
+                r = CDate(a).CompareTo(CDate(b))
+            Else
+                r = String.Compare(a, b)
+            End If
             If _order = SortOrder.Descending Then Return -r Else Return r
         End Function
 

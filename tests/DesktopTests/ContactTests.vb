@@ -38,6 +38,9 @@ Public Class ContactTests
         Dim all = m.tv.Nodes("tnContacts")
         Assert.Equal("All Contacts (3)|Friends (1)|Family (2)|Other (0)|Search Results (0)", String.Join("|", all.Text, all.Nodes("0").Text, all.Nodes("3").Text, all.Nodes("7").Text, m.tv.Nodes("tnSR").Text))
         Assert.Equal("Ann Lee,Bob Ray,Cara Diaz", Names(m))
+        ' A click on Birthday orders the dates by value.
+        GetType(ListView).GetMethod("OnColumnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.tlv, {New ColumnClickEventArgs(2)})
+        Assert.Equal("Cara Diaz,Bob Ray,Ann Lee", Names(m))
         m.tv.SelectedNode = all.Nodes("3")
         Assert.Equal("Bob Ray,Cara Diaz", Names(m))
         m.tv.SelectedNode = all.Nodes("0")

@@ -11,14 +11,15 @@ Public Class QueueLogTests
         TestDb.Fresh()
         Dim d = Function(days As Integer) Format(Today.AddDays(-days), "yyyy-MM-dd") & " 10:00:00"
         ss.Modify("INSERT INTO queuelog(sn, senttime, template, typedate, state, reason, times) VALUES(1, '', '{DEFAULT}', '', 'W', '', 0), " &
-                  "(2, ?, 'BUILDIN_BIRTHDAY_TEMP', '', 'S', '', 1), (3, ?, 'T1', '', 'F', 'refused', 1), (4, ?, 'T1', '', 'S', '', 1)", d(20), d(5), d(60))
+                  "(2, ?, 'BUILDIN_BIRTHDAY_TEMP', '', 'S', '', 1), (10, ?, 'T1', '', 'F', 'refused', 1), (4, ?, 'T1', '', 'S', '', 1)", d(20), d(5), d(60))
         Forms.QueueLogManager = Nothing
         Dim q As QueueLogManager = Forms.QueueLogManager
         q.Show()
-        Assert.Equal("1,2,3", Sns(q))
+        ' SN 10 sorts after 2: numbers by value.
+        Assert.Equal("1,2,10", Sns(q))
         Assert.Equal(SelfService.Nosa("dbt") & "|" & q.rbQueue.Text, q.tlv.Items(0).SubItems(3).Text & "|" & q.tlv.Items(0).SubItems(5).Text)
         q.rbFailure.Checked = True
-        Assert.Equal("3", Sns(q))
+        Assert.Equal("10", Sns(q))
         Assert.True(q.bFR.Enabled)
         q.rbSuccess.Checked = True
         Assert.Equal("2", Sns(q))
