@@ -50,6 +50,20 @@ Public Class FestTests
         Assert.Equal("07-15||BUILDIN_FEST_TEMP|A|||BETWEEN 0 AND 169|2|A", ss.Retrieve1V(Fest, "Firm Day"))
         Assert.Equal("|" & TDateTime.GetWeekdayOrdinal(New Date(2027, 3, 16)) & "|{DEFAULT}|A|||BETWEEN 0 AND 169|2|A", ss.Retrieve1V(Fest, "Team Day"))
         Assert.Equal("Team Day", f.tlv.SelectedItems(0).Text)
+        ' A seed festival's shown name, in any case, is refused with the program's message.
+        Dim said As String = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each mb In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
+                                   said = mb.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mb).ToString
+                                   mb.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Add(f, "CHRISTMAS", New Date(2026, 12, 24), False)
+        t.Stop()
+        Assert.Equal(SelfService.Nosa("dup_fest"), said)
+        Assert.Equal(0, ss.Count("festivals", "name = 'CHRISTMAS'"))
         f.Close()
     End Sub
 
