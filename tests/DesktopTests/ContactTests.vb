@@ -171,6 +171,9 @@ Public Class ContactTests
         Assert.True(CBool(run("CheckFields", line)))
         run("InsertContact", line)
         Assert.Equal(before, ss.Retrieve1V("SELECT fullname || birthday || fname || mname || lname || gender || category FROM contacts WHERE email = 'bob@example.com'"))
+        ' The example beside the exe: a header that CheckFields drops and two rows it takes.
+        Dim example = IO.File.ReadAllLines(IO.Directory.GetFiles(IO.Path.Combine(Base, "examples", "en", "contacts")).Single)
+        Assert.Equal({False, True, True}, example.Select(Function(l) CBool(run("CheckFields", l.Split(","c)))).ToArray)
         m.Close()
     End Sub
 

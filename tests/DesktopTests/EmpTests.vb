@@ -274,6 +274,12 @@ Public Class EmpTests
         ' The limit (0 for this executable) lets the first row in, then stops the import.
         Assert.Equal("Ann Lee|ann@example.com|0|0101|{DEFAULT}||Clerk", ss.Retrieve1V(Row, "ann@example.com"))
         Assert.Equal(1, ss.Count("emps"))
+        ' The example beside the exe: its header is skipped and its first row goes in.
+        ss.Modify("DELETE FROM emps")
+        t = AnswerImport(IO.Directory.GetFiles(IO.Path.Combine(Base, "examples", "en", "employees")).Single)
+        m.ts_ItemClicked(m.ts, New ToolStripItemClickedEventArgs(m.tsbImport))
+        t.Stop()
+        Assert.Equal(1, ss.Count("emps"))
         m.Close()
     End Sub
 End Class
