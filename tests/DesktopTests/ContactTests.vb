@@ -38,6 +38,9 @@ Public Class ContactTests
         Dim all = m.tv.Nodes("tnContacts")
         Assert.Equal("All Contacts (3)|Friends (1)|Family (2)|Other (0)|Search Results (0)", String.Join("|", all.Text, all.Nodes("0").Text, all.Nodes("3").Text, all.Nodes("7").Text, m.tv.Nodes("tnSR").Text))
         Assert.Equal("Ann Lee,Bob Ray,Cara Diaz", Names(m))
+        ' A click on Birthday orders the dates by value.
+        GetType(ListView).GetMethod("OnColumnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.tlv, {New ColumnClickEventArgs(2)})
+        Assert.Equal("Cara Diaz,Bob Ray,Ann Lee", Names(m))
         m.tv.SelectedNode = all.Nodes("3")
         Assert.Equal("Bob Ray,Cara Diaz", Names(m))
         m.tv.SelectedNode = all.Nodes("0")
@@ -178,6 +181,9 @@ Public Class ContactTests
         Assert.True(CBool(run("CheckFields", line)))
         run("InsertContact", line)
         Assert.Equal(before, ss.Retrieve1V("SELECT fullname || birthday || fname || mname || lname || gender || category FROM contacts WHERE email = 'bob@example.com'"))
+        ' The example beside the exe: a header that CheckFields drops and two rows it takes.
+        Dim example = IO.File.ReadAllLines(IO.Directory.GetFiles(IO.Path.Combine(Base, "examples", "en", "contacts")).Single)
+        Assert.Equal({False, True, True}, example.Select(Function(l) CBool(run("CheckFields", l.Split(","c)))).ToArray)
         m.Close()
     End Sub
 
