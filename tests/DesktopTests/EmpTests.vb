@@ -296,7 +296,7 @@ Public Class EmpTests
         Assert.Equal(1, ss.Count("emps"))
         ' The example beside the exe: its header is skipped and its first row goes in.
         ss.Modify("DELETE FROM emps")
-        t = AnswerImport(IO.Directory.GetFiles(IO.Path.Combine(Base, "examples", "en", "employees")).Single)
+        t = Answer(IO.Directory.GetFiles(IO.Path.Combine(Base, "examples", "en", "employees")).Single)
         m.ts_ItemClicked(m.ts, New ToolStripItemClickedEventArgs(m.tsbImport))
         t.Stop()
         Assert.Equal(1, ss.Count("emps"))
