@@ -115,6 +115,9 @@ Partial Public Class TempsManager
                 ' The browser document may not exist yet if rich mode was never loaded.
                 If wbDesign.Document IsNot Nothing Then
                     tbBody.Text = wbDesign.Document.Body.InnerText
+                Else
+                    ' Without an HTML engine (Mono) there is none: the text is the source box's, its markup dropped.
+                    tbBody.Text = System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(tbSource.Text, "<[^>]*>", ""))
                 End If
             End If
         End If

@@ -107,11 +107,11 @@ Public Class TemplateTests
         Click(t, t.tsbEdit)
         t.tc.SelectedIndex = 1
         Assert.Equal("<b>Hi</b>", t.tbSource.Text)
-        t.tbSource.Text = "<i>Hi</i>"
+        t.tbSource.Text = "<p><i>Hi</i> &amp; bye</p>"
         t.tc.SelectedIndex = 2
         t.tc.SelectedIndex = 0
         Click(t, t.tsbSave)
-        Assert.Equal("Hello||R|N|N|<i>Hi</i>", ss.Retrieve1V(Row, "Card"))
+        Assert.Equal("Hello||R|N|N|<p><i>Hi</i> &amp; bye</p>", ss.Retrieve1V(Row, "Card"))
         ' A new HTML template starts from an empty source, a plain text turned into HTML from its text.
         defMailType = "R"
         Click(t, t.tsbNew)
@@ -123,6 +123,21 @@ Public Class TemplateTests
         t.rbRich.Checked = True
         Assert.Equal(t.tbBody.Text, t.tbSource.Text)
         Click(t, t.tsbCancel)
+        ' Back to plain text (Yes to losing the format), the body is this template's text without its markup.
+        t.lbTemps.Text = "Card"
+        Click(t, t.tsbEdit)
+        Dim yes As New Timer With {.Interval = 50}
+        AddHandler yes.Tick, Sub()
+                                 For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
+                                     f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                 Next
+                             End Sub
+        yes.Start()
+        t.rbPlain.Checked = True
+        yes.Stop()
+        Assert.Equal("Hi & bye", t.tbBody.Text)
+        Click(t, t.tsbSave)
+        Assert.Equal("Hello||P|N|N|Hi & bye", ss.Retrieve1V(Row, "Card"))
         t.Close()
     End Sub
 
