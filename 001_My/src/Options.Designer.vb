@@ -551,6 +551,7 @@ Partial Class Options
         '
         'tbSContent
         '
+        Me.tbSContent.AcceptsReturn = True
         Me.tbSContent.Location = New System.Drawing.Point(6, 172)
         Me.tbSContent.Multiline = True
         Me.tbSContent.Name = "tbSContent"

@@ -79,8 +79,14 @@ Public Class OptionsTests
         Dim o = Opened()
         o.tc.SelectedTab = o.tpSign
         o.tbSName.Text = "Mine"
-        o.tbSContent.Text = "Regards, "
-        o.tbSContent.SelectionStart = o.tbSContent.TextLength
+        o.tbSContent.Text = "Regards,"
+        o.tbSContent.Select(8, 0)
+        ' Return as the message loop hands it on: offered to the window's keys first (OK is its
+        ' AcceptButton), then typed into the box. It starts a new line and leaves the window open.
+        If Not o.tbSContent.PreProcessMessage(Message.Create(o.tbSContent.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero)) Then
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.tbSContent, {Message.Create(o.tbSContent.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
+        End If
+        Assert.True(o.Visible)
         Dim full = o.tsmiRec.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = SelfService.Nosa("_full_"))
         o.Macros_DropDownItemClicked(o.tsmiRec, New ToolStripItemClickedEventArgs(full))
         o.Buttons_Click(o.bGSave, EventArgs.Empty)
@@ -92,7 +98,7 @@ Public Class OptionsTests
         o.rbSFile.Checked = True
         o.tbSContent.Text = "/tmp/sign.htm"
         o.Buttons_Click(o.bGSave, EventArgs.Empty)
-        Assert.Equal("Mine 2|T|Regards, {" & SelfService.Nosa("_full_") & "};From file|F|/tmp/sign.htm",
+        Assert.Equal("Mine 2|T|Regards," & vbLf & "{" & SelfService.Nosa("_full_") & "};From file|F|/tmp/sign.htm",
                      ss.Retrieve1V("SELECT group_concat(name || '|' || type || '|' || content, ';') FROM signs"))
         Assert.Equal("Mine 2", ov.GetAppSetting("DEFAULT_SIGN"))
         Assert.Equal("Mine 2", defSign)
