@@ -4,7 +4,6 @@ Public Class Options
         ' Errors are swallowed unless startPath ends in "Debug", as in every handler here.
         If Not startPath Like "*Debug" Then On Error Resume Next
         LoadLangText()
-        LoadMacrosMenu("Opt")
         cbFont.Items.Clear()
         For Each f As FontFamily In FontFamily.Families
             cbFont.Items.Add(f.Name)
@@ -68,6 +67,8 @@ Public Class Options
                     If ofd.ShowDialog() = DialogResult.OK Then tbSContent.Text = ofd.FileName : rbSFile.Checked = True
                 End Using
             Case "bGMacro"
+                ' Filled as it opens, so it shows the macros as they are now.
+                LoadMacrosMenu("Opt")
                 cmsMacros.Show(bGMacro, 0, bGMacro.Height)
             Case "bRestore"
                 InitSettings()

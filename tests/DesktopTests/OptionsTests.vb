@@ -87,6 +87,11 @@ Public Class OptionsTests
             GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.tbSContent, {Message.Create(o.tbSContent.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
         End If
         Assert.True(o.Visible)
+        ' The macro menu shows the macros as they are when it is opened.
+        ss.Modify("UPDATE macros SET text = 'Jane' WHERE name = '_my_first_'")
+        o.Buttons_Click(o.bGMacro, EventArgs.Empty)
+        Assert.Contains(SelfService.Nosa("_my_first_"), o.tsmiMy.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
+        o.cmsMacros.Close()
         Dim full = o.tsmiRec.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = SelfService.Nosa("_full_"))
         o.Macros_DropDownItemClicked(o.tsmiRec, New ToolStripItemClickedEventArgs(full))
         o.Buttons_Click(o.bGSave, EventArgs.Empty)
