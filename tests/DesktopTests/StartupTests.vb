@@ -50,6 +50,24 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub SettingsChangedInASessionAreSavedWhenTheProgramCloses()
+        TestDb.Fresh()
+        Dim settings = Global.My.MySettings.Default
+        settings.em_distance += 1
+        Dim kept = settings.em_distance
+        ' The program's shutdown also lays lang.ini beside the (test host's) program and drops the database object.
+        Dim ini = IO.Path.Combine(Application.StartupPath, "lang.ini"), had = IO.File.Exists(ini)
+        Try
+            GetType(ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnShutdown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.My.MyProject.Application, Nothing)
+        Finally
+            If Not had Then IO.File.Delete(ini)
+            ss = New TSSFL.Db.TSQLite
+        End Try
+        settings.Reload()
+        Assert.Equal(kept, settings.em_distance)
+    End Sub
+
+    <Fact>
     Public Sub LimitsAreZeroForAnExecutableOfAnotherSize()
         TestDb.Fresh()
         Assert.Equal(0, SelfService.GetMaxContacts())

@@ -5,6 +5,14 @@ Namespace My
 
         Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
 
+#If _MyType = "WindowsForms" Then
+        ' The desktop program saves the settings when it closes, as SaveMySettingsOnExit asks; the
+        ' service, which builds this file too, has no My.Application.
+        Shared Sub New()
+            AddHandler My.Application.Shutdown, Sub(sender, e) If My.Application.SaveMySettingsOnExit Then My.Settings.Save()
+        End Sub
+#End If
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 Return defaultInstance
