@@ -126,13 +126,7 @@ Public Class TemplateTests
         ' Back to plain text (Yes to losing the format), the body is this template's text without its markup.
         t.lbTemps.Text = "Card"
         Click(t, t.tsbEdit)
-        Dim yes As New Timer With {.Interval = 50}
-        AddHandler yes.Tick, Sub()
-                                 For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                     f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
-                                 Next
-                             End Sub
-        yes.Start()
+        Dim yes = EmpTests.Answer()
         t.rbPlain.Checked = True
         yes.Stop()
         Assert.Equal("Hi & bye", t.tbBody.Text)
