@@ -75,12 +75,12 @@ Public Class FestsManager
         End If
         ' An unchanged name keeps its stored key, such as "_new_year_".
         If lvi IsNot Nothing AndAlso name = lvi.Text Then name = lvi.Tag.ToString
-        ' th adds a hit on another festival's shown name, in any case; a seed such as "_sd_" shows its text.
-        Dim th As Integer
+        ' Another festival's shown name is taken too, in any case; a seed such as "_sd_" shows its text.
+        Dim shownTaken As Boolean
         For Each i As ListViewItem In tlv.Items
-            If i IsNot lvi AndAlso i.Text.ToLower = name.ToLower Then th = 1
+            If i IsNot lvi AndAlso i.Text.ToLower = name.ToLower Then shownTaken = True
         Next
-        If ss.Count("festivals", "TOLOWER(name) = TOLOWER(?) AND name <> ?", name, If(lvi Is Nothing, "", lvi.Tag)) + th > 0 Then
+        If shownTaken OrElse ss.Count("festivals", "TOLOWER(name) = TOLOWER(?) AND name <> ?", name, If(lvi Is Nothing, "", lvi.Tag)) > 0 Then
             MsgBox(Nosa("dup_fest"), MsgBoxStyle.Information)
             tbName.Select()
             Exit Sub
