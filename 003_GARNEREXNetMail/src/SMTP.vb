@@ -147,11 +147,11 @@ Public Class SMTP
 
             ' Only the first character of a reply is checked. Any reply of class 2 passes.
             If Not Left(ReceiveData, 1) = "2" Then Return False
-            If SMTPUser.Length > 0 Then
+            If SMTPUser.Length > 0 Or Protocol = SecureProtocol.Tls Then
 
 
-                ' EHLO is sent here only when a user is set. Without a user, the single EHLO
-                ' is sent below and its reply is checked at the end.
+                ' EHLO is sent here when a user is set or Tls is asked. Otherwise the single
+                ' EHLO is sent below and its reply is checked at the end.
                 SendData("EHLO " & SMTPServer & vbCrLf)
 
                 If Not Left(ReceiveData, 1) = "2" Then Return False
@@ -169,9 +169,11 @@ Public Class SMTP
                     ' encrypted stream because IsAuthenticated is now True.
                     _sslStream.AuthenticateAsClient(SMTPServer)
 
-                    ' The session starts over after STARTTLS, so EHLO is sent again. Its reply
-                    ' is read but not checked.
+                    ' The session starts over after STARTTLS, so EHLO is sent again. With no
+                    ' user to log on, its reply is the one checked at the end; otherwise it is
+                    ' read but not checked.
                     SendData("EHLO " & SMTPServer & vbCrLf)
+                    If SMTPUser.Length = 0 Then GoTo ehloSent
                     ReceiveData()
 
                 End If
@@ -196,7 +198,7 @@ Public Class SMTP
             Else
                 SendData("EHLO " & SMTPServer & vbCrLf)
             End If
-
+ehloSent:
             ' This reads the reply to the password when logging in, or the reply to EHLO
             ' otherwise. Either 2xx or 3xx is accepted.
             msg = ReceiveData()
@@ -317,7 +319,8 @@ Public Class SMTP
                 GoTo failed
             End If
             RaiseEvent Progress(1, "Authenticating the logon information...")
-            If SMTPUser.Length > 0 Then
+            ' Tls asks for STARTTLS whether or not a user logs on.
+            If SMTPUser.Length > 0 Or Protocol = SecureProtocol.Tls Then
 
 
                 SendData("EHLO " & SMTPServer & vbCrLf)
@@ -340,6 +343,8 @@ Public Class SMTP
 
 
                     SendData("EHLO " & SMTPServer & vbCrLf)
+                    ' With no user to log on, the reply to this EHLO is the one checked below.
+                    If SMTPUser.Length = 0 Then GoTo ehloSent
                     ReceiveData()
                 End If
                 SendData("AUTH LOGIN" & vbCrLf)
@@ -362,7 +367,7 @@ Public Class SMTP
             Else
                 SendData("EHLO " & SMTPServer & vbCrLf)
             End If
-
+ehloSent:
             msgtmp = ReceiveData()
             If Not (Left(msgtmp, 1) = "2" Or Left(msgtmp, 1) = "3") Then
                 RaiseEvent ErrorOccurred("Received error message after logged in.")

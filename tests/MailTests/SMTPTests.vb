@@ -99,6 +99,26 @@ Public Class SMTPTests
     End Sub
 
     <Fact>
+    Public Sub TlsAsksForStartTlsWithoutAUser()
+        ' The listener has no TLS and refuses STARTTLS, so nothing may go on in the clear.
+        Using server As New SmtpListener()
+            Dim errors As New List(Of String)
+            Dim smtp = Connected(server, errors)
+            smtp.Protocol = SecureProtocol.Tls
+            Assert.False(smtp.SendMsg(NewMessage("Hi")))
+            smtp.Disconnect()
+            smtp = Connected(server)
+            smtp.Protocol = SecureProtocol.Tls
+            Assert.False(smtp.TestLogon())
+            smtp.Disconnect()
+
+            Assert.Equal("Received error message after sent STARTTLS command.", Assert.Single(errors))
+            Assert.Equal({"EHLO 127.0.0.1", "STARTTLS", "EHLO 127.0.0.1", "STARTTLS"}, server.Commands)
+            Assert.Empty(server.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SendMsgOnlySendsSeveralOverOneConnection()
         Using server As New SmtpListener() With {.RejectAddress = "bad@test.example"}
             Dim smtp = Connected(server)

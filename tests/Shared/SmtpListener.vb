@@ -4,7 +4,7 @@
 ''' all, and every message (the lines between DATA and "."), and answers 220, 250 (to EHLO in two lines
 ''' and two writes, as real servers often send it), 334/235 (AUTH LOGIN), 354 and 221. RCPT TO naming
 ''' RejectAddress gets 550; with Password set, another password gets 535; with RejectData, the end of
-''' DATA gets 554.
+''' DATA gets 554. It has no TLS: STARTTLS gets 454.
 ''' </summary>
 Public Class SmtpListener
     Implements IDisposable
@@ -86,6 +86,8 @@ Public Class SmtpListener
                         reply("250-test")
                         Threading.Thread.Sleep(50)
                         reply("250 AUTH LOGIN")
+                    ElseIf line = "STARTTLS" Then
+                        reply("454 TLS not available")
                     ElseIf line = "AUTH LOGIN" Then
                         authLines = 2
                         reply("334 VXNlcm5hbWU6")
