@@ -29,6 +29,10 @@ Public Class SMTP
     ' on, so later calls on the same connection start at MAIL FROM. Connect clears it.
     Private _oneByOne As Boolean
     Private _loggedOn As Boolean
+    ' Matches the rest of a src= or background= whose value has a scheme, such as https:, cid: or
+    ' data:. Such a reference stays as it is in the body; only a local path (or file:) is sent
+    ' as a resource. A drive letter such as C: is a single character, so it is no scheme.
+    Private Const SchemeRef As String = "(?i)^\s*=\s*[""']?(?!file:)[a-z][a-z0-9+.-]+:"
 
     ''' <summary>
     ''' Progress ids run in order. 0 is connect, 1 to 14 are the stages of SendMsg, and 15 is
@@ -531,11 +535,11 @@ envelope:
                 iindex = 0
                 icstr = ""
                 Do
-                    ' Each <img ... src="path" has its path replaced by a cid reference. The
-                    ' removed path is queued in icfiles in order. Consumed text builds up in
-                    ' icstr, and the rest of the body is appended after the loop. Positions
-                    ' found in LCase(.Body) index .Body directly because lower-casing keeps
-                    ' the length.
+                    ' Each <img ... src="path" with a local path has the path replaced by a cid
+                    ' reference. The removed path is queued in icfiles in order. Consumed text
+                    ' builds up in icstr, and the rest of the body is appended after the loop.
+                    ' Positions found in LCase(.Body) index .Body directly because lower-casing
+                    ' keeps the length.
                     iczt = InStr(1, LCase(.Body), "<img", CompareMethod.Binary)
                     If iczt < 1 Then Exit Do
                     icstr &= Mid(.Body, 1, iczt + 3)
@@ -544,8 +548,7 @@ envelope:
                     If iczt < 1 Then Exit Do
                     icstr &= Mid(.Body, 1, iczt + 2)
                     .Body = Mid(.Body, iczt + 3)
-                    iczt = InStr(1, LCase(.Body), "http://", CompareMethod.Binary)
-                    If iczt > 0 And iczt < InStr(1, .Body, ">", CompareMethod.Binary) Then Continue Do
+                    If RegularExpressions.Regex.IsMatch(.Body, SchemeRef) Then Continue Do
                     iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
                     If iczt < 1 Then Exit Do
                     icstr &= Mid(.Body, 1, iczt - 1)
@@ -573,7 +576,7 @@ envelope:
                 If iczt < 1 Then
                     iczt = InStr(1, LCase(.Body), "background=", CompareMethod.Binary)
                     If iczt < 1 Then GoTo last1
-
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, iczt + 10), SchemeRef) Then GoTo last1
                     icstr &= Mid(.Body, 1, iczt + 10)
                     .Body = Mid(.Body, iczt + 11)
                     iczt = InStr(1, .Body, " ", CompareMethod.Binary)
@@ -591,6 +594,7 @@ envelope:
 
 
                 Else
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, iczt + 10), SchemeRef) Then GoTo last1
                     icstr &= Mid(.Body, 1, iczt + 10)
                     ' The opening and closing quotes are both dropped. For example,
                     ' background="bg.jpg"> becomes background=cid:TNMSBACKGROUNDPICTURE>.
@@ -608,20 +612,24 @@ last1:
                 If iczt < 1 Then GoTo lxlast
                 icstr &= Mid(.Body, 1, iczt + 7)
                 .Body = Mid(.Body, iczt + 8)
+                ' The src and its opening quote must come before the tag's ">".
                 iczt = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
-                If iczt < 1 Then GoTo lxlast
+                If iczt < 1 Or iczt > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
                 icstr &= Mid(.Body, 1, iczt + 2)
                 .Body = Mid(.Body, iczt + 3)
                 iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                If iczt < 1 Then GoTo lxlast
+                If iczt < 1 Or iczt > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
                 icstr &= Mid(.Body, 1, iczt - 1)
                 .Body = Mid(.Body, iczt + 1)
                 icstr &= "cid:TNMSBACKGROUNDSOUND"
                 iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
                 If iczt < 1 Then GoTo lxlast
                 bscStr = Mid(.Body, 1, iczt - 1)
-                .Body = icstr & Mid(.Body, iczt + 1)
+                .Body = Mid(.Body, iczt + 1)
 lxlast:
+                ' What was scanned comes back in front of the rest, also when the tag has no
+                ' double-quoted src.
+                .Body = icstr & .Body
 processes:
                 RaiseEvent Progress(8, "Sending the content...")
                 msgtmp &= "charset=" & Chr(34) & "utf-8" & Chr(34) & vbCrLf

@@ -15,6 +15,12 @@ Public Class SMTPTests
         Return m
     End Function
 
+    ''' <summary>The Base64 blocks of a sent message (text and files, in order), decoded.</summary>
+    Private Shared Function Blocks(data As String) As List(Of Byte())
+        Return RegularExpressions.Regex.Matches(data, "\r\n\r\n([A-Za-z0-9+/=]+(\r\n[A-Za-z0-9+/=]+)*)\r\n").Cast(Of RegularExpressions.Match) _
+            .Select(Function(m) Convert.FromBase64String(m.Groups(1).Value)).ToList
+    End Function
+
     Private Shared Function Connected(server As SmtpListener, Optional errors As List(Of String) = Nothing) As SMTP
         Dim smtp As New SMTP()
         If errors IsNot Nothing Then AddHandler smtp.ErrorOccurred, Sub(d) errors.Add(d)
@@ -70,6 +76,23 @@ Public Class SMTPTests
         Finally
             File.Delete(img)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub HtmlWithNothingLocalGoesAsWritten()
+        ' Web pictures stay links, and a sound tag without a quoted src is left alone.
+        Dim body = "<body background=""https://pics.example/bg.jpg""><p>Hello Ann</p><img src=""https://pics.example/cake.png"">" &
+                   "<bgsound src=sound.wav loop=1><p class=""end"">Bye</p></body>"
+        Using server As New SmtpListener()
+            Dim m = NewMessage(body)
+            m.IsBodyHtml = True
+            Dim smtp = Connected(server)
+            Assert.True(smtp.SendMsg(m))
+            smtp.Disconnect()
+
+            Dim data = Assert.Single(server.Messages)
+            Assert.Equal(body, Encoding.UTF8.GetString(Assert.Single(Blocks(data))))
+        End Using
     End Sub
 
     <Fact>
