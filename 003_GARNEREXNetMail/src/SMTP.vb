@@ -476,8 +476,9 @@ envelope:
                 End If
                 If .SendTime.Trim.Length = 0 Then
                     ' The Date line is built from the current local time as weekday, day,
-                    ' month name, year and HH:mm:ss. Weekday counts Sunday as 1.
-                    msgtmp &= "Date: " & TDateTime.GetEnglishWeekdayName(Weekday(Now, FirstDayOfWeek.Sunday)) & ", " & Now.Day & " " & TDateTime.GetEnglishMonthName(Month(Now)) & " " & Year(Now) & " " & Format(Now, "HH:mm:ss") & vbCrLf
+                    ' month name, year, HH:mm:ss and the zone, such as +0100. Weekday counts
+                    ' Sunday as 1.
+                    msgtmp &= "Date: " & TDateTime.GetEnglishWeekdayName(Weekday(Now, FirstDayOfWeek.Sunday)) & ", " & Now.Day & " " & TDateTime.GetEnglishMonthName(Month(Now)) & " " & Year(Now) & " " & Format(Now, "HH:mm:ss") & " " & Replace(Format(Now, "zzz"), ":", "") & vbCrLf
                 Else
                     msgtmp &= "Date: " & .SendTime & vbCrLf
                 End If
@@ -486,7 +487,7 @@ envelope:
                     msgtmp = "Subject: " & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(.Subject)) & "?=" & vbCrLf
                     SendData(msgtmp)
                 End If
-                msgtmp = "Message-ID: <9669037@TALMELIX.Net.Mail.SMTP@TALMELIX>" & vbCrLf
+                msgtmp = "Message-ID: <" & Guid.NewGuid().ToString("N") & "@TALMELIX.Net.Mail.SMTP@TALMELIX>" & vbCrLf
                 SendData(msgtmp)
                 msgtmp = "MIME-Version: 1.0" & vbCrLf
                 SendData(msgtmp)
@@ -638,9 +639,9 @@ processes:
                 SendData(msgtmp)
 
 
-                ' The body, now holding cid references, is sent as a single Base64 string of
-                ' its UTF-8 bytes.
-                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(.Body)))
+                ' The body, now holding cid references, is sent as Base64 of its UTF-8 bytes in
+                ' lines of 76 characters, as are the files below.
+                SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(.Body), Base64FormattingOptions.InsertLineBreaks))
                 RaiseEvent Progress(9, "Sending the inner resources...")
                 isxt = icfiles.Count
                 For iczt = 1 To isxt
@@ -652,7 +653,7 @@ processes:
                     ' <TNMSINNERRESOURCES00>. This matches the numbering in the image loop.
                     SendData("Content-ID: <TNMSINNERRESOURCES" & Format(iczt - 1, "00") & ">" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(icfiles(iczt), FileInfo)).FullName)))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(icfiles(iczt), FileInfo)).FullName), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 Next
                 RaiseEvent Progress(10, "Sending the background picture...")
@@ -663,7 +664,7 @@ processes:
                     SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                     SendData("Content-ID: <TNMSBACKGROUNDPICTURE>" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bfstStr)))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bfstStr), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 End If
                 RaiseEvent Progress(11, "Sending the backgroud sound...")
@@ -674,7 +675,7 @@ processes:
                     SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                     SendData("Content-ID: <TNMSBACKGROUNDSOUND>" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bscStr)))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bscStr), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 End If
                 RaiseEvent Progress(12, "Sending the attachments...")
@@ -686,7 +687,7 @@ processes:
                         SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(fi.Name)) & "?=" & Chr(34) & vbCrLf)
                         SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                         SendData("Content-Disposition: attachment; filename=" & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(fi.Name)) & "?=" & Chr(34) & vbCrLf & vbCrLf)
-                        SendData(Convert.ToBase64String(IO.File.ReadAllBytes(fi.FullName)))
+                        SendData(Convert.ToBase64String(IO.File.ReadAllBytes(fi.FullName), Base64FormattingOptions.InsertLineBreaks))
                         SendData(vbCrLf)
                     Next
                 End If

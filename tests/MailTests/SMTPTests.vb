@@ -46,7 +46,7 @@ Public Class SMTPTests
             Assert.Contains("Cc: ""=?UTF-8?B?" & B64("bob") & "?="" <bob@test.example>", data)
             Assert.DoesNotContain("cy@test.example", data)
             Assert.Contains("Subject: =?UTF-8?B?" & B64("Happy birthday") & "?=", data)
-            Assert.Matches("Date: (Sun|Mon|Tue|Wed|Thu|Fri|Sat), \d{1,2} (Jan|Feb|Mar|Apr|May|Jun|Jul|Aug|Sep|Oct|Nov|Dec) \d{4} \d\d:\d\d:\d\d\r\n", data)
+            Assert.Matches("Date: (Sun|Mon|Tue|Wed|Thu|Fri|Sat), \d{1,2} (Jan|Feb|Mar|Apr|May|Jun|Jul|Aug|Sep|Oct|Nov|Dec) \d{4} \d\d:\d\d:\d\d [+-]\d{4}\r\n", data)
             Assert.Contains("Content-Type: text/plain; charset=""utf-8""", data)
             Assert.Contains(B64("Many happy returns!"), data)
             Assert.EndsWith("--====000TALMELIX.Net.Mail.SMTPSeparator====--" & vbCrLf, data)
@@ -93,6 +93,31 @@ Public Class SMTPTests
             Dim data = Assert.Single(server.Messages)
             Assert.Equal(body, Encoding.UTF8.GetString(Assert.Single(Blocks(data))))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LongBodyAndAttachmentGoInShortLines()
+        Dim file = Path.GetTempFileName()
+        Dim bytes = Enumerable.Range(0, 2000).Select(Function(i) CByte(i Mod 256)).ToArray
+        IO.File.WriteAllBytes(file, bytes)
+        Try
+            Using server As New SmtpListener()
+                Dim body = String.Concat(Enumerable.Repeat("Many happy returns! ", 50))
+                Dim m = NewMessage(body)
+                m.Attachments.Add(New FileInfo(file))
+                Dim smtp = Connected(server)
+                Assert.True(smtp.SendMsg(m))
+                smtp.Disconnect()
+
+                Dim data = Assert.Single(server.Messages)
+                Assert.All(data.Split({vbCrLf}, StringSplitOptions.None), Sub(l) Assert.InRange(l.Length, 0, 998))
+                Dim sent = Blocks(data)
+                Assert.Equal(body, Encoding.UTF8.GetString(sent(0)))
+                Assert.Equal(bytes, sent(1))
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
     End Sub
 
     <Fact>
@@ -159,6 +184,9 @@ Public Class SMTPTests
 
             Assert.Equal(1, server.Connections)
             Assert.Equal(2, server.Messages.Count)
+            Dim ids = server.Messages.Select(Function(d) RegularExpressions.Regex.Match(d, "Message-ID: <.+>").Value).ToList
+            Assert.NotEqual("", ids(0))
+            Assert.NotEqual(ids(0), ids(1))
             Assert.Contains("<bob@test.example>", server.Messages(1))
             Assert.Equal({"EHLO 127.0.0.1", "AUTH LOGIN", "dXNlcg==", "cGFzcw==",
                           "MAIL FROM: <me@test.example>", "RCPT TO: <ann@test.example>", "DATA",
