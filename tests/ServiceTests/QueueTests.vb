@@ -6,7 +6,7 @@ Public Class QueueTests
     ''' <summary>The listener's messages with the base64 subject and text decoded, for the asserts.</summary>
     Private Shared Function Readable(smtp As SmtpListener) As List(Of String)
         SyncLock smtp.Messages
-            Return smtp.Messages.Select(Function(m) Regex.Replace(Regex.Replace(m, "=\?UTF-8\?B\?([^?]*)\?=", AddressOf Decode), "(?<=base64\r\n\r\n)[A-Za-z0-9+/=]+", AddressOf Decode)).ToList
+            Return smtp.Messages.Select(Function(m) Regex.Replace(Regex.Replace(m, "=\?UTF-8\?B\?([^?]*)\?=", AddressOf Decode), "(?<=base64\r\n\r\n)[A-Za-z0-9+/=]+(?:\r\n[A-Za-z0-9+/=]+)*", AddressOf Decode)).ToList
         End SyncLock
     End Function
 
