@@ -7,6 +7,7 @@ Public Class MacrosManager
         ' line while other runs continue silently.
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_macros_manager)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested

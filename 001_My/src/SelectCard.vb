@@ -6,6 +6,7 @@ Public Class SelectCard
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         SelfService.OpenRes(My.Settings.u_sel_card)
+        e.Cancel = True
 
     End Sub
 
