@@ -13,7 +13,7 @@ Public Class Splash
     Private Sub Me_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         If Not startPath Like "*Debug" Then On Error Resume Next
         ' The picture box auto-sizes to its image, so the form follows it.
-        Size = pbSplash.Size
+        ClientSize = pbSplash.Size
     End Sub
 
     Public Sub New()
