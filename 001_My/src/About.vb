@@ -17,6 +17,7 @@ Public Class About
             On Error Resume Next
         End If
         OpenRes(My.Settings.u_about)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

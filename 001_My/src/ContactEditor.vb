@@ -30,6 +30,7 @@ Public Class ContactEditor
 
             If Not startPath Like "*Debug" Then On Error Resume Next
             OpenRes(Settings.u_contact_editor)
+            e.Cancel = True
 
     End Sub
 

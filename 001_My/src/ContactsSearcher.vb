@@ -20,6 +20,7 @@ Public Class ContactsSearcher
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_contacts_searcher)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

@@ -332,6 +332,7 @@ Public Class EmpsManager
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         If startPath Like "*Debug" = False Then On Error Resume Next
         OpenRes(My.Settings.u_emp_manager)
+        e.Cancel = True
     End Sub
     Public Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
         If startPath Like "*Debug" = False Then On Error Resume Next

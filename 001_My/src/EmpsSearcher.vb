@@ -49,6 +49,7 @@ Public Class EmpsSearcher
         End If
 
         OpenRes(My.Settings.u_emp_searcher)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

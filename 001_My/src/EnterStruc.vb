@@ -19,6 +19,7 @@ Public Class EnterStruc
     Private Sub Me_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         If Declarer.startPath Like "*Debug" Then Else On Error Resume Next
         SelfService.OpenRes(My.Settings.u_enter_struct)
+        e.Cancel = True
 
     End Sub
 

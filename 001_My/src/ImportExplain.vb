@@ -6,6 +6,7 @@ Public Class ImportExplain
         ' Errors are skipped unless startPath ends in Debug.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_imp_explain)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

@@ -5,6 +5,7 @@ Partial Public Class MacroEditor
         ' Errors are ignored unless startPath ends in "Debug", so they surface only in debug runs.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_macro_editor)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs) Handles Me.HelpRequested

@@ -12,6 +12,7 @@ Public Class MultiUpdate
     Private Sub Me_HelpButtonClicked(sender As Object, e As CancelEventArgs) Handles Me.HelpButtonClicked
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_multi_update)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested

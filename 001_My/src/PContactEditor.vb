@@ -26,6 +26,7 @@ ErrHandler:
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
     Handles MyBase.HelpButtonClicked
         ShowHelp()
+        e.Cancel = True
     End Sub
     Private Sub Me_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) _
     Handles MyBase.HelpRequested

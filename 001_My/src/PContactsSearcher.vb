@@ -52,6 +52,7 @@ Public Class PContactsSearcher
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         ShowHelp()
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested

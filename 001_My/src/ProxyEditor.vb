@@ -4,6 +4,7 @@ Partial Public Class ProxyEditor
         ' surface. The same rule is used in every handler below.
         If Not startPath Like "*Debug" Then On Error Resume Next
         SelfService.OpenRes(My.Settings.u_proxy_editor)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested

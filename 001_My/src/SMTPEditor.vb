@@ -8,6 +8,7 @@ Partial Public Class SMTPEditor
         ' at the next statement. Every handler here uses the same switch.
         If Not startPath Like "*Debug" Then On Error Resume Next
         OpenRes(My.Settings.u_smtp_editor)
+        e.Cancel = True
 
     End Sub
     Private Sub Me_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

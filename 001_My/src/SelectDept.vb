@@ -5,6 +5,7 @@ Public Class SelectDept
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         SelfService.OpenRes(My.Settings.u_sel_dept)
+        e.Cancel = True
 
     End Sub
 

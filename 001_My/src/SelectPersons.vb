@@ -48,6 +48,7 @@ Public Class SelectPersons
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         OpenRes(My.Settings.u_sel_persons)
+        e.Cancel = True
 
     End Sub
 

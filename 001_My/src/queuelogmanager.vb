@@ -148,6 +148,7 @@ Public Class QueueLogManager
             On Error Resume Next
         End If
         SelfService.OpenRes(My.Settings.u_log_manager)
+        e.Cancel = True
     End Sub
 
     Private Sub Me_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
