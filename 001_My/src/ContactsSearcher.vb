@@ -92,9 +92,9 @@ Public Class ContactsSearcher
                 If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
                 With fmInOp
                     ' Age is counted as days since birth divided by 365.25, so 10957.5 days gives
-                    ' 30. The value is fractional and BETWEEN includes both ends. With an upper
-                    ' bound of 80, a contact aged 80.5 is left out.
-                    .searchSQL = " WHERE (JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25 BETWEEN " + mtbF.Text + " AND " + mtbT.Text + " AND "
+                    ' 30. CAST keeps the whole years and BETWEEN includes both ends, so with an
+                    ' upper bound of 80, a contact aged 80.5 is found.
+                    .searchSQL = " WHERE CAST((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25 AS INTEGER) BETWEEN " + mtbF.Text + " AND " + mtbT.Text + " AND "
 
                     ' Dates are written as yyyy-MM-dd so that text comparison on birthday sorts
                     ' the same way as the dates do.
@@ -221,7 +221,8 @@ Public Class ContactsSearcher
 
         mtbF.Text = "8"
         mtbT.Text = "80"
-        dtpF.Value = Now.AddYears(-80)
+        ' Someone born 81 years ago tomorrow is still 80, so the dates match ages 8 to 80.
+        dtpF.Value = Now.AddYears(-81).AddDays(1)
         dtpT.Value = Now.AddYears(-8)
         mtbYearF.Text = dtpF.Value.Year.ToString
         mtbYearT.Text = dtpT.Value.Year.ToString

@@ -129,9 +129,9 @@ Public Class EmpsSearcher
                     Dim T As String = String.Empty
                     If mtbF.Text.Trim.Length = 0 Then mtbF.Text = "0"
                     If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
-                    ' Age is the day difference divided by 365.25. For example, 3652.5 days gives
-                    ' 10.0. An empty bound means the whole range 0 to 169.
-                    .searchSQL = " AND (JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25 BETWEEN " & mtbF.Text & " AND " &
+                    ' Age is the day difference divided by 365.25, in whole years. For example,
+                    ' 3652.5 days gives 10. An empty bound means the whole range 0 to 169.
+                    .searchSQL = " AND CAST((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25 AS INTEGER) BETWEEN " & mtbF.Text & " AND " &
                                 mtbT.Text & " AND "
 
                     .searchSQL &= "a.birthday BETWEEN '" & Format(dtpF.Value, "yyyy-MM-dd") & "' AND '" &
@@ -274,7 +274,8 @@ Public Class EmpsSearcher
 
         mtbF.Text = "8"
         mtbT.Text = "80"
-        dtpF.Value = Now.AddYears(-80)
+        ' Someone born 81 years ago tomorrow is still 80, so the dates match ages 8 to 80.
+        dtpF.Value = Now.AddYears(-81).AddDays(1)
         dtpT.Value = Now.AddYears(-8)
 
         ' Taking the year boxes from the pickers keeps all three defaults on the same 8 to 80 age

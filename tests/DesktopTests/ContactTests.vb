@@ -135,6 +135,18 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub TheDefaultSearchTakesTheWholeTopAgeAndNoMore()
+        Dim m = Open(False)
+        ss.Modify("INSERT INTO contacts(fullname, email, birthday, gender, category) VALUES('Mid', 'a@example.com', ?, 1, 0), ('Eighty', 'b@example.com', ?, 1, 0), ('Eighty-one', 'c@example.com', ?, 1, 0)",
+                  Format(Today.AddYears(-30), "yyyy-MM-dd"), Format(Today.AddYears(-80).AddMonths(-5), "yyyy-MM-dd"), Format(Today.AddYears(-81).AddMonths(-1), "yyyy-MM-dd"))
+        Dim cs As ContactsSearcher = Forms.ContactsSearcher
+        cs.Show()
+        cs.bSearch.PerformClick()
+        Assert.Equal("Eighty,Mid", String.Join(",", m.tlv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(n) n)))
+        m.Close()
+    End Sub
+
+    <Fact>
     Public Sub SearchByMonthAndDayRangesWrapsOverTheYearsEndAndAMultiUpdateReachesIt()
         Dim m = Open(False)
         ss.Modify("INSERT INTO contacts(fullname, email, birthday, gender, category) VALUES('Dec 30', 'a@example.com', '1980-12-30', 1, 0), ('Jan 02', 'b@example.com', '1981-01-02', 1, 0), " &

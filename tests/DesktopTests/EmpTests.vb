@@ -185,6 +185,17 @@ Public Class EmpTests
     End Sub
 
     <Fact>
+    Public Sub TheDefaultSearchTakesAnEmployeeOfTheWholeTopAge()
+        Dim m = Open(True)
+        ss.Modify("INSERT INTO emps(fullname, email, birthday, gender, dept) VALUES('Ed Old', 'ed@example.com', ?, 1, '02')", Format(Today.AddYears(-80).AddMonths(-5), "yyyy-MM-dd"))
+        Dim es As EmpsSearcher = Forms.EmpsSearcher
+        es.Show()
+        es.bSearch.PerformClick()
+        Assert.Equal("Ann Lee,Bob Ray,Cy Doe,Ed Old", String.Join(",", m.tlv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(n) n)))
+        m.Close()
+    End Sub
+
+    <Fact>
     Public Sub ImportTakesOnlyCompleteValidNewRows()
         Dim m = Open(True)
         Dim check = Function(f As String()) CBool(GetType(EmpsManager).GetMethod("CheckFields", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, {f}))
