@@ -175,7 +175,8 @@ Public Class SelectPersons
 
             lvi = tlv.Items.Add(dr(0).ToString)
             lvi.SubItems.Add(dr(1).ToString)
-            lvi.SubItems.Add(Date.Parse(dr(2).ToString).ToShortDateString)
+            ' A birthday that is no date is shown as stored, so the later columns keep their places.
+            lvi.SubItems.Add(If(IsDate(dr(2).ToString), Date.Parse(dr(2).ToString).ToShortDateString, dr(2).ToString))
             lvi.SubItems.Add(dr(3).ToString)
             ' Row fields 4 to 6 are read but not shown. The subitem order must follow the column
             ' header order.

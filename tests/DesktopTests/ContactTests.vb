@@ -135,6 +135,20 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub SelectPersonsKeepsTheColumnsOfAContactWithoutABirthday()
+        Dim m = Open(True)
+        ss.Modify("INSERT INTO contacts(fullname, email, gender, category) VALUES('Dan Roe', 'dan@example.com', 1, 3)")
+        Dim e = Editor(m, "E", "Bob Ray")
+        e.Tag = "bCC"
+        Dim sp As SelectPersons = Forms.SelectPersons
+        sp.Show()
+        With sp.tlv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Dan Roe")
+            Assert.Equal("|" & SelfService.Nosa("male") & "|" & SelfService.Nosa("family"), .SubItems(2).Text & "|" & .SubItems(6).Text & "|" & .SubItems(7).Text)
+        End With
+        sp.Close() : e.Close() : m.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheDefaultSearchTakesTheWholeTopAgeAndNoMore()
         Dim m = Open(False)
         ss.Modify("INSERT INTO contacts(fullname, email, birthday, gender, category) VALUES('Mid', 'a@example.com', ?, 1, 0), ('Eighty', 'b@example.com', ?, 1, 0), ('Eighty-one', 'c@example.com', ?, 1, 0)",
