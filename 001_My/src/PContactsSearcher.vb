@@ -71,6 +71,9 @@ Public Class PContactsSearcher
         CheckData = False
 
         If rbAge.Checked Then
+            ' Blank ages take the search's defaults before they are converted.
+            If mtbF.Text.Trim.Length = 0 Then mtbF.Text = "0"
+            If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
             If CInt(mtbF.Text) > 169 Then
                 MsgBox(ov.GetLangText("TOO_OLD_S", ""), MsgBoxStyle.Information)
                 mtbF.Focus()
@@ -130,10 +133,10 @@ Public Class PContactsSearcher
                         If mtbF.Text.Trim.Length = 0 Then mtbF.Text = "0"
                         If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
 
-                        ' Age is the day difference divided by 365.25, so 3652.5 days gives 10.0
-                        ' years. The displayed age column below uses the same formula, rounded to
-                        ' one decimal.
-                        .searchSQL = " WHERE (JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25 BETWEEN " & mtbF.Text & " AND " & mtbT.Text & " AND "
+                        ' Age is the day difference divided by 365.25 in whole years, so 3652.5 days
+                        ' gives 10 years. The displayed age column below uses the same formula,
+                        ' rounded to one decimal.
+                        .searchSQL = " WHERE CAST((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25 AS INTEGER) BETWEEN " & mtbF.Text & " AND " & mtbT.Text & " AND "
                     Else
                         .searchSQL = " WHERE birthday BETWEEN '" & Format(dtpF.Value, "yyyy-MM-dd") & "' AND '" & Format(dtpT.Value, "yyyy-MM-dd") & "' AND "
                     End If
