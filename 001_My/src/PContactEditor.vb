@@ -269,7 +269,7 @@ ErrHandler:
                     Chr(39)
             'save to db
             ssApp.Modify(SQLC)
-            If tbFName.Text.Trim <> _
+            If cbFullName.Text.Trim <> _
                 PContactsManager.lv.SelectedItems(0).Text Then
                 UpdateContact("R", PContactsManager.lv.SelectedItems(0).Text, cbFullName.Text.Trim)
             End If
