@@ -245,10 +245,10 @@ Module Searcher
                                 dr2.Close()
                                 dr2 = Nothing
 
-                                ' With no contacts found, the contact list is cleared. The
-                                ' employee list is left as it was built.
+                                ' With no contacts found, the contact list is cleared, and so
+                                ' is an employee list that found nobody.
                                 If sTos = vbTab Then
-                                    sTos = "" : If sEmp = vbTab Then sEmp = vbTab
+                                    sTos = "" : If sEmp = vbTab Then sEmp = ""
                                 End If
 
                             Case "C" 'Contacts only
