@@ -423,7 +423,7 @@ Module SelfService
 	''' Update employees with provided ids in other tables.
 	''' To search emps, just add surrounded with tab like "\tname <email>\t"
 	''' </summary>
-	''' <param name="type">M = modify only, D = delete</param>
+	''' <param name="type">R = renamed (new name or email, which the queue log also takes), D = delete</param>
 	''' <param name="oldName">old emp name</param>
 	''' <param name="oldEmail">old emp email</param>
 	''' <param name="newName">new emp name</param>
@@ -459,7 +459,7 @@ Module SelfService
 	''' <summary>
 	''' Retemp specified templates to newTempString in emps/contacts table.
 	''' </summary>
-	''' <param name="type">M = change, D = set to {DEFAULT}</param>
+	''' <param name="type">R = rename (the queue log too), D = set to {DEFAULT}</param>
 	''' <param name="oldName">old template</param>
 	''' <param name="newName">new template</param>
 	Public Sub UpdateTemp(type As String, oldName As String, Optional newName As String = "")
