@@ -187,6 +187,9 @@ Public Class ContactEditor
             If Not startPath Like "*Debug" Then On Error Resume Next
             If Not CheckData() Then Return False
 
+            ' A write that fails (a locked file, for example) shows its error, and Save returns
+            ' False with the form kept as it is.
+            Err.Clear()
             If Text = Nosa("add_con") Then
                 ' Gender is stored as 1 for the first list item and 0 otherwise. Category is
                 ' stored as the list index, so the order of items added in LoadLangText must stay
@@ -206,6 +209,7 @@ Public Class ContactEditor
                                  $"'{IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}", IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString.Replace("'", "''")}', " +
                                  $"'{tbCC.Text.Replace("'", "''")}', " +
                                  $"'{tbBCC.Text.Replace("'", "''")}'")
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             Else
                 ' The WHERE clause finds the row by the selected item's original name and email,
                 ' not by the edited values.
@@ -226,6 +230,7 @@ Public Class ContactEditor
                                   $"WHERE TOLOWER(fullname) = '{ContactsManager.tlv.SelectedItems.Item(0).Text.Replace("'", "''").ToLower}' AND " +
                                         $"'{ContactsManager.tlv.SelectedItems.Item(0).SubItems(1).Text.Replace("'", "''").ToLower}' = TOLOWER(email)"
                 ss.Modify(s)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
                 ' UpdateContact receives the old and new name and email, and only when either of
                 ' them changed (the comparison is case-sensitive).
                 If cbFullName.Text.Trim <> ContactsManager.tlv.SelectedItems.Item(0).Text OrElse

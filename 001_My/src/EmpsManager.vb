@@ -399,6 +399,9 @@ Public Class EmpsManager
             MsgBox(Nosa("in_use2") & vbCrLf & vbCrLf & Nosa("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
             expfn = nfn
         End If
+        ' Kill fails harmlessly where there is no such file; from here on an error means the file
+        ' was not, or not fully, written, and it is shown instead of the success message.
+        Err.Clear()
         If Strings.Right(expfn, 4).ToLower = ".xls" OrElse Strings.Right(expfn, 5).ToLower = ".xlsx" Then
             excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : Exit Sub
             excel.Workbooks.Add() : ws = excel.Worksheets(1)
@@ -495,6 +498,7 @@ Public Class EmpsManager
             Next
             textwr.Close()
         End If
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
         MsgBox(Nosa("exped_emp"), MsgBoxStyle.Information)
     End Sub
     Private Function CheckFields(ByRef fields() As String) As Boolean

@@ -83,6 +83,9 @@ Public Class EnterStruc
                     End If
 
                     Declarer.ss.Modify("INSERT INTO enterstruc(id, name, parent) SELECT '" & nm & "', '" & Kind.Replace("'", "''") & "', '" & .Name & "'")
+                    ' A write that fails (a locked file, for example) shows its error and leaves
+                    ' the tree as it was.
+                    If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                     nn = New TreeNode(Kind, 1, 1)
                     nn.Name = nm
                     .Nodes.Add(nn)
@@ -96,6 +99,7 @@ Public Class EnterStruc
                 ' An unchanged name skips both database updates.
                 If Kind = tv.SelectedNode.Text Then Exit Sub
                 Declarer.ss.Modify("UPDATE enterstruc SET name = '" & Kind.Replace("'", "''") & "' WHERE id = '" & tv.SelectedNode.Name & "'")
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
 
                 tv.SelectedNode.Text = Kind
                 If tv.SelectedNode.Name = "0" Then
@@ -116,6 +120,7 @@ Public Class EnterStruc
                         ' removes every sub department.
                         Dim st As String = "DELETE FROM enterstruc WHERE id LIKE '" & tv.SelectedNode.Name & "%'"
                         Declarer.ss.Modify(st)
+                        If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                         SelfService.UpdateDept(tv.SelectedNode.Name)
                         tv.SelectedNode.Remove()
 

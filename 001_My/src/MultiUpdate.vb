@@ -78,6 +78,9 @@ Public Class MultiUpdate
                                 IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP",
                                     cbTemp.Text)).ToString.Replace("'", "''") & "' WHERE ("
                 ss.Modify(sql & where)
+                ' A write that fails (a locked file, for example) shows its error and leaves the
+                ' window open, instead of the success message.
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                 ' Every update reruns Search and the count. Reloading the tree can change its
                 ' selection, so the node is captured first and restored afterwards.
                 If EmpsManager.Visible Then
@@ -113,6 +116,7 @@ Public Class MultiUpdate
                     sql = "UPDATE " & table & " SET cc = '" & tbCC.Text.Replace("'", "''") & "' WHERE ("
                 End If
                 ss.Modify(sql & where)
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                 If EmpsManager.Visible Then
                     EmpsManager.Search() : EmpsManager.CountEmps()
                     With EmpsManager.tv
@@ -143,6 +147,7 @@ Public Class MultiUpdate
                     sql = "UPDATE " & table & " SET bcc = '" & tbBCC.Text.Replace("'", "''") & "' WHERE ("
                 End If
                 ss.Modify(sql & where)
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                 If EmpsManager.Visible Then
                     EmpsManager.Search() : EmpsManager.CountEmps()
                     With EmpsManager.tv

@@ -108,7 +108,9 @@ Partial Public Class ProxyEditor
         ' "host\t1080\ts5\tY\tu\tpw".
         v = Me.tbAddr.Text.Trim & vbTab & Me.tbPort.Text & vbTab & IIf(Me.cbProtocol.Text = "Socks5", "s5", "").ToString & vbTab &
             IIf(Me.cbAuth.Checked = True, "Y", "N").ToString & vbTab & Me.tbUser.Text.Trim & vbTab & Me.tbPasswd.Text
-        ' The mode comes from the window title, not from Options.Tag.
+        ' The mode comes from the window title, not from Options.Tag. A write that fails (a locked
+        ' file, for example) shows its error, and Save returns False with the list unchanged.
+        Err.Clear()
         If Me.Text = SelfService.Nosa("add_proxy") Then
             ss.Modify("INSERT INTO proxies(server, port, protocol, auth, user, passwd) SELECT '" _
                       & Me.tbAddr.Text.Trim.Replace("'", "''") & "', " _
@@ -117,6 +119,7 @@ Partial Public Class ProxyEditor
                       & IIf(Me.cbAuth.Checked = True, "Y", "N").ToString & "', '" _
                       & Me.tbUser.Text.Trim.Replace("'", "''") & "', '" _
                       & Me.tbPasswd.Text.Replace("'", "''") & "'")
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             lvi = Options.tlvProxies.Items.Add(Me.tbAddr.Text.Trim)
             lvi.SubItems.Add(Me.tbPort.Text)
             lvi.SubItems.Add(Me.tbUser.Text.Trim)
@@ -144,6 +147,7 @@ Partial Public Class ProxyEditor
                 & o.SubItems(1).Text & " AND user = '" _
                 & o.SubItems(2).Text.Replace("'", "''") & "'"
             ss.Modify(s)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
 
             o.Text = Me.tbAddr.Text.Trim
             o.SubItems(1).Text = Me.tbPort.Text

@@ -179,7 +179,7 @@ PortErr:
 
     End Function
     ''' <summary>
-    ''' Returns False when Check fails. mcr is the tab-separated record kept in the list item's Tag:
+    ''' Returns False when Check or the write fails. mcr is the tab-separated record kept in the list item's Tag:
     ''' 0 server, 1 port, 2 protocol N/S/T, 3 auth Y/N, 4 user, 5 password, 6 display name, 7 email,
     ''' 8-9 receipt name and email, 10-11 sender, 12-13 reply. InitInter reads it by these indexes,
     ''' so both must change together.
@@ -210,6 +210,9 @@ PortErr:
               tbRREmail.Text.Trim
         ' Insert or update is decided by the window title. InitInter and the Save & Add button set
         ' it to Nosa("add_smtp") for new and copied accounts, so a copy is inserted, not updated.
+        ' A write that fails (a locked file, for example) shows its error, and Save stays False
+        ' with the list unchanged.
+        Err.Clear()
         If Me.Text = Nosa("add_smtp") Then
             ss.Modify("INSERT INTO smtps(server, port, protocol, auth, user, passwd, dname, email, " &
                       "receiptname, receiptemail, sendername,  senderemail, replyname, replyemail) " &
@@ -228,6 +231,7 @@ PortErr:
                              tbSEmail.Text.Trim.Replace("'", "''") & "', '" &
                              tbRRDisp.Text.Trim.Replace("'", "''") & "', '" &
                              tbRREmail.Text.Trim.Replace("'", "''") & "'")
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Function
             li = Options.tlvSMTPs.Items.Add(tbServer.Text.Trim)
             li.SubItems.Add(tbPort.Text)
             li.SubItems.Add(tbEmail.Text.Trim)
@@ -276,6 +280,7 @@ PortErr:
                                   "WHERE TOLOWER(email) = '" &
                                   li.SubItems(2).Text.ToLower.Replace("'", "''") & "'"
             ss.Modify(sql)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Function
             ' UpdateSMTP runs only when the address changed, ignoring case.
             If li.SubItems(2).Text.ToLower <> tbEmail.Text.Trim.ToLower Then
                 UpdateSMTP(li.SubItems(2).Text, tbEmail.Text.Trim)

@@ -377,7 +377,11 @@ Partial Public Class TempsManager
                 End If
             End If
         End If
+        ' A write that fails (a locked file, for example) shows its error; Save returns False and
+        ' the list and the defaults stay as they were.
+        Err.Clear()
         ss.Modify(sSQL)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
         If _action = "E" Then
             If tbName.Enabled Then
                 If sName <> lbTemps.Text Then

@@ -110,6 +110,45 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub WritesTheDatabaseRefusesAreShownAndNothingLooksSaved()
+        Dim m = Open(True)
+        ss.Modify("PRAGMA query_only = ON")
+        Dim said As New List(Of String), t = Noting(said)
+        ' The editor stays open with the edit, and the error is shown.
+        Dim e = Editor(m, "E", "Ann Lee")
+        e.tbTitle.Text = "Prof."
+        e.bSC.PerformClick()
+        Assert.False(e.IsDisposed)
+        Assert.Contains("readonly", Assert.Single(said))
+        e.Close()
+        ' Multi-update: the error instead of the success message, and the window stays open.
+        said.Clear()
+        For Each i As ListViewItem In m.tlv.Items : i.Selected = True : Next
+        Dim mu As MultiUpdate = Forms.MultiUpdate
+        mu.Show()
+        mu.bSaveCC.PerformClick()
+        t.Stop()
+        Assert.Equal(SelfService.Nosa("erase_cc"), said(0))
+        Assert.Contains("readonly", said(1))
+        Assert.Equal(2, said.Count)
+        Assert.True(mu.Visible)
+        mu.Close() : m.Close()
+    End Sub
+
+    ''' <summary>Answers each message with its first button (Yes or OK) and notes its text.</summary>
+    Friend Shared Function Noting(said As List(Of String)) As Timer
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each mb In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType.Name = "MessageBoxForm").ToList
+                                   said.Add(mb.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mb).ToString)
+                                   mb.Controls.OfType(Of Button).First.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
     Public Sub CopyOpensTheRowAsANewContact()
         Dim m = Open(True)
         Dim e = Editor(m, "C", "Ann Lee")

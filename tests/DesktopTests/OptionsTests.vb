@@ -47,6 +47,24 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub AProxyTheDatabaseRefusesIsShownAsAnErrorAndNotListed()
+        Dim o = Opened()
+        ss.Modify("PRAGMA query_only = ON")
+        o.Tag = "A"
+        Dim pe = Global.My.MyProject.Forms.ProxyEditor
+        pe.Show()
+        pe.tbAddr.Text = "127.0.0.1"
+        Dim said As New List(Of String), t = ContactTests.Noting(said)
+        pe.bSC.PerformClick()
+        t.Stop()
+        Assert.Contains("readonly", Assert.Single(said))
+        Assert.True(pe.Visible)
+        Assert.Empty(o.tlvProxies.Items)
+        Assert.Equal("", defProxy)
+        pe.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheDefaultAccountsChangeReachesUpdateMacros()
         Dim o = Opened("INSERT INTO smtps VALUES('127.0.0.1', 25, 'N', 'N', '', '', 'Ann Lee', 'ann@test.example', '', '', '', '', '', '')," &
                        "('127.0.0.1', 26, 'N', 'N', '', '', 'Bob Q Ray', 'Bob@Test.example', '', '', '', '', '', '');" &

@@ -48,6 +48,25 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
+    Public Sub ASaveTheDatabaseRefusesIsShownAndTheTemplateStaysInEditing()
+        Dim t = Open("INSERT INTO templates VALUES('Spring', 'Hello', '', 'P', 'N', 'N', 'Hi')")
+        ss.Modify("PRAGMA query_only = ON")
+        t.lbTemps.Text = "Spring"
+        Click(t, t.tsbEdit)
+        t.tbName.Text = "Summer"
+        t.cbDBT.Checked = True
+        Dim said As New List(Of String), yes = ContactTests.Noting(said)
+        Click(t, t.tsbSave)
+        yes.Stop()
+        Assert.Contains("readonly", Assert.Single(said))
+        Assert.Equal("Spring", t.lbTemps.Text)
+        Assert.True(t.tsbSave.Enabled)
+        Assert.Equal("BUILDIN_BIRTHDAY_TEMP", defBT)
+        Click(t, t.tsbCancel)
+        t.Close()
+    End Sub
+
+    <Fact>
     Public Sub ACopyTakesEverythingButTheName()
         Dim t = Open("INSERT INTO templates VALUES('Spring', 'Hello', '', 'P', 'L', 'Y', 'Dear friend')")
         t.lbTemps.Text = "Spring"
