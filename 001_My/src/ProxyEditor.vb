@@ -100,6 +100,9 @@ Partial Public Class ProxyEditor
 
     Private Function Save() As Boolean
         If Not startPath Like "*Debug" Then On Error Resume Next
+        ' The port is kept as the number the box accepted, so "1,080" or "&H438" is stored and
+        ' matched as 1080. An empty box stays empty, and Check reports it.
+        Me.tbPort.Text = CInt(Me.tbPort.Text).ToString
         If Check() = False Then Return False
 
         Dim lvi As ListViewItem

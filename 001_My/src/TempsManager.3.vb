@@ -317,9 +317,9 @@ Partial Public Class TempsManager
                 Return False
             End If
         Else
-            ' While editing, a match is accepted if the name is unchanged, because the count
-            ' includes the record being edited.
-            If tbName.Enabled AndAlso lbTemps.Text <> sName AndAlso cnt > 0 Then
+            ' While editing, a match is accepted if the name is unchanged apart from letter case,
+            ' because the count ignores case and includes the record being edited.
+            If tbName.Enabled AndAlso lbTemps.Text.ToLower <> sName.ToLower AndAlso cnt > 0 Then
                 MsgBox(Nosa("dup_tmp"), MsgBoxStyle.Information)
                 tbName.Select()
                 Return False
