@@ -32,9 +32,11 @@ Class MyApplication
         Dim newDbFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ZALVINIA\AMSBE\amsbev2.db"
         If FileIO.FileSystem.FileExists(oldDbFile) Then
             If Not My.Settings.copied_v41 Then
-                ' The flag is saved at once so the old database is copied only on the first run
-                ' and never overwrites later data.
-                FileSystem.FileCopy(oldDbFile, newDbFile) : My.Settings.copied_v41 = True : My.Settings.Save()
+                ' The flag is saved at once so the old database is copied only once and never
+                ' overwrites later data. It is set only when the copy succeeded, so a copy that
+                ' fails (the folder not there yet, for example) is tried again on the next start.
+                Err.Clear()
+                FileSystem.FileCopy(oldDbFile, newDbFile) : If Err.Number = 0 Then My.Settings.copied_v41 = True : My.Settings.Save()
             End If
         End If
 
@@ -59,8 +61,9 @@ Class MyApplication
 
         '7> GET THE LATEST VERSION INFO - From the developer server via web
         Dim checkThread As New System.Threading.Thread(AddressOf CheckConnVer)
-        ' The thread is a foreground thread by default, so it can keep the process alive after the
-        ' main form closes until its retries finish.
+        ' A background thread, so closing the main form ends the program at once instead of
+        ' waiting for the retries, which would then use the database after shutdown.
+        checkThread.IsBackground = True
         checkThread.Start()
     End Sub
 
