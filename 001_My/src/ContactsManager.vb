@@ -308,6 +308,9 @@ Public Class ContactsManager
             MsgBox(Nosa("in_use2") & vbCrLf & vbCrLf & Nosa("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
             expfn = nfn
         End If
+        ' Kill fails harmlessly where there is no such file; from here on an error means the file
+        ' was not, or not fully, written, and it is shown instead of the success message.
+        Err.Clear()
         Dim rs As DataTable = ss.RetrieveSet("SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " &
                                              "fname, mname, lname, nickname, title, gender, category, template, cc, bcc FROM contacts")
         If Strings.Right(expfn, 4).ToLower = ".xls" OrElse Strings.Right(expfn, 5).ToLower = ".xlsx" Then
@@ -350,6 +353,7 @@ Public Class ContactsManager
             Next
             textwr.Close()
         End If
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
         MsgBox(Nosa("exped_con"), MsgBoxStyle.Information)
     End Sub
     Private Function HeaderFields() As String()

@@ -103,7 +103,7 @@ Partial Public Class ProxyEditor
         If Not startPath Like "*Debug" Then On Error Resume Next
         ' The port is kept as the number the box accepted, so "1,080" or "&H438" is stored and
         ' matched as 1080. An empty box stays empty, and Check reports it.
-        Me.tbPort.Text = CInt(Me.tbPort.Text).ToString
+        If IsNumeric(Me.tbPort.Text) Then Me.tbPort.Text = CInt(Me.tbPort.Text).ToString
         If Check() = False Then Return False
 
         Dim lvi As ListViewItem
