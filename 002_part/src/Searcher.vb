@@ -108,6 +108,7 @@ Module Searcher
                 ds2 = ss.RetrieveSet(sql)
 
                 For Each dr As DataRow In ds2.Rows
+                    Err.Clear()
                     signifdatedt = dr.Item(0).ToString
                     If signifdatedt Like "_*_" Then signifdatedt = SelfService.Nosa(signifdatedt)
 
@@ -150,10 +151,10 @@ Module Searcher
 
                             If quettos = vbTab Then
                                 quettos = ""
-                                If quetccos = vbTab Then
-                                    quetccos = ""
-                                Else
-                                End If
+                            Else
+                            End If
+                            If quetccos = vbTab Then
+                                quetccos = ""
                             Else
                             End If
                         Case "C"
@@ -188,7 +189,12 @@ Module Searcher
                             quetccos = dr.Item(6).ToString
                         Case Else
                     End Select
-                    If ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
+                    ' A failed query leaves the previous query's rows in ds, so the festival is logged instead of queued.
+                    If Err.Number <> 0 Then
+                        ' Read before NewNow, whose own error handling clears Err.
+                        Dim errDesc As String = Err.Description
+                        SelfService.WriteLog(Format(SelfService.NewNow(), "D") & " " & Format(SelfService.NewNow(), "T") & " " & signifdatedt & vbCrLf & errDesc)
+                    ElseIf ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
                         sn = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
                         sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " _
                                 + "SELECT " + sn + ", " _

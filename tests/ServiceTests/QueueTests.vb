@@ -148,6 +148,21 @@ Public Class QueueTests
     End Sub
 
     <Fact>
+    Public Sub FestivalWhoseQueryFailsIsLoggedAndNotQueuedWithThePreviousQuerysRows()
+        TestDb.Fresh()
+        dataPath = Path.Combine(Path.GetTempPath(), "amsbe-log-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dataPath)
+        Employee("Cy Dale", "2000-" & Format(Today, "MM-dd"))
+        ' A row with no gender, as an older database may hold, makes the recipients' query fail.
+        ss.Modify("INSERT INTO festivals VALUES('Old Day', ?, '', '{DEFAULT}', 'A', '', '', 'BETWEEN 0 AND 169', NULL, 'A')", Format(Today, "MM-dd"))
+        ov.SetAppSetting("SEND_FEST", "Y")
+        doneJobs = False
+        RunPass(AddressOf Searcher.Start, Function() doneJobs)
+        Assert.Equal({Day & vbTab & "BE" & vbTab & Person("Cy Dale")}, ss.RetrieveSet("SELECT typedate FROM queuelog").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+        Assert.Matches("Old Day" & vbCrLf & "\S", File.ReadAllText(Path.Combine(dataPath, "service.log")))
+    End Sub
+
+    <Fact>
     Public Sub FailedSendTurnsFAndIsRetriedAfterTryIntervalUpToTryTimes()
         Using smtp As New SmtpListener() With {.RejectData = True}
             TestDb.Fresh()
