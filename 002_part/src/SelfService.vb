@@ -78,6 +78,7 @@ Module SelfService
         End If
 
 exitTestSMTP:
+        smtp.Disconnect()
         smtp = Nothing
         Return testOK
     End Function
@@ -125,7 +126,7 @@ exitTestSMTP:
         Else
             Dim ss1 As String = String.Empty
 
-            ss1 = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || user || x'09' || " & _
+            ss1 = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || IFNULL(user, '') || x'09' || " & _
                   "IFNULL(passwd, '') AS col FROM proxies WHERE col <> '" & defProxy.Replace("'", "''") & "'"
             Dim dt As DataTable = ss.RetrieveSet(ss1)
 
@@ -283,8 +284,10 @@ chk_reci:
             smtpObj.SMTPPasswd = tss(5)
         End If
 
+        ' Under Resume Next a failing condition (a port that is not a number) runs the Then branch.
+        Err.Clear()
         If smtpObj.Connect(tss(0).Trim, CInt(tss(1))) Then
-            testOK = True
+            testOK = (Err.Number = 0)
             GoTo exitConnectSMTP
         Else
             smtpObj.Disconnect()
@@ -347,6 +350,7 @@ exitConnectSMTP:
                     ttitle = dt.Rows(0).Item(8).ToString
                     bdate = Format(CDate(dt.Rows(0).Item(2).ToString), defDF)
                     age = CInt(dt.Rows(0).Item(3).ToString)
+                    mftitle = IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString
                 End If
 
                 If .IsBodyHtml Then
@@ -369,8 +373,8 @@ exitConnectSMTP:
                 .Subject = .Subject.Replace("{Age of the Recipient}", age.ToString)
                 .Body = .Body.Replace("{Email Address of the Recipient}", .[To](0).Address)
                 .Subject = .Subject.Replace("{Email Address of the Recipient}", .[To](0).Address)
-                .Body = .Body.Replace("{Male/Female Title}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
-                .Subject = .Subject.Replace("{Male/Female Title}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
+                .Body = .Body.Replace("{Male/Female Title}", mftitle)
+                .Subject = .Subject.Replace("{Male/Female Title}", mftitle)
 
                 .Body = .Body.Replace("{First name of recipient}", fname)
                 .Subject = .Subject.Replace("{First name of recipient}", fname)
@@ -388,8 +392,8 @@ exitConnectSMTP:
                 .Subject = .Subject.Replace("{Age of recipient}", age.ToString)
                 .Body = .Body.Replace("{eMail address of recipient}", .[To](0).Address)
                 .Subject = .Subject.Replace("{eMail address of recipient}", .[To](0).Address)
-                .Body = .Body.Replace("{Male/female title}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
-                .Subject = .Subject.Replace("{Male/female title}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
+                .Body = .Body.Replace("{Male/female title}", mftitle)
+                .Subject = .Subject.Replace("{Male/female title}", mftitle)
 
                 .Body = .Body.Replace("{" & Nosa("_first_") & "}", fname)
                 .Subject = .Subject.Replace("{" & Nosa("_first_") & "}", fname)
@@ -407,8 +411,8 @@ exitConnectSMTP:
                 .Subject = .Subject.Replace("{" & Nosa("_age_") & "}", age.ToString)
                 .Body = .Body.Replace("{" & Nosa("_email_") & "}", .[To](0).Address)
                 .Subject = .Subject.Replace("{" & Nosa("_email_") & "}", .[To](0).Address)
-                .Body = .Body.Replace("{" & Nosa("_mftitle_") & "}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
-                .Subject = .Subject.Replace("{" & Nosa("_mftitle_") & "}", IIf(dt.Rows(0).Item(9).ToString = "1", mr, miss).ToString)
+                .Body = .Body.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
+                .Subject = .Subject.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
             End If
 
             _ss = "SELECT typedate FROM queuelog WHERE sn = " & sn

@@ -54,6 +54,13 @@ Public Class Service
         ' The language file is loaded into the same document, replacing the settings.
         xd.Load(startPath & "langs\" & lang & ".xml")
         xeL = xd("LANG_TEXT")
+        ' Without the settings or the language text the worker threads cannot run either.
+        If xeL Is Nothing Then
+            ' Read before NewNow, whose own error handling clears Err.
+            Dim errDesc As String = Err.Description
+            WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & errDesc & vbCrLf & cfgPath)
+            Exit Sub
+        End If
         ' Up to five checks a minute apart; if all fail, an error is logged and startup continues
         ' anyway.
         For i As Integer = 1 To 5
@@ -64,13 +71,19 @@ Public Class Service
 Connected:
         With ss
             .DbFile = dataPath & "\" & "amsbev2.db"
-            ' Without the database the thread ends here and the worker threads never start.
+            ' Without the database, or when it cannot be opened, the thread ends here and the worker threads never start.
             If Not FileIO.FileSystem.FileExists(.DbFile) Then
                 WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & Nosa("database_lost") & vbCrLf & .DbFile & vbCrLf & Nosa("stop_execution"))
                 Exit Sub
             End If
             .DbPwd = "<DB_PASSWORD>"
+            Err.Clear()
             .Connect()
+            If Err.Number <> 0 Then
+                Dim errDesc As String = Err.Description
+                WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & errDesc & vbCrLf & .DbFile & vbCrLf & Nosa("stop_execution"))
+                Exit Sub
+            End If
         End With
         ov = New Utility.OV(ss, Nothing, "")
         searcherThread = New Threading.Thread(AddressOf Searcher.Start)

@@ -291,10 +291,13 @@ Public Class QueueTests
         ' With more than one recipient the recipient macros stay.
         Dim f = Replaced(3, "Ann Lee", "Cy Dale")
         Assert.Equal($"{{Title of recipient}} {{Last name of recipient}} ({{Nickname of recipient}}), {{Male/female title}}, {{Birthday of recipient}}, {{eMail address of recipient}}; Winter Party {Format(#12/24/2026#, defDF)}; Mia", f.Body)
+        ' A lone recipient who is in neither table gets empty person macros; the rest are still filled.
+        Dim g = Replaced(3, "Hal Gone")
+        Assert.Equal($"  (), , , hal@x.example; Winter Party {Format(#12/24/2026#, defDF)}; Mia", g.Body)
     End Sub
 
     <Fact>
-    Public Sub SelectSMTPFallsBackFromADeadDefaultAccountToAWorkingOne()
+    Public Sub SelectSMTPFallsBackFromADeadDefaultAccountToAWorkingOneAndABadPortDoesNotConnect()
         Using smtp As New SmtpListener()
             TestDb.Fresh()
             Dim closed As New TcpListener(IPAddress.Loopback, 0)
@@ -305,7 +308,51 @@ Public Class QueueTests
             Account(smtp.Port, "live@firm.example")
             SelfService.ReadSettings()
             Assert.Equal({"127.0.0.1", smtp.Port.ToString, "N", "N", "", "", "Mia Sender", "live@firm.example", "", "", "", "", "", ""}, Split(SelfService.SelectSMTP(), vbTab))
+            ' A port that is not a number connects nowhere.
+            Assert.False(SelfService.ConnectSMTP(New SMTP, "127.0.0.1" & vbTab & "x" & vbTab & "N" & StrDup(11, vbTab)))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectProxyTakesAWorkingProxyThatHasNoUser()
+        TestDb.Fresh()
+        ' An HTTP proxy that lets every CONNECT through.
+        Dim proxy As New TcpListener(IPAddress.Loopback, 0)
+        proxy.Start()
+        Dim t As New Threading.Thread(Sub()
+                                          Using c = proxy.AcceptTcpClient(), r As New StreamReader(c.GetStream())
+                                              Do While r.ReadLine() <> ""
+                                              Loop
+                                              c.GetStream().Write(Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & vbCrLf), 0, 19)
+                                          End Using
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        Dim port = CType(proxy.LocalEndpoint, IPEndPoint).Port
+        ss.Modify("INSERT INTO proxies VALUES('127.0.0.1', ?, '', 'N', NULL, NULL)", port)
+        defProxy = "127.0.0.1" & vbTab & "1" & vbTab & vbTab & "N" & vbTab & vbTab
+        Assert.Equal("127.0.0.1" & vbTab & port & vbTab & vbTab & "N" & vbTab & vbTab, SelfService.SelectProxy())
+        proxy.Stop()
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutTheLanguageSettingIsLoggedAndStops()
+        Dim dir = Path.Combine(Path.GetTempPath(), "amsbe-start-" & Guid.NewGuid.ToString("N"))
+        Dim cfg = Path.Combine(dir, "ZaldaNor_Software", "auto_mail_sender_birthday.exe_Url_x", "14.0.52.0")
+        Directory.CreateDirectory(cfg)
+        File.WriteAllText(Path.Combine(cfg, "user.config"), "<configuration><userSettings><My.MySettings /></userSettings></configuration>")
+        File.WriteAllText(Path.Combine(TestDb.Base, "path.ini"), "[Path]" & vbLf & "data=" & dir & vbLf & "settings=" & dir & vbLf)
+        Try
+            Dim t As New Threading.Thread(Sub() GetType(Service).GetMethod("StartThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New Service, Nothing)) With {.IsBackground = True}
+            t.Start()
+            ' Without the check it goes on to the version check, a minute between tries.
+            Dim ended = t.Join(20000)
+            If Not ended Then t.Suspend()
+            Assert.True(ended)
+            Assert.Matches(":\d\d \S.*" & vbCrLf & ".*user.config", File.ReadAllText(Path.Combine(dir, "service.log")))
+        Finally
+            File.Delete(Path.Combine(TestDb.Base, "path.ini"))
+            TestDb.Fresh()
+        End Try
     End Sub
 
     <Fact>
