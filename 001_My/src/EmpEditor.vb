@@ -115,14 +115,19 @@ Public Class EmpEditor
             Dim temp As String = IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}", IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString
             Dim values() As Object = {tbFName.Text.Trim, tbMName.Text.Trim, tbLName.Text.Trim, cbFullName.Text.Trim, tbNickname.Text.Trim, tbTitle.Text.Trim, tbEmail.Text.Trim,
                                       Format(dtp.Value, "yyyy-MM-dd"), If(cbGender.SelectedIndex = 0, 1, 0), tbDept.Tag.ToString, temp, tbCC.Text, tbBCC.Text}
+            ' A write that fails (a locked file, for example) shows its error, and Save returns
+            ' False with the form kept as it is.
+            Err.Clear()
             If Text = Nosa("add_emp") Then
                 ss.Modify("INSERT INTO emps(fname, mname, lname, fullname, nickname, title, email, birthday, gender, dept, template, cc, bcc) " &
                           "VALUES(?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             Else
                 ' The row is found by the listed (old) name and address.
                 With EmpsManager.tlv.SelectedItems(0)
                     ss.Modify("UPDATE emps SET fname = ?, mname = ?, lname = ?, fullname = ?, nickname = ?, title = ?, email = ?, birthday = ?, gender = ?, dept = ?, template = ?, cc = ?, bcc = ? " &
                               "WHERE TOLOWER(fullname) = ? AND TOLOWER(email) = ?", values.Concat({ .Text.ToLower, .SubItems(1).Text.ToLower}).ToArray)
+                    If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
                     ' A changed name or address is carried into the CC/BCC lists, festivals and queue log.
                     If cbFullName.Text.Trim <> .Text OrElse tbEmail.Text.Trim <> .SubItems(1).Text Then UpdateEmp("R", .Text, .SubItems(1).Text, cbFullName.Text.Trim, tbEmail.Text.Trim)
                 End With

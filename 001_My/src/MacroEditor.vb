@@ -114,8 +114,12 @@ Partial Public Class MacroEditor
         ' Index 0 (my_info) is stored as "M" and any other index as "O", so the item order in
         ' LoadLangText matters.
         pstr = IIf(cbCate.SelectedIndex = 0, "M", "O").ToString
+        ' A write that fails (a locked file, for example) shows its error, and Save returns False
+        ' with the list unchanged.
+        Err.Clear()
         If Me.Text = SelfService.Nosa("add_macro") Then
             ss.Modify("INSERT INTO macros(name, text, category, preset) SELECT '" & tbName.Text.Trim.Replace("'", "''") & "', '" & tbText.Text.Trim.Replace("'", "''") & "', '" & pstr & "', 'N'")
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             Dim alvi As New ListViewItem(tbName.Text.Trim)
             alvi.SubItems.Add(tbText.Text.Trim)
             alvi.SubItems.Add(cbCate.Text)
@@ -132,6 +136,7 @@ Partial Public Class MacroEditor
                     lvi.Tag.ToString.Replace("'", "''") & "' = name"
             End If
             ss.Modify(tStr)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             ' This must run before lvi.Text is overwritten, which is where the old name comes
             ' from.
             If lvi.Text <> tbName.Text.Trim Then

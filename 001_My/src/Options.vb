@@ -186,12 +186,16 @@ Public Class Options
             tbSName.Select()
             Exit Sub
         End If
+        ' A write that fails (a locked file, for example) shows its error and leaves the list as it was.
+        Err.Clear()
         If li Is Nothing Then
             ss.Modify("INSERT INTO signs(name, type, content) VALUES(?, ?, ?)", nm, typ, tbSContent.Text)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
             li = tlvSigns.Items.Add(nm)
             li.SubItems.Add("")
         Else
             ss.Modify("UPDATE signs SET name = ?, type = ?, content = ? WHERE name = ?", nm, typ, tbSContent.Text, li.Text)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
             ' A renamed default stays the default.
             If li.ForeColor = colorful Then defSign = nm : ov.SetAppSetting("DEFAULT_SIGN", nm)
         End If

@@ -185,6 +185,20 @@ Public Class EmpTests
     End Sub
 
     <Fact>
+    Public Sub AnEditTheDatabaseRefusesIsShownAndTheEditorKeepsIt()
+        Dim m = Open(True)
+        ss.Modify("PRAGMA query_only = ON")
+        Dim said As New List(Of String), t = ContactTests.Noting(said)
+        Dim e = Editor(m, "E", "Ann Lee")
+        e.tbTitle.Text = "Prof."
+        e.bSC.PerformClick()
+        t.Stop()
+        Assert.Contains("readonly", Assert.Single(said))
+        Assert.True(e.Visible)
+        e.Close() : m.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheDefaultSearchTakesAnEmployeeOfTheWholeTopAge()
         Dim m = Open(True)
         ss.Modify("INSERT INTO emps(fullname, email, birthday, gender, dept) VALUES('Ed Old', 'ed@example.com', ?, 1, '02')", Format(Today.AddYears(-80).AddMonths(-5), "yyyy-MM-dd"))

@@ -64,6 +64,26 @@ Public Class MacroTests
     End Sub
 
     <Fact>
+    Public Sub AMacroTheDatabaseRefusesIsShownAndNotListed()
+        Dim m = Open()
+        Dim count = m.tlv.Items.Count
+        ss.Modify("PRAGMA query_only = ON")
+        m.Tag = "A"
+        Forms.MacroEditor = Nothing
+        Dim e As MacroEditor = Forms.MacroEditor
+        e.Show()
+        e.tbName.Text = "Motto"
+        e.tbText.Text = "Carpe diem"
+        Dim said As New List(Of String), t = ContactTests.Noting(said)
+        e.bSC.PerformClick()
+        t.Stop()
+        Assert.Contains("readonly", Assert.Single(said))
+        Assert.True(e.Visible)
+        Assert.Equal(count, m.tlv.Items.Count)
+        e.Close() : m.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpdateMacroRewritesTheNameInTemplatesAndTextSignatures()
         TestDb.Fresh()
         ss.Modify("INSERT INTO templates VALUES('T1', '{Motto} day', '', 'P', 'N', 'N', 'Hi {Motto}, {Mottos}'); " &

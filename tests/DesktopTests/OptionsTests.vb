@@ -56,12 +56,18 @@ Public Class OptionsTests
         pe.tbAddr.Text = "127.0.0.1"
         Dim said As New List(Of String), t = ContactTests.Noting(said)
         pe.bSC.PerformClick()
-        t.Stop()
         Assert.Contains("readonly", Assert.Single(said))
         Assert.True(pe.Visible)
         Assert.Empty(o.tlvProxies.Items)
         Assert.Equal("", defProxy)
         pe.Close()
+        ' A signature alike: the error, and no row listed.
+        o.tc.SelectedTab = o.tpSign
+        o.tbSName.Text = "Mine"
+        o.Buttons_Click(o.bGSave, EventArgs.Empty)
+        t.Stop()
+        Assert.Contains("readonly", said(1))
+        Assert.Empty(o.tlvSigns.Items)
     End Sub
 
     <Fact>
