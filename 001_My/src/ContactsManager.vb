@@ -81,7 +81,8 @@ Public Class ContactsManager
                 tableTextReader.SetDelimiters(",")
             Else
                 Dim separator As String = String.Empty
-2:              separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then GoTo 2
+                ' An empty answer, as from Cancel, ends the import.
+                separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
                 If separator.ToLower = "{tab}" Then tableTextReader.SetDelimiters(vbTab) Else tableTextReader.SetDelimiters(separator)
             End If
             Do Until tableTextReader.EndOfData
@@ -340,16 +341,17 @@ Public Class ContactsManager
             ElseIf Strings.Right(expfn, 4).ToLower = ".csv" Then
                 fdelim = ","
             Else
-1:              fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then GoTo 1
+                ' An empty answer, as from Cancel, ends the export before the file is written.
+                fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
                 If fdelim.ToLower = "{tab}" Then fdelim = vbTab
             End If
             ' The file is written as UTF-8 and replaces any file of that name. Only comma output
-            ' wraps each field in double quotes.
+            ' wraps each field in double quotes, and doubles a double quote inside a field.
             Dim textwr As New IO.StreamWriter(expfn, False, System.Text.Encoding.UTF8)
             Dim q As String = IIf(fdelim = ",", """", "").ToString
             textwr.WriteLine(q & String.Join(q & fdelim & q, HeaderFields()) & q)
             For Each row As DataRow In rs.Rows
-                textwr.WriteLine(q & String.Join(q & fdelim & q, ExportFields(row)) & q)
+                textwr.WriteLine(q & String.Join(q & fdelim & q, If(q = "", ExportFields(row), ExportFields(row).Select(Function(f As String) f.Replace("""", """""")).ToArray)) & q)
             Next
             textwr.Close()
         End If

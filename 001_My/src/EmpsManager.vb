@@ -46,7 +46,7 @@ Public Class EmpsManager
     Private Sub Import()
         On Error Resume Next
         Dim fs As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
-        Dim imported As Integer = 0
+        Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
         Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
@@ -94,10 +94,12 @@ Public Class EmpsManager
                     If deptId.Length < 1 Then deptId = "0"
                     ' The birthday is stored as yyyy-MM-dd whatever format the file uses. CDate
                     ' parses with the current culture. The template is always "{DEFAULT}" and cc
-                    ' and bcc are empty.
+                    ' and bcc are empty. An insert that fails is counted apart.
+                    Err.Clear()
                     ss.Modify("INSERT INTO emps(fullname, email, birthday, fname, mname, lname, nickname, title, gender, dept, template, cc, bcc) " & _
                               "SELECT '" & line(0).Replace("'", "''") & "', '" & line(1).Replace("'", "''") & "', '" & Format(CDate(line(2)), "yyyy-MM-dd") & "', '" & line(3).Replace("'", "''") & "', '" & line(4).Replace("'", "''") & "', '" & line(5).Replace("'", "''") & "', '" & _
                               line(6).Replace("'", "''") & "', '" & line(7).Replace("'", "''") & "', " & If(line(8) = "1", "1", "0") & ", '" & deptId.Replace("'", "''") & "', '{DEFAULT}', '', ''")
+                    If Err.Number <> 0 Then failed += 1
                     imported += 1
                 Next
             Next
@@ -111,7 +113,8 @@ Public Class EmpsManager
                 tableTextReader.SetDelimiters(",")
             Else
                 Dim separator As String = String.Empty
-2:              separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then GoTo 2
+                ' An empty answer, as from Cancel, ends the import.
+                separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
                 If separator.ToLower = "{tab}" Then tableTextReader.SetDelimiters(vbTab) Else tableTextReader.SetDelimiters(separator)
             End If
             ' TextFieldParser treats double quotes as field enclosures by default, so the quoted
@@ -123,13 +126,17 @@ Public Class EmpsManager
                 If CheckFields(line) = False Then Continue Do
                 deptId = ss.Retrieve1V("SELECT id FROM enterstruc WHERE TOLOWER(name) = '" & line(9).Replace("'", "''").ToLower & "' ORDER BY id LIMIT 1")
                 If deptId.Length < 1 Then deptId = "0"
+                Err.Clear()
                 ss.Modify("INSERT INTO emps(fullname, email, birthday, fname, mname, lname, nickname, title, gender, dept, template, cc, bcc) " & _
                           "SELECT '" & line(0).Replace("'", "''") & "', '" & line(1).Replace("'", "''") & "', '" & Format(CDate(line(2)), "yyyy-MM-dd") & "', '" & line(3).Replace("'", "''") & "', '" & line(4).Replace("'", "''") & "', '" & line(5).Replace("'", "''") & "', '" & _
                           line(6).Replace("'", "''") & "', '" & line(7).Replace("'", "''") & "', " & If(line(8) = "1", "1", "0") & ", '" & deptId.Replace("'", "''") & "', '{DEFAULT}', '', ''")
+                If Err.Number <> 0 Then failed += 1
                 imported += 1
             Loop
             tableTextReader.Close()
         End If
+        ' Only the rows that went in are told as imported.
+        imported -= failed
         If imported < 1 Then
             MsgBox(Nosa("no_import"), MsgBoxStyle.Information)
         Else
@@ -235,7 +242,8 @@ Public Class EmpsManager
                 .SubItems.Add(row(7).ToString)
                 .SubItems.Add(row(8).ToString)
                 .SubItems.Add(IIf(row(9).ToString = "1", Nosa("male"), Nosa("female")).ToString)
-                .SubItems.Add(row(14).ToString)
+                ' The stored name "_my_com_" is shown as its Nosa text, as in LoadEmps.
+                .SubItems.Add(If(row(14).ToString = "_my_com_", Nosa("_my_com_"), row(14).ToString))
                 .SubItems(1).Tag = row(4) : .SubItems(2).Tag = row(5) : .SubItems(3).Tag = row(6)
                 .SubItems(4).Tag = row(11) : .SubItems(5).Tag = row(12) : .SubItems(6).Tag = row(13)
                 .SubItems(7).Tag = row(10)
@@ -449,7 +457,8 @@ Public Class EmpsManager
             ElseIf Strings.Right(expfn, 4).ToLower = ".csv" Then
                 fdelim = ","
             Else
-1:              fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then GoTo 1
+                ' An empty answer, as from Cancel, ends the export before the file is written.
+                fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
                 If fdelim.ToLower = "{tab}" Then fdelim = vbTab
             End If
             ' The file is written as UTF-8 and replaces any file of that name.
@@ -472,26 +481,26 @@ Public Class EmpsManager
             For Each row As DataRow In rs.Rows
                 If fdelim = "," Then
                     ' The line ends with a delimiter because template, cc and bcc are appended
-                    ' next.
-                    lineout = """" & row(0).ToString & """" & fdelim & """" & row(1).ToString & """" & fdelim & """" & row(2).ToString & """" & fdelim & """" & row(4).ToString & """" & fdelim & """" & row(5).ToString & """" & fdelim & """" & _
-                              row(6).ToString & """" & fdelim & """" & row(7).ToString & """" & fdelim & """" & row(8).ToString & """" & fdelim & """" & row(9).ToString & """" & fdelim & """" & row(14).ToString & """" & fdelim
+                    ' next. A double quote inside a field is doubled, so the field reads back whole.
+                    lineout = """" & row(0).ToString.Replace("""", """""") & """" & fdelim & """" & row(1).ToString.Replace("""", """""") & """" & fdelim & """" & row(2).ToString.Replace("""", """""") & """" & fdelim & """" & row(4).ToString.Replace("""", """""") & """" & fdelim & """" & row(5).ToString.Replace("""", """""") & """" & fdelim & """" & _
+                              row(6).ToString.Replace("""", """""") & """" & fdelim & """" & row(7).ToString.Replace("""", """""") & """" & fdelim & """" & row(8).ToString.Replace("""", """""") & """" & fdelim & """" & row(9).ToString.Replace("""", """""") & """" & fdelim & """" & row(14).ToString.Replace("""", """""") & """" & fdelim
                 Else
                     lineout = row(0).ToString & fdelim & row(1).ToString & fdelim & row(2).ToString & fdelim & row(4).ToString & fdelim & row(5).ToString & fdelim & _
                               row(6).ToString & fdelim & row(7).ToString & fdelim & row(8).ToString & fdelim & row(9).ToString & fdelim & row(14).ToString & fdelim
                 End If
                 If row(11).ToString = "{DEFAULT}" Then
                     If fdelim = "," Then
-                        lineout = lineout & """" & Nosa("dbt") & """" & fdelim & """" & row(12).ToString & """" & fdelim & """" & row(13).ToString & """"
+                        lineout = lineout & """" & Nosa("dbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
                     Else : lineout = lineout & Nosa("dbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
                     End If
                 ElseIf row(11).ToString = "BUILDIN_BIRTHDAY_TEMP" Then
                     If fdelim = "," Then
-                        lineout = lineout & """" & Nosa("bbt") & """" & fdelim & """" & row(12).ToString & """" & fdelim & """" & row(13).ToString & """"
+                        lineout = lineout & """" & Nosa("bbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
                     Else : lineout = lineout & Nosa("bbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
                     End If
                 Else
                     If fdelim = "," Then
-                        lineout = lineout & """" & row(11).ToString & """" & fdelim & """" & row(12).ToString & """" & fdelim & """" & row(13).ToString & """"
+                        lineout = lineout & """" & row(11).ToString.Replace("""", """""") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
                     Else : lineout = lineout & row(11).ToString & fdelim & row(12).ToString & fdelim & row(13).ToString
                     End If
                 End If

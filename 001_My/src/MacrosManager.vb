@@ -38,6 +38,8 @@ Public Class MacrosManager
                     MsgBox(Nosa("sel_mac_ed"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
+                ' A selection of predefined rows only leaves nothing to edit.
+                If lv_it Is Nothing Then MsgBox(Nosa("sel_mac_ed"), MsgBoxStyle.Information) : Exit Sub
                 ' Me.Tag holds "A" for adding, or the item to edit, before the editor opens.
                 Me.Tag = lv_it
                 MacroEditor.ShowDialog()
@@ -52,12 +54,15 @@ Public Class MacrosManager
                     ' Predefined rows are skipped, so a mixed selection deletes only user macros.
                     If val.ForeColor = Color.Gray Then Continue For
                     ' Tag holds the stored key for translated names, and Text is the stored name
-                    ' otherwise. Quotes are doubled, so O'Neil is matched as 'O''Neil'.
+                    ' otherwise. Quotes are doubled, so O'Neil is matched as 'O''Neil'. A delete that
+                    ' fails shows its error and leaves the macro listed.
+                    Err.Clear()
                     If Not val.Tag Is Nothing Then
                         ss.Modify("DELETE FROM macros WHERE '" & val.Tag.ToString.Replace("'", "''") & "' = name")
                     Else
                         ss.Modify("DELETE FROM macros WHERE '" & val.Text.Replace("'", "''") & "' = name")
                     End If
+                    If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
                     UpdateMacro("D", val.Text, "")
                     tlv.Items.Remove(val)
                 Next

@@ -8,8 +8,8 @@ Module Searcher
     Public Sub Start()
 
         ' Errors are trapped only when startPath does not end in "Debug". Otherwise a failing
-        ' statement is skipped and the loop keeps running, so a failed query or insert can leave a
-        ' reader or sTd holding values from an earlier step.
+        ' statement is skipped and the loop keeps running. Err is cleared for each row, and a row
+        ' with an error is not queued, so it is tried again on the next pass.
         If Not (startPath Like "*Debug") Then On Error Resume Next
 
         Dim sq As String = String.Empty
@@ -75,6 +75,7 @@ Module Searcher
             With dr2
                 If .HasRows Then
                     While .Read
+                        Err.Clear()
                         ' The first window date whose MM-dd equals the birthday is used. Dates are
                         ' in ascending order, so the earliest occurrence wins.
                         sBday = Microsoft.VisualBasic.Right(.GetValue(2).ToString, 5)
@@ -105,7 +106,7 @@ Module Searcher
                                                              "'" & .GetValue(12).ToString.Replace("'", "''") & "', " & _
                                                              "'" & .GetValue(13).ToString.Replace("'", "''") & "', " & _
                                                              "'', '', '', '', ''"
-                            ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sq)
                         End If
                     End While
                 End If
@@ -125,6 +126,7 @@ Module Searcher
             With dr2
                 If .HasRows Then
                     While .Read
+                        Err.Clear()
                         sBday = Microsoft.VisualBasic.Right(.GetValue(2).ToString, 5)
                         For Each d As String In dtes
                             If sBday = Microsoft.VisualBasic.Right(d, 5) Then
@@ -146,7 +148,7 @@ Module Searcher
                                                              "'" & .GetValue(12).ToString.Replace("'", "''") & "', " & _
                                                              "'" & .GetValue(13).ToString.Replace("'", "''") & "', " & _
                                                              "''"
-                            ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sq)
                         End If
                     End While
                 End If
@@ -168,6 +170,7 @@ Module Searcher
             With dr
                 If .HasRows Then
                     Do While .Read
+                        Err.Clear()
                         sCt = .GetValue(0).ToString
                         ' Names that begin and end with an underscore are passed through Nosa
                         ' before use.
@@ -324,7 +327,7 @@ Module Searcher
                                                              "'', " & _
                                                              "'" & IIf(festSM = "B", sEmp, "").ToString.Replace("'", "''") & "', " & _
                                                              "'" & IIf(festSM = "O", sEmp, "").ToString.Replace("'", "''") & "'"
-                            ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sq)
                         End If
 
                     Loop

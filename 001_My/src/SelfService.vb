@@ -322,8 +322,9 @@ Module SelfService
 		If Not s.Connect(x(0).Trim, x(1)) Then
 			Exit Function
 		Else
-			' Passing needs both a connection and a successful logon.
+			' Passing needs both a connection and a successful logon. The connection is closed after.
 			If s.TestLogon Then bPass = True
+			s.Disconnect()
 		End If
 		s = Nothing
 		Return bPass

@@ -46,7 +46,10 @@ Class MyApplication
                 MsgBox(SelfService.Nosa("database_lost") & vbCrLf & .DbFile & vbCrLf & SelfService.Nosa("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
                 End
             End If
+            ' A database that will not open stops the start as a missing one does.
+            Err.Clear()
             .DbPwd = "YOUR_DB_PASSWORD" : .Connect()
+            If Err.Number <> 0 Then MsgBox(Err.Description & vbCrLf & .DbFile & vbCrLf & SelfService.Nosa("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : End
         End With
 
         '4> UPGRADE DATABASE FROM PREVIOUS VERSIONS TO CURRENT
@@ -73,7 +76,7 @@ Class MyApplication
             ' Waits 60 seconds after each failed check; five failures take about five minutes
             ' before the message.
             If Not SelfService.CheckConnection Then Threading.Thread.Sleep(60000) Else GoTo MainJob
-            If i = 5 Then checkedInternet = True : MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Question) : GoTo MainJob
+            If i = 5 Then checkedInternet = True : MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : GoTo MainJob
         Next
 MainJob:
         ' Reached on success and after the fifth failure, so the version check always runs.
