@@ -37,7 +37,7 @@ Public Class ContactsManager
     Private Sub Import()
         On Error Resume Next
         Dim fs As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
-        Dim imported As Integer = 0
+        Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
         Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
@@ -68,7 +68,10 @@ Public Class ContactsManager
                     Next
                     line = {cellValues(row, 1), cellValues(row, 2), cellValues(row, 3), cellValues(row, 4), cellValues(row, 5), cellValues(row, 6), cellValues(row, 7), cellValues(row, 8), cellValues(row, 9), cellValues(row, 10)}
                     If CheckFields(line) = False Then Continue For
+                    ' An insert that fails is counted apart.
+                    Err.Clear()
                     InsertContact(line) : imported += 1
+                    If Err.Number <> 0 Then failed += 1
                 Next
             Next
         Else
@@ -89,10 +92,14 @@ Public Class ContactsManager
                 If licenseType <> "CU" Then If conCount + imported > limitation Then Exit Do
                 line = tableTextReader.ReadFields
                 If CheckFields(line) = False Then Continue Do
+                Err.Clear()
                 InsertContact(line) : imported += 1
+                If Err.Number <> 0 Then failed += 1
             Loop
             tableTextReader.Close()
         End If
+        ' Only the rows that went in are told as imported.
+        imported -= failed
         If imported < 1 Then
             MsgBox(Nosa("no_import_con"), MsgBoxStyle.Information)
         Else

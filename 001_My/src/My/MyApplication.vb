@@ -76,6 +76,9 @@ Class MyApplication
             ' Waits 60 seconds after each failed check; five failures take about five minutes
             ' before the message.
             If Not SelfService.CheckConnection Then Threading.Thread.Sleep(60000) Else GoTo MainJob
+            ' At exit Mono stops this background thread with an error in its wait. The thread ends
+            ' here, as the next check would never return and the program would not end.
+            If Err.Number <> 0 Then Exit Sub
             If i = 5 Then checkedInternet = True : MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : GoTo MainJob
         Next
 MainJob:
