@@ -68,6 +68,26 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub TheConnectionCheckEndsWhenMonoStopsItsThreadAtExit()
+        ' A closed port on this machine, so each check fails at once and the thread waits its 60 s.
+        Global.My.MySettings.Default("u_ver") = "http://127.0.0.1:1/version.txt"
+        Dim check = GetType(Global.My.MyApplication).GetMethod("CheckConnVer", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim t As New Threading.Thread(Sub() check.Invoke(Global.My.MyProject.Application, Nothing)) With {.IsBackground = True}
+        t.Start()
+        ' Waiting a whole second is the 60 s sleep, not the check's own short wait.
+        Dim until = Now.AddSeconds(20), sleeping = 0
+        Do While sleeping < 20 AndAlso Now < until
+            Threading.Thread.Sleep(50)
+            sleeping = If((t.ThreadState And Threading.ThreadState.WaitSleepJoin) <> 0, sleeping + 1, 0)
+        Loop
+        ' What Mono does to a background thread at exit.
+        t.Abort()
+        Dim ended = t.Join(10000)
+        If Not ended Then t.Suspend()
+        Assert.True(ended)
+    End Sub
+
+    <Fact>
     Public Sub LimitsAreZeroForAnExecutableOfAnotherSize()
         TestDb.Fresh()
         Assert.Equal(0, SelfService.GetMaxContacts())
