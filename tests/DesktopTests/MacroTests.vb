@@ -12,6 +12,17 @@ Public Class MacroTests
         Return m
     End Function
 
+    ''' <summary>The macro editor as Add opens it, with a name and text typed in.</summary>
+    Private Function Adding(m As MacrosManager, name As String, text As String) As MacroEditor
+        m.Tag = "A"
+        Forms.MacroEditor = Nothing
+        Dim e As MacroEditor = Forms.MacroEditor
+        e.Show()
+        e.tbName.Text = name
+        e.tbText.Text = text
+        Return e
+    End Function
+
     Private Function Item(m As MacrosManager, text As String) As ListViewItem
         Return m.tlv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = text)
     End Function
@@ -36,12 +47,7 @@ Public Class MacroTests
     <Fact>
     Public Sub AMacroIsAddedAndThenRenamedInTheTemplatesToo()
         Dim m = Open("INSERT INTO templates VALUES('T1', '{Motto} day', '', 'P', 'N', 'N', 'Hi {Motto}')")
-        m.Tag = "A"
-        Forms.MacroEditor = Nothing
-        Dim e As MacroEditor = Forms.MacroEditor
-        e.Show()
-        e.tbName.Text = "Motto"
-        e.tbText.Text = "Carpe diem"
+        Dim e = Adding(m, "Motto", "Carpe diem")
         e.bSC.PerformClick()
         Assert.False(e.Visible)
         Assert.Equal("Carpe diem|M|N", ss.Retrieve1V("SELECT text || '|' || category || '|' || preset FROM macros WHERE name = 'Motto'"))
@@ -68,12 +74,7 @@ Public Class MacroTests
         Dim m = Open()
         Dim count = m.tlv.Items.Count
         ss.Modify("PRAGMA query_only = ON")
-        m.Tag = "A"
-        Forms.MacroEditor = Nothing
-        Dim e As MacroEditor = Forms.MacroEditor
-        e.Show()
-        e.tbName.Text = "Motto"
-        e.tbText.Text = "Carpe diem"
+        Dim e = Adding(m, "Motto", "Carpe diem")
         Dim said As New List(Of String), t = ContactTests.Noting(said)
         e.bSC.PerformClick()
         t.Stop()
