@@ -5,7 +5,7 @@ cd "$(dirname "$0")"
 db="$HOME/.config/ZALVINIA/AMSBE/amsbev2.db"
 if [ ! -f "$db" ]; then
   mkdir -p "$(dirname "$db")"
-  sqlite3 "$db" < 001_My/src/amsbev2.sql
+  sqlite3 "$db" < Desktop/src/amsbev2.sql
 fi
 export MONO_IOMAP=all PATH="$PWD/stubs/explorer:$PATH"
-exec mono 001_My/src/bin/Debug/net48/auto_mail_sender_birthday.exe "$@"
+exec mono Desktop/src/bin/Debug/net48/auto_mail_sender_birthday.exe "$@"

@@ -5,7 +5,7 @@
 ''' </summary>
 Public Module ServiceAssembly
     Public Function Joined() As Reflection.Assembly
-        Dim svc = Reflection.Assembly.LoadFrom(IO.Path.Combine(TestDb.Base.Replace(IO.Path.Combine("tests", "DesktopTests"), IO.Path.Combine("002_part", "src")), "amsbe_service.exe"))
+        Dim svc = Reflection.Assembly.LoadFrom(IO.Path.Combine(TestDb.Base.Replace(IO.Path.Combine("tests", "DesktopTests"), IO.Path.Combine("Service", "src")), "amsbe_service.exe"))
         Dim dcl = svc.GetType("Declarer", True)
         dcl.GetField("startPath").SetValue(Nothing, startPath)
         dcl.GetField("xeL").SetValue(Nothing, xeL)

@@ -1,4 +1,4 @@
-''' <summary>SMTP as 001_My's Emailer uses it (Connect, TestLogon/SendMsg/SendMsgOnly, Disconnect), against SmtpListener.</summary>
+''' <summary>SMTP as Desktop's Emailer uses it (Connect, TestLogon/SendMsg/SendMsgOnly, Disconnect), against SmtpListener.</summary>
 Public Class SMTPTests
     Private Shared Function B64(text As String) As String
         Return Convert.ToBase64String(Encoding.UTF8.GetBytes(text))

@@ -1,6 +1,6 @@
 #!/bin/sh
 # Starts or stops the service under mono-service, laid out as an installer would:
-#   002_part/start-service.sh start|stop [folder of amsbe_service.exe]
+#   Service/start-service.sh start|stop [folder of amsbe_service.exe]
 # path.ini beside the exe: data = the folder of the desktop program's amsbev2.db, settings = the folder
 # that holds ZaldaNor_Software\auto_mail_sender_birthday.exe_Url_<hash>\ (Mono's user.config, no version
 # folder); a 14.0.52.0\user.config link there lets Service.vb's search find it.
