@@ -3,7 +3,6 @@ Imports System.Net.Mail
 Imports System.Net.Security
 Imports System.Net.Sockets
 Imports System.Security.Cryptography
-Imports GARNEREX.Utility
 Imports System.Text
 Imports System.IO
 ''' <summary>
