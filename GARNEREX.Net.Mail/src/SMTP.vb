@@ -227,29 +227,29 @@ ehloSent:
     Public Function Connect(smtpServer As String, Optional smtpPort As Integer = 25) As Boolean
         RaiseEvent Progress(0, "Searching and connecting to the SMTP server...")
         _loggedOn = False
-        Dim smtpPo As Integer
+        Dim port As Integer
         ' A port outside 1 to 65535 falls back to 25.
         If smtpPort < 1 Or smtpPort > 65535 Then
-            smtpPo = 25
+            port = 25
         Else
-            smtpPo = smtpPort
+            port = smtpPort
         End If
         Try
 
             If ProxyHost.Length > 0 Then
                 Dim proxyClient As IProxyClient = Nothing
-                Dim ptcp As ProxyClientFactory = New ProxyClientFactory()
+                Dim factory As ProxyClientFactory = New ProxyClientFactory()
                 ' The proxy client uses credentials only when ProxyUser is non-empty.
                 ' ProxyPasswd is otherwise ignored.
                 If ProxyUser.Length > 0 Then
-                    proxyClient = ptcp.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort, ProxyUser, ProxyPasswd)
+                    proxyClient = factory.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort, ProxyUser, ProxyPasswd)
                 Else
-                    proxyClient = ptcp.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort)
+                    proxyClient = factory.CreateProxyClient(ProxyProtocol, ProxyHost, ProxyPort)
                 End If
 
-                _tcp = proxyClient.CreateConnection(smtpServer, smtpPo)
+                _tcp = proxyClient.CreateConnection(smtpServer, port)
             Else
-                _tcp = New TcpClient(smtpServer, smtpPo)
+                _tcp = New TcpClient(smtpServer, port)
             End If
 
             ' Both timeouts are in milliseconds.
