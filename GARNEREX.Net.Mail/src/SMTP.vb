@@ -787,20 +787,20 @@ failed:
         ' The upper bound 1024 gives 1025 bytes. Callers only look at the first character.
         Dim buffer(1024) As Byte
         Dim ret As String = String.Empty
-        Dim ireturn As Integer
+        Dim bytesRead As Integer
         Try
             ' A reply may come in several reads. It is whole once its last line ends with CRLF and
             ' has a space, not "-", after the code.
             Do
                 If Not _sslStream Is Nothing AndAlso _sslStream.IsAuthenticated Then
-                    ireturn = _sslStream.Read(buffer, 0, 1024)
+                    bytesRead = _sslStream.Read(buffer, 0, 1024)
                 Else
                     ' The socket Receive can fill all 1025 bytes. The TLS path reads at most
                     ' 1024.
-                    ireturn = _tcp.Client.Receive(buffer)
+                    bytesRead = _tcp.Client.Receive(buffer)
                 End If
-                ret &= Encoding.UTF8.GetString(buffer, 0, ireturn)
-            Loop Until ireturn = 0 OrElse (ret.EndsWith(vbCrLf) AndAlso Mid(ret.TrimEnd.Split(CChar(vbLf)).Last, 4, 1) <> "-")
+                ret &= Encoding.UTF8.GetString(buffer, 0, bytesRead)
+            Loop Until bytesRead = 0 OrElse (ret.EndsWith(vbCrLf) AndAlso Mid(ret.TrimEnd.Split(CChar(vbLf)).Last, 4, 1) <> "-")
             Return ret
 
         Catch ex As Exception
