@@ -287,21 +287,20 @@ ehloSent:
     Public Function SendMsg(ByVal msg As TMailMessage) As Boolean
 
         Dim msgtmp As String = String.Empty
-        Dim bfstStr As String
-        Dim bscStr As String
-        Dim isxt As Integer
-        Dim icstr As String = String.Empty
-        Dim iczt As Integer
-        Dim iZT2 As Integer
-        Dim iindex As Integer
-        icstr = String.Empty
-        Dim icfiles As New Collection()
-        bfstStr = String.Empty
-        bscStr = String.Empty
-        Dim OrigStr As String = String.Empty
+        Dim bgPicturePath As String
+        Dim bgSoundPath As String
+        Dim scanned As String = String.Empty
+        Dim pos As Integer
+        Dim tagEnd As Integer
+        Dim imageIndex As Integer
+        scanned = String.Empty
+        Dim imageFiles As New Collection()
+        bgPicturePath = String.Empty
+        bgSoundPath = String.Empty
+        Dim origBody As String = String.Empty
         ' HTML processing below rewrites msg.Body in place. This copy is put back on every
         ' exit path, so the caller's message is unchanged afterwards.
-        If msg IsNot Nothing Then OrigStr = msg.Body
+        If msg IsNot Nothing Then origBody = msg.Body
         Try
             If Protocol = SecureProtocol.Ssl Then
                 If Not _sslStream.IsAuthenticated Then
@@ -379,7 +378,7 @@ ehloSent:
             _loggedOn = _oneByOne
 envelope:
             With msg
-                OrigStr = .Body
+                origBody = .Body
 
                 RaiseEvent Progress(2, "Sending the envelope...")
                 SendData("MAIL FROM: <" & .Sender.Address & ">" & vbCrLf)
@@ -532,104 +531,104 @@ envelope:
 
 
                 RaiseEvent Progress(5, "Processing inner resources...")
-                iindex = 0
-                icstr = ""
+                imageIndex = 0
+                scanned = ""
                 Do
                     ' Each <img ... src="path" with a local path has the path replaced by a cid
-                    ' reference. The removed path is queued in icfiles in order. Consumed text
-                    ' builds up in icstr, and the rest of the body is appended after the loop.
+                    ' reference. The removed path is queued in imageFiles in order. Consumed text
+                    ' builds up in scanned, and the rest of the body is appended after the loop.
                     ' Positions found in LCase(.Body) index .Body directly because lower-casing
                     ' keeps the length.
-                    iczt = InStr(1, LCase(.Body), "<img", CompareMethod.Binary)
-                    If iczt < 1 Then Exit Do
-                    icstr &= Mid(.Body, 1, iczt + 3)
-                    .Body = Mid(.Body, iczt + 4)
-                    iczt = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
-                    If iczt < 1 Then Exit Do
-                    icstr &= Mid(.Body, 1, iczt + 2)
-                    .Body = Mid(.Body, iczt + 3)
+                    pos = InStr(1, LCase(.Body), "<img", CompareMethod.Binary)
+                    If pos < 1 Then Exit Do
+                    scanned &= Mid(.Body, 1, pos + 3)
+                    .Body = Mid(.Body, pos + 4)
+                    pos = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
+                    If pos < 1 Then Exit Do
+                    scanned &= Mid(.Body, 1, pos + 2)
+                    .Body = Mid(.Body, pos + 3)
                     If RegularExpressions.Regex.IsMatch(.Body, SchemeRef) Then Continue Do
-                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                    If iczt < 1 Then Exit Do
-                    icstr &= Mid(.Body, 1, iczt - 1)
-                    .Body = Mid(.Body, iczt + 1)
+                    pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    If pos < 1 Then Exit Do
+                    scanned &= Mid(.Body, 1, pos - 1)
+                    .Body = Mid(.Body, pos + 1)
                     ' The index counts from 00. The third local image therefore becomes
                     ' cid:TNMSINNERRESOURCES02 and matches the Content-ID written for
-                    ' icfiles(3).
-                    icstr &= "cid:TNMSINNERRESOURCES" & Format(iindex, "00")
-                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                    If iczt < 1 Then Exit Do
-                    icfiles.Add(New FileInfo(Mid(.Body, 1, iczt - 1)))
-                    .Body = Mid(.Body, iczt + 1)
-                    iindex += 1
+                    ' imageFiles(3).
+                    scanned &= "cid:TNMSINNERRESOURCES" & Format(imageIndex, "00")
+                    pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    If pos < 1 Then Exit Do
+                    imageFiles.Add(New FileInfo(Mid(.Body, 1, pos - 1)))
+                    .Body = Mid(.Body, pos + 1)
+                    imageIndex += 1
                 Loop
                 ' Whatever was scanned before the loop stopped comes back in front of the
                 ' unscanned rest.
-                .Body = icstr & .Body
+                .Body = scanned & .Body
 
 
                 RaiseEvent Progress(6, "Processing the background picture...")
-                icstr = ""
+                scanned = ""
                 ' Only the first background attribute is handled. The quoted form is tried
                 ' first, then the unquoted form.
-                iczt = InStr(1, LCase(.Body), "background=" & Chr(34), CompareMethod.Binary)
-                If iczt < 1 Then
-                    iczt = InStr(1, LCase(.Body), "background=", CompareMethod.Binary)
-                    If iczt < 1 Then GoTo last1
-                    If RegularExpressions.Regex.IsMatch(Mid(.Body, iczt + 10), SchemeRef) Then GoTo last1
-                    icstr &= Mid(.Body, 1, iczt + 10)
-                    .Body = Mid(.Body, iczt + 11)
-                    iczt = InStr(1, .Body, " ", CompareMethod.Binary)
+                pos = InStr(1, LCase(.Body), "background=" & Chr(34), CompareMethod.Binary)
+                If pos < 1 Then
+                    pos = InStr(1, LCase(.Body), "background=", CompareMethod.Binary)
+                    If pos < 1 Then GoTo last1
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo last1
+                    scanned &= Mid(.Body, 1, pos + 10)
+                    .Body = Mid(.Body, pos + 11)
+                    pos = InStr(1, .Body, " ", CompareMethod.Binary)
 
-                    iZT2 = InStr(1, .Body, ">", CompareMethod.Binary)
+                    tagEnd = InStr(1, .Body, ">", CompareMethod.Binary)
                     ' An unquoted value ends at the next space, or at ">" when no space comes
                     ' before it.
-                    If iczt < 1 Or iczt > iZT2 Then
-                        bfstStr = Mid(.Body, 1, iZT2 - 1)
-                        .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iZT2)
+                    If pos < 1 Or pos > tagEnd Then
+                        bgPicturePath = Mid(.Body, 1, tagEnd - 1)
+                        .Body = scanned & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, tagEnd)
                     Else
-                        bfstStr = Mid(.Body, 1, iczt - 1)
-                        .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iczt)
+                        bgPicturePath = Mid(.Body, 1, pos - 1)
+                        .Body = scanned & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, pos)
                     End If
 
 
                 Else
-                    If RegularExpressions.Regex.IsMatch(Mid(.Body, iczt + 10), SchemeRef) Then GoTo last1
-                    icstr &= Mid(.Body, 1, iczt + 10)
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo last1
+                    scanned &= Mid(.Body, 1, pos + 10)
                     ' The opening and closing quotes are both dropped. For example,
                     ' background="bg.jpg"> becomes background=cid:TNMSBACKGROUNDPICTURE>.
-                    .Body = Mid(.Body, iczt + 12)
-                    iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                    bfstStr = Mid(.Body, 1, iczt - 1)
-                    .Body = icstr & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, iczt + 1)
+                    .Body = Mid(.Body, pos + 12)
+                    pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                    bgPicturePath = Mid(.Body, 1, pos - 1)
+                    .Body = scanned & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, pos + 1)
                 End If
 last1:
                 RaiseEvent Progress(7, "Processing the background sound...")
-                icstr = ""
+                scanned = ""
                 ' Only the first <BGSOUND tag is handled, and only a double-quoted src. The
                 ' quotes are dropped as they are for the background.
-                iczt = InStr(1, UCase(.Body), "<BGSOUND", CompareMethod.Binary)
-                If iczt < 1 Then GoTo lxlast
-                icstr &= Mid(.Body, 1, iczt + 7)
-                .Body = Mid(.Body, iczt + 8)
+                pos = InStr(1, UCase(.Body), "<BGSOUND", CompareMethod.Binary)
+                If pos < 1 Then GoTo lxlast
+                scanned &= Mid(.Body, 1, pos + 7)
+                .Body = Mid(.Body, pos + 8)
                 ' The src and its opening quote must come before the tag's ">".
-                iczt = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
-                If iczt < 1 Or iczt > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
-                icstr &= Mid(.Body, 1, iczt + 2)
-                .Body = Mid(.Body, iczt + 3)
-                iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                If iczt < 1 Or iczt > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
-                icstr &= Mid(.Body, 1, iczt - 1)
-                .Body = Mid(.Body, iczt + 1)
-                icstr &= "cid:TNMSBACKGROUNDSOUND"
-                iczt = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                If iczt < 1 Then GoTo lxlast
-                bscStr = Mid(.Body, 1, iczt - 1)
-                .Body = Mid(.Body, iczt + 1)
+                pos = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
+                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
+                scanned &= Mid(.Body, 1, pos + 2)
+                .Body = Mid(.Body, pos + 3)
+                pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
+                scanned &= Mid(.Body, 1, pos - 1)
+                .Body = Mid(.Body, pos + 1)
+                scanned &= "cid:TNMSBACKGROUNDSOUND"
+                pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
+                If pos < 1 Then GoTo lxlast
+                bgSoundPath = Mid(.Body, 1, pos - 1)
+                .Body = Mid(.Body, pos + 1)
 lxlast:
                 ' What was scanned comes back in front of the rest, also when the tag has no
                 ' double-quoted src.
-                .Body = icstr & .Body
+                .Body = scanned & .Body
 processes:
                 RaiseEvent Progress(8, "Sending the content...")
                 msgtmp &= "charset=" & Chr(34) & "utf-8" & Chr(34) & vbCrLf
@@ -642,39 +641,38 @@ processes:
                 ' lines of 76 characters, as are the files below.
                 SendData(Convert.ToBase64String(Encoding.UTF8.GetBytes(.Body), Base64FormattingOptions.InsertLineBreaks))
                 RaiseEvent Progress(9, "Sending the inner resources...")
-                isxt = icfiles.Count
-                For iczt = 1 To isxt
+                For pos = 1 To imageFiles.Count
                     SendData(vbCrLf)
                     SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
                     SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
                     SendData("Content-Transfer-Encoding: base64" & vbCrLf)
-                    ' Collection indexes start at 1, so icfiles(1) gets
+                    ' Collection indexes start at 1, so imageFiles(1) gets
                     ' <TNMSINNERRESOURCES00>. This matches the numbering in the image loop.
-                    SendData("Content-ID: <TNMSINNERRESOURCES" & Format(iczt - 1, "00") & ">" & vbCrLf)
+                    SendData("Content-ID: <TNMSINNERRESOURCES" & Format(pos - 1, "00") & ">" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(icfiles(iczt), FileInfo)).FullName), Base64FormattingOptions.InsertLineBreaks))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(imageFiles(pos), FileInfo)).FullName), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 Next
                 RaiseEvent Progress(10, "Sending the background picture...")
-                If bfstStr.Length > 0 Then
+                If bgPicturePath.Length > 0 Then
                     SendData(vbCrLf)
                     SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
                     SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
                     SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                     SendData("Content-ID: <TNMSBACKGROUNDPICTURE>" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bfstStr), Base64FormattingOptions.InsertLineBreaks))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bgPicturePath), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 End If
                 RaiseEvent Progress(11, "Sending the backgroud sound...")
-                If Len(bscStr) > 0 Then
+                If Len(bgSoundPath) > 0 Then
                     SendData(vbCrLf)
                     SendData("--====000TALMELIX.Net.Mail.SMTPSeparator====" & vbCrLf)
                     SendData("Content-Type: application/octet-stream; name=" & Chr(34) & "f" & Chr(34) & vbCrLf)
                     SendData("Content-Transfer-Encoding: base64" & vbCrLf)
                     SendData("Content-ID: <TNMSBACKGROUNDSOUND>" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bscStr), Base64FormattingOptions.InsertLineBreaks))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(bgSoundPath), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 End If
                 RaiseEvent Progress(12, "Sending the attachments...")
@@ -707,17 +705,17 @@ processes:
             End With
         Catch ex As Exception
             RaiseEvent ErrorOccurred(ex.ToString)
-            msg.Body = OrigStr
+            msg.Body = origBody
             Return False
         End Try
         ' Body is restored on the success path here, in the Catch block above, and at failed
         ' below. GoTo failed is the only way to reach that label.
-        msg.Body = OrigStr
+        msg.Body = origBody
         Return True
 failed:
         ' A one-by-one send that failed at a reply clears the transaction for the next message.
         If _loggedOn Then SendData("RSET" & vbCrLf) : ReceiveData()
-        msg.Body = OrigStr
+        msg.Body = origBody
         Return False
     End Function
     ''' <summary>
