@@ -390,9 +390,9 @@ envelope:
 
                 ' To, CC and Bcc all get RCPT TO, but Bcc addresses never appear in any
                 ' header. One rejected recipient aborts the whole send.
-                For Each mts As MailAddress In .To
+                For Each addr As MailAddress In .To
 
-                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+                    SendData("RCPT TO: <" & addr.Address & ">" & vbCrLf)
 
                     If Not Left(ReceiveData, 1) = "2" Then
                         RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (To) command.")
@@ -400,9 +400,9 @@ envelope:
                     End If
 
                 Next
-                For Each mts As MailAddress In .CC
+                For Each addr As MailAddress In .CC
 
-                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+                    SendData("RCPT TO: <" & addr.Address & ">" & vbCrLf)
 
                     If Not Left(ReceiveData, 1) = "2" Then
                         RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (CC) command.")
@@ -410,9 +410,9 @@ envelope:
                     End If
 
                 Next
-                For Each mts As MailAddress In .Bcc
+                For Each addr As MailAddress In .Bcc
 
-                    SendData("RCPT TO: <" & mts.Address & ">" & vbCrLf)
+                    SendData("RCPT TO: <" & addr.Address & ">" & vbCrLf)
 
                     If Not Left(ReceiveData, 1) = "2" Then
                         RaiseEvent ErrorOccurred("Received error message when sending RCPT TO (BCC) command.")
@@ -450,9 +450,9 @@ envelope:
                 End If
                 If .To.Count > 0 Then
                     msgtmp &= "To: "
-                    For Each mts As MailAddress In .To
+                    For Each addr As MailAddress In .To
 
-                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(mts.DisplayName.Trim.Length = 0, mts.User, mts.DisplayName).ToString)) & "?=" & Chr(34) & " <" & mts.Address & ">, "
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName).ToString)) & "?=" & Chr(34) & " <" & addr.Address & ">, "
                     Next
                     ' This drops the ", " left after the last address.
                     msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
@@ -464,9 +464,9 @@ envelope:
                 msgtmp = ""
                 If .CC.Count > 0 Then
                     msgtmp &= "Cc: "
-                    For Each mts As MailAddress In .CC
+                    For Each addr As MailAddress In .CC
 
-                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(mts.DisplayName.Trim.Length = 0, mts.User, mts.DisplayName).ToString)) & "?=" & Chr(34) & " <" & mts.Address & ">, "
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName).ToString)) & "?=" & Chr(34) & " <" & addr.Address & ">, "
                     Next
                     msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
                     SendData(msgtmp)
