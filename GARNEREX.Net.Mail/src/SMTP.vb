@@ -526,7 +526,7 @@ envelope:
                     msgtmp = "Content-Type: text/plain; "
                     ' Plain text skips all resource rewriting. msgtmp still holds the partial
                     ' Content-Type, which the charset line completes.
-                    GoTo processes
+                    GoTo content
                 End If
 
 
@@ -574,8 +574,8 @@ envelope:
                 pos = InStr(1, LCase(.Body), "background=" & Chr(34), CompareMethod.Binary)
                 If pos < 1 Then
                     pos = InStr(1, LCase(.Body), "background=", CompareMethod.Binary)
-                    If pos < 1 Then GoTo last1
-                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo last1
+                    If pos < 1 Then GoTo bgSound
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo bgSound
                     scanned &= Mid(.Body, 1, pos + 10)
                     .Body = Mid(.Body, pos + 11)
                     pos = InStr(1, .Body, " ", CompareMethod.Binary)
@@ -593,7 +593,7 @@ envelope:
 
 
                 Else
-                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo last1
+                    If RegularExpressions.Regex.IsMatch(Mid(.Body, pos + 10), SchemeRef) Then GoTo bgSound
                     scanned &= Mid(.Body, 1, pos + 10)
                     ' The opening and closing quotes are both dropped. For example,
                     ' background="bg.jpg"> becomes background=cid:TNMSBACKGROUNDPICTURE>.
@@ -602,34 +602,34 @@ envelope:
                     bgPicturePath = Mid(.Body, 1, pos - 1)
                     .Body = scanned & "cid:TNMSBACKGROUNDPICTURE" & Mid(.Body, pos + 1)
                 End If
-last1:
+bgSound:
                 RaiseEvent Progress(7, "Processing the background sound...")
                 scanned = ""
                 ' Only the first <BGSOUND tag is handled, and only a double-quoted src. The
                 ' quotes are dropped as they are for the background.
                 pos = InStr(1, UCase(.Body), "<BGSOUND", CompareMethod.Binary)
-                If pos < 1 Then GoTo lxlast
+                If pos < 1 Then GoTo soundDone
                 scanned &= Mid(.Body, 1, pos + 7)
                 .Body = Mid(.Body, pos + 8)
                 ' The src and its opening quote must come before the tag's ">".
                 pos = InStr(1, LCase(.Body), "src", CompareMethod.Binary)
-                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
+                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo soundDone
                 scanned &= Mid(.Body, 1, pos + 2)
                 .Body = Mid(.Body, pos + 3)
                 pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo lxlast
+                If pos < 1 Or pos > InStr(1, .Body, ">", CompareMethod.Binary) Then GoTo soundDone
                 scanned &= Mid(.Body, 1, pos - 1)
                 .Body = Mid(.Body, pos + 1)
                 scanned &= "cid:TNMSBACKGROUNDSOUND"
                 pos = InStr(1, .Body, Chr(34), CompareMethod.Binary)
-                If pos < 1 Then GoTo lxlast
+                If pos < 1 Then GoTo soundDone
                 bgSoundPath = Mid(.Body, 1, pos - 1)
                 .Body = Mid(.Body, pos + 1)
-lxlast:
+soundDone:
                 ' What was scanned comes back in front of the rest, also when the tag has no
                 ' double-quoted src.
                 .Body = scanned & .Body
-processes:
+content:
                 RaiseEvent Progress(8, "Sending the content...")
                 msgtmp &= "charset=" & Chr(34) & "utf-8" & Chr(34) & vbCrLf
                 SendData(msgtmp)
