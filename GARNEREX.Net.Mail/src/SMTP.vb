@@ -438,13 +438,13 @@ envelope:
                     ' Display names go as UTF-8 Base64 encoded words. An empty name falls back
                     ' to the User part of the address. For example, "Ann" becomes
                     ' =?UTF-8?B?QW5u?=.
-                    msgtmp = "Reply-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.ReplyTo.DisplayName.Trim.Length = 0, .ReplyTo.User, .ReplyTo.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .ReplyTo.Address & ">" & vbCrLf
+                    msgtmp = "Reply-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(.ReplyTo.DisplayName.Trim.Length = 0, .ReplyTo.User, .ReplyTo.DisplayName))) & "?=" & Chr(34) & " <" & .ReplyTo.Address & ">" & vbCrLf
                     SendData(msgtmp)
                     msgtmp = ""
                 End If
 
                 If .From.Address.Length > 0 Then
-                    msgtmp = "From: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
+                    msgtmp = "From: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName))) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
                     SendData(msgtmp)
                     msgtmp = ""
                 End If
@@ -452,7 +452,7 @@ envelope:
                     msgtmp &= "To: "
                     For Each addr As MailAddress In .To
 
-                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName).ToString)) & "?=" & Chr(34) & " <" & addr.Address & ">, "
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName))) & "?=" & Chr(34) & " <" & addr.Address & ">, "
                     Next
                     ' This drops the ", " left after the last address.
                     msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
@@ -466,7 +466,7 @@ envelope:
                     msgtmp &= "Cc: "
                     For Each addr As MailAddress In .CC
 
-                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName).ToString)) & "?=" & Chr(34) & " <" & addr.Address & ">, "
+                        msgtmp &= Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(addr.DisplayName.Trim.Length = 0, addr.User, addr.DisplayName))) & "?=" & Chr(34) & " <" & addr.Address & ">, "
                     Next
                     msgtmp = Left(msgtmp, msgtmp.Length - 2) & vbCrLf
                     SendData(msgtmp)
@@ -503,9 +503,9 @@ envelope:
                 If .Receipt Then
 
                     If .ReceiptReceiver.Address.Trim.Length = 0 Then
-                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
+                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(.From.DisplayName.Trim.Length = 0, .From.User, .From.DisplayName))) & "?=" & Chr(34) & " <" & .From.Address & ">" & vbCrLf
                     Else
-                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(IIf(.ReceiptReceiver.DisplayName.Trim.Length = 0, .ReceiptReceiver.User, .ReceiptReceiver.DisplayName).ToString)) & "?=" & Chr(34) & " <" & .ReceiptReceiver.Address & ">" & vbCrLf
+                        msgtmp = "Disposition-Notification-To: " & Chr(34) & "=?UTF-8?B?" & Convert.ToBase64String(Encoding.UTF8.GetBytes(If(.ReceiptReceiver.DisplayName.Trim.Length = 0, .ReceiptReceiver.User, .ReceiptReceiver.DisplayName))) & "?=" & Chr(34) & " <" & .ReceiptReceiver.Address & ">" & vbCrLf
                     End If
                     SendData(msgtmp)
                 End If
@@ -650,7 +650,7 @@ content:
                     ' <TNMSINNERRESOURCES00>. This matches the numbering in the image loop.
                     SendData("Content-ID: <TNMSINNERRESOURCES" & Format(pos - 1, "00") & ">" & vbCrLf)
                     SendData(vbCrLf)
-                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes((CType(imageFiles(pos), FileInfo)).FullName), Base64FormattingOptions.InsertLineBreaks))
+                    SendData(Convert.ToBase64String(IO.File.ReadAllBytes(CType(imageFiles(pos), FileInfo).FullName), Base64FormattingOptions.InsertLineBreaks))
                     SendData(vbCrLf)
                 Next
                 RaiseEvent Progress(10, "Sending the background picture...")
@@ -747,7 +747,7 @@ failed:
             If Not _sslStream Is Nothing Then
                 If _sslStream.IsAuthenticated Then
 
-                    _sslStream.Write(System.Text.Encoding.UTF8.GetBytes(data))
+                    _sslStream.Write(Encoding.UTF8.GetBytes(data))
                     _sslStream.Flush()
                     Return
 
