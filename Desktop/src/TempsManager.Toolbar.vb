@@ -68,31 +68,31 @@ Partial Public Class TempsManager
                     Application.DoEvents()
                     SendKeys.Send("^f")
                 Else
-                    Dim saw As String = String.Empty
+                    Dim findWhat As String = String.Empty
                     ' The text is trimmed, so a selection with surrounding spaces no longer equals
                     ' SelectedText, and the search starts from the beginning.
                     If tbBody.SelectedText.Length < 1 Then
-                        saw = InputBox(SelfService.Nosa("find_what")).Trim
+                        findWhat = InputBox(SelfService.Nosa("find_what")).Trim
                     Else
-                        saw = tbBody.SelectedText.Trim
+                        findWhat = tbBody.SelectedText.Trim
                     End If
-                    If saw.Length < 1 Then Exit Sub
+                    If findWhat.Length < 1 Then Exit Sub
 
-                    Dim inum As Integer = -1
-                    If tbBody.SelectedText = saw Then
+                    Dim foundAt As Integer = -1
+                    If tbBody.SelectedText = findWhat Then
                         ' If the selection already equals the search text, the search resumes
                         ' right after it, so repeated clicks find the next match. InStr is
                         ' 1-based: with selection start 4 and length 3, the search starts at
                         ' position 8, and the result minus 1 turns it back into a 0-based index. A
                         ' miss returns 0, which becomes -1.
-                        inum = InStr(tbBody.SelectionStart + tbBody.SelectionLength + 1, tbBody.Text, saw) - 1
+                        foundAt = InStr(tbBody.SelectionStart + tbBody.SelectionLength + 1, tbBody.Text, findWhat) - 1
                     Else
-                        inum = InStr(tbBody.Text, saw) - 1
+                        foundAt = InStr(tbBody.Text, findWhat) - 1
                     End If
 
-                    If inum > -1 Then
-                        tbBody.SelectionStart = inum
-                        tbBody.SelectionLength = saw.Length
+                    If foundAt > -1 Then
+                        tbBody.SelectionStart = foundAt
+                        tbBody.SelectionLength = findWhat.Length
 
                         tbBody.Select()
                     End If
@@ -145,10 +145,10 @@ Partial Public Class TempsManager
     Private Sub Buttons_Click(sender As Object, e As EventArgs) Handles bHide.Click, bShow.Click, bImg.Click, bLink.Click, bRLink.Click, bRight.Click, bLeft.Click, bCenter.Click, bInc.Click, bSymbol.Click, bNum.Click, bDec.Click, bBack.Click, bUnderline.Click, bFore.Click, bItalic.Click, bBold.Click, bCls.Click, bDel.Click, bRun.Click, bFiles.Click, bLine.Click, bBackground.Click
         If Not Declarer.startPath Like "*Debug" Then On Error Resume Next
 
-        Dim bit As Control = CType(sender, Control)
+        Dim btn As Control = CType(sender, Control)
         ' Any button click closes an open colour panel.
         pColor.Visible = False
-        Select Case bit.Name
+        Select Case btn.Name
             Case "bBold"
                 wbDesign.Document.ExecCommand("Bold", False, vbNull)
             Case "bItalic"
@@ -208,17 +208,17 @@ Partial Public Class TempsManager
             Case "bBackground"
                 cms.Show(bBackground, 0, bBackground.Height)
             Case "bHide", "bShow"
-                lbTemps.Visible = bit.Name = "bShow"
+                lbTemps.Visible = btn.Name = "bShow"
 
-                bit.Visible = False
-                bShow.Visible = bit.Name = "bHide"
-                bHide.Visible = bit.Name = "bShow"
+                btn.Visible = False
+                bShow.Visible = btn.Name = "bHide"
+                bHide.Visible = btn.Name = "bShow"
 
                 ' With the list hidden, pAll fills the client width with 9-pixel margins. With the
                 ' list shown, it starts to the right of the list. For example, with a client width
                 ' of 800 and a list width of 150, pAll gets left 168 and width 623.
-                pAll.Left = IIf(bit.Name = "bHide", 9, 18 + lbTemps.Width)
-                pAll.Width = IIf(bit.Name = "bHide",
+                pAll.Left = IIf(btn.Name = "bHide", 9, 18 + lbTemps.Width)
+                pAll.Width = IIf(btn.Name = "bHide",
                                  ClientSize.Width - 18,
                                  ClientSize.Width - pAll.Left - 9)
                 tbSubject.Width = pAll.Width - tbSubject.Left
@@ -234,12 +234,12 @@ Partial Public Class TempsManager
                 wbPreview.Width = wbDesign.Width
                 tbBody.Width = pAll.Width
             Case "bFiles"
-                Dim frm = New OpenFileDialog
-                frm.Filter = SelfService.Nosa("all_files")
-                frm.Multiselect = True
+                Dim ofd = New OpenFileDialog
+                ofd.Filter = SelfService.Nosa("all_files")
+                ofd.Multiselect = True
 
-                frm.ShowDialog()
-                Dim fs() As String = frm.FileNames
+                ofd.ShowDialog()
+                Dim fs() As String = ofd.FileNames
                 ' Cancelling the dialog leaves FileNames empty, so nothing is attached.
                 If fs.Length < 1 Then Exit Sub
 
