@@ -260,17 +260,17 @@ Partial Public Class TempsManager
                     ElseIf FileIO.FileSystem.FileExists(origContent.Substring(2)) Then
                         ' The file is read in the system's default ANSI code page.
                         Dim iStream As New StreamReader(origContent.Substring(2), System.Text.Encoding.Default)
-                        Dim sX As String = iStream.ReadToEnd
+                        Dim sText As String = iStream.ReadToEnd
                         iStream.Close()
                         If Strings.Right(origContent.Substring(2).ToLower, 4) = ".htm" OrElse Strings.Right(origContent.Substring(2).ToLower, 5) = ".html" Then
-                            wbDesign.DocumentText = sX
+                            wbDesign.DocumentText = sText
                             ' DoEvents lets the browser load the HTML before its body text is
                             ' read.
                             Application.DoEvents()
                             tbBody.Text = wbDesign.Document.Body.InnerText
                         Else
-                            tbBody.Text = sX
-                            wbDesign.DocumentText = "<html><body><font face=""" & defFont & """ size=" & sSize & ">" & sX & "</font></body></html>"
+                            tbBody.Text = sText
+                            wbDesign.DocumentText = "<html><body><font face=""" & defFont & """ size=" & sSize & ">" & sText & "</font></body></html>"
                         End If
                         tbSource.Text = wbDesign.DocumentText
                         wbPreview.DocumentText = wbDesign.DocumentText
@@ -435,7 +435,6 @@ Partial Public Class TempsManager
 
     Private Sub LoadTempNames()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim sSQL As String = String.Empty
         lbTemps.Items.Clear()
         lbTemps.Items.Add("")
         lbTemps.Items.Add(Nosa("bbt"))
