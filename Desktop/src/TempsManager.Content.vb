@@ -21,8 +21,6 @@ Partial Public Class TempsManager
         Dim lvi As ListViewItem
         Dim filesForAttach() As String
 
-        Dim imagesNum As Integer = 0
-
         ' Both flags stay off while the fields are filled and are set again at the end. With
         ' errors resumed, the end is still reached.
         _needExchangeText = False
@@ -61,8 +59,7 @@ Partial Public Class TempsManager
                 ' Icons are removed from the last index down so the remaining indices stay valid
                 ' during the loop. The list is cleared just before, so no item still points at a
                 ' removed icon.
-                imagesNum = ilAtts.Images.Count - 1
-                For i As Integer = imagesNum To 0 Step -1
+                For i As Integer = ilAtts.Images.Count - 1 To 0 Step -1
                     ilAtts.Images.RemoveAt(i)
                 Next
 
@@ -396,7 +393,7 @@ Partial Public Class TempsManager
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub tlv_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
+    Private Sub tlvAtts_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tlvAtts.DragDrop
         If Not startPath Like "*Debug" Then
             On Error Resume Next
         End If
@@ -556,9 +553,9 @@ NextAtt:
                         End If
                     End If
 
-                    For Each inde In .DropDownItems
-                        If TypeOf inde Is ToolStripMenuItem Then
-                            With CType(inde, ToolStripMenuItem)
+                    For Each child In .DropDownItems
+                        If TypeOf child Is ToolStripMenuItem Then
+                            With CType(child, ToolStripMenuItem)
                                 If .AccessibleDescription IsNot Nothing Then
                                     If .AccessibleDescription.Length > 0 Then
                                         .Text = Nosa(.AccessibleDescription)
@@ -585,7 +582,7 @@ NextAtt:
         Next
 
         For Each oItem As Control In pAll.Controls
-            With CType(oItem, Control)
+            With oItem
                 If .AccessibleDescription IsNot Nothing Then
                     If .AccessibleDescription.Length > 0 Then
                         .Text = Nosa(.AccessibleDescription)
@@ -602,8 +599,8 @@ NextAtt:
 
             If TypeOf oItem Is Panel Then
                 ' Only one level of nested panels inside pAll is translated.
-                For Each inde As Control In oItem.Controls
-                    With CType(inde, Control)
+                For Each child As Control In oItem.Controls
+                    With child
                         If .AccessibleDescription IsNot Nothing Then
                             If .AccessibleDescription.Length > 0 Then
                                 .Text = Nosa(.AccessibleDescription)
@@ -612,7 +609,7 @@ NextAtt:
 
                         If .AccessibleName IsNot Nothing Then
                             If .AccessibleName.Length > 0 Then
-                                tt.SetToolTip(inde, Nosa(.AccessibleName))
+                                tt.SetToolTip(child, Nosa(.AccessibleName))
                             End If
                         End If
                     End With
@@ -630,7 +627,7 @@ NextAtt:
 
 
         For Each oItem As Control In pColor.Controls
-            With CType(oItem, Control)
+            With oItem
                 If .AccessibleDescription IsNot Nothing Then
                     If .AccessibleDescription.Length > 0 Then
                         .Text = Nosa(.AccessibleDescription)
@@ -640,7 +637,7 @@ NextAtt:
         Next
 
         For Each oItem As Control In pHTMLToolbar.Controls
-            With CType(oItem, Control)
+            With oItem
                 If .AccessibleName IsNot Nothing Then
                     If .AccessibleName.Length > 0 Then
                         tt.SetToolTip(oItem, Nosa(.AccessibleName))
