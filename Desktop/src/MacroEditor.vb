@@ -78,13 +78,13 @@ Partial Public Class MacroEditor
         Else
             ' A locked name cannot change, so no duplicate check is needed.
             If tbName.Enabled = False Then r = True : Return r
-            Dim th As Integer
+            Dim listHit As Integer
             For Each lvi As ListViewItem In MacrosManager.tlv.Items
-                ' The list match is exact and case-sensitive; th adds list hits to the stored
+                ' The list match is exact and case-sensitive; listHit adds a list match to the stored
                 ' count.
-                If lvi.Text = tbName.Text.Trim Then th = 1 : Exit For
+                If lvi.Text = tbName.Text.Trim Then listHit = 1 : Exit For
             Next
-            If ss.Count("macros", "'" & tbName.Text.Trim.Replace("'", "''") & "' = name") + th > 0 Then
+            If ss.Count("macros", "'" & tbName.Text.Trim.Replace("'", "''") & "' = name") + listHit > 0 Then
                 ' The mode is read from the title, so the add title must equal Nosa("add_macro")
                 ' exactly; the edit title appends the name and never matches.
                 If Me.Text = SelfService.Nosa("add_macro") Then
@@ -110,32 +110,32 @@ Partial Public Class MacroEditor
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If CheckData() = False Then Return False
-        Dim pstr As String
+        Dim category As String
         ' Index 0 (my_info) is stored as "M" and any other index as "O", so the item order in
         ' LoadLangText matters.
-        pstr = IIf(cbCate.SelectedIndex = 0, "M", "O").ToString
+        category = IIf(cbCate.SelectedIndex = 0, "M", "O").ToString
         ' A write that fails (a locked file, for example) shows its error, and Save returns False
         ' with the list unchanged.
         Err.Clear()
         If Me.Text = SelfService.Nosa("add_macro") Then
-            ss.Modify("INSERT INTO macros(name, text, category, preset) SELECT '" & tbName.Text.Trim.Replace("'", "''") & "', '" & tbText.Text.Trim.Replace("'", "''") & "', '" & pstr & "', 'N'")
+            ss.Modify("INSERT INTO macros(name, text, category, preset) SELECT '" & tbName.Text.Trim.Replace("'", "''") & "', '" & tbText.Text.Trim.Replace("'", "''") & "', '" & category & "', 'N'")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             Dim alvi As New ListViewItem(tbName.Text.Trim)
             alvi.SubItems.Add(tbText.Text.Trim)
             alvi.SubItems.Add(cbCate.Text)
             MacrosManager.tlv.Items.Add(alvi)
         Else
-            Dim tStr As String = "UPDATE macros SET text = '"
+            Dim sql As String = "UPDATE macros SET text = '"
             Dim lvi As ListViewItem = MacrosManager.tlv.SelectedItems(0)
             If tbName.Enabled = True Then        'macro name(s) changed
                 ' The WHERE uses the old name from the list item, since the row still holds it.
-                tStr &= tbText.Text.Trim.Replace("'", "''") & "', name = '" & tbName.Text.Trim.Replace("'", "''") & "', category = '" & pstr & "' WHERE '" & _
+                sql &= tbText.Text.Trim.Replace("'", "''") & "', name = '" & tbName.Text.Trim.Replace("'", "''") & "', category = '" & category & "' WHERE '" & _
                     lvi.Text.Replace("'", "''") & "' = name"
             Else                                 'only content changed
-                tStr &= tbText.Text.Trim.Replace("'", "''") & "', category = '" & pstr & "' WHERE '" & _
+                sql &= tbText.Text.Trim.Replace("'", "''") & "', category = '" & category & "' WHERE '" & _
                     lvi.Tag.ToString.Replace("'", "''") & "' = name"
             End If
-            ss.Modify(tStr)
+            ss.Modify(sql)
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             ' This must run before lvi.Text is overwritten, which is where the old name comes
             ' from.

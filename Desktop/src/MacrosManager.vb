@@ -17,8 +17,8 @@ Public Class MacrosManager
 
     Sub Buttons_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bAdd.Click, bEdit.Click, bDel.Click
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim vbb As Control = CType(sender, Control)
-        Select Case vbb.Name
+        Dim btn As Control = CType(sender, Control)
+        Select Case btn.Name
             Case "bAdd"
                 Me.Tag = "A"
                 MacroEditor.ShowDialog()
@@ -211,11 +211,11 @@ Public Class MacrosManager
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
         Me.Text = Nosa(Me.AccessibleDescription)
-        For Each t As Control In Me.Controls
-            If t.AccessibleDescription IsNot Nothing Then
-                If t.AccessibleDescription.Length > 0 Then t.Text = Nosa(t.AccessibleDescription)
+        For Each c As Control In Me.Controls
+            If c.AccessibleDescription IsNot Nothing Then
+                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
             End If
-        Next t
+        Next c
         For Each ct As ColumnHeader In tlv.Columns
             If ct.Tag IsNot Nothing Then
                 If ct.Tag.ToString.Length > 0 Then ct.Text = Nosa(ct.Tag.ToString)
@@ -223,12 +223,12 @@ Public Class MacrosManager
         Next ct
         ' Spare width beyond 40 px is split 30/30/40 across the columns. With 650 width and 619
         ' used, the spare is 31, so nothing changes.
-        Dim R As Integer = tlv.Width - tlv.Columns.Item(0).Width - tlv.Columns.Item(1).Width - tlv.Columns.Item(2).Width
-        If R > 40 Then
-            R = R - 40
-            tlv.Columns.Item(0).Width += CInt(R * 0.3)
-            tlv.Columns.Item(1).Width += CInt(R * 0.3)
-            tlv.Columns.Item(2).Width += CInt(R * 0.4)
+        Dim spare As Integer = tlv.Width - tlv.Columns.Item(0).Width - tlv.Columns.Item(1).Width - tlv.Columns.Item(2).Width
+        If spare > 40 Then
+            spare = spare - 40
+            tlv.Columns.Item(0).Width += CInt(spare * 0.3)
+            tlv.Columns.Item(1).Width += CInt(spare * 0.3)
+            tlv.Columns.Item(2).Width += CInt(spare * 0.4)
         End If
     End Sub
 
