@@ -35,11 +35,9 @@ Public Class QueueLogManager
 
         Select Case CType(sender, Control).Name
             Case "bDel"
-                Dim today As Date
-                today = Microsoft.VisualBasic.Today
                 ' Both sides are "yyyy-MM-dd" strings, so text order matches date order. A row may
                 ' be deleted only if its sent date is on or before today minus 15 days.
-                If Format(today.AddDays(-15), "yyyy-MM-dd") < tlv.SelectedItems(0).SubItems(1).Text.Substring(0, 10) Then
+                If Format(Microsoft.VisualBasic.Today.AddDays(-15), "yyyy-MM-dd") < tlv.SelectedItems(0).SubItems(1).Text.Substring(0, 10) Then
                     MsgBox(SelfService.Nosa("log15"), MsgBoxStyle.Information) : Exit Sub
                 End If
                 If MsgBox(SelfService.Nosa("del_log_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
@@ -88,8 +86,8 @@ Public Class QueueLogManager
                 ' used below.
                 Dim dt As DataTable = ss.RetrieveSet("SELECT sn, senttime, account, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo FROM queuelog WHERE sn = " & CLng(Val(tlv.SelectedItems(0).Text)))
                 If dt.Rows.Count > 0 Then
-                    Dim temp As String
-                    temp = "** Contacts" & vbCrLf & _
+                    Dim recipients As String
+                    recipients = "** Contacts" & vbCrLf & _
                     "* To" & vbCrLf & dt.Rows(0).Item(8).ToString & vbCrLf & vbCrLf & _
                     "* CC" & vbCrLf & dt.Rows(0).Item(9).ToString & vbCrLf & vbCrLf & _
                     "* BCC" & vbCrLf & dt.Rows(0).Item(10).ToString & vbCrLf & vbCrLf & _
@@ -99,9 +97,9 @@ Public Class QueueLogManager
                     "* CC" & vbCrLf & dt.Rows(0).Item(13).ToString & vbCrLf & vbCrLf & _
                     "* BCC" & vbCrLf & dt.Rows(0).Item(14).ToString & vbCrLf & vbCrLf & _
                     "* One by One" & vbCrLf & dt.Rows(0).Item(15).ToString
-                    If MsgBox(temp & vbCrLf & vbCrLf & SelfService.Nosa("copy_info"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+                    If MsgBox(recipients & vbCrLf & vbCrLf & SelfService.Nosa("copy_info"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         Clipboard.Clear()
-                        Clipboard.SetText(temp)
+                        Clipboard.SetText(recipients)
                     End If
                 End If
             Case "bFR"
