@@ -4,8 +4,8 @@ Module Searcher
     Sub Start()
         On Error Resume Next
         Dim sql As String = String.Empty
-        Dim quettos As String = String.Empty
-        Dim quetccos As String = String.Empty
+        Dim contactList As String = String.Empty
+        Dim empList As String = String.Empty
         Dim wherecond As String = String.Empty
         Dim wherecond2 As String = String.Empty
         Dim ds, ds2 As DataTable
@@ -16,7 +16,7 @@ Module Searcher
         Dim wherebd2 As String = String.Empty
         Dim aheads As Integer
         Dim col As Collection
-        Dim signifdatedt As String
+        Dim festName As String
 
         Do
             Call SelfService.ReadSettings()
@@ -109,22 +109,22 @@ Module Searcher
 
                 For Each dr As DataRow In ds2.Rows
                     Err.Clear()
-                    signifdatedt = dr.Item(0).ToString
-                    If signifdatedt Like "_*_" Then signifdatedt = SelfService.Nosa(signifdatedt)
+                    festName = dr.Item(0).ToString
+                    If festName Like "_*_" Then festName = SelfService.Nosa(festName)
 
                     If dr.Item(1).ToString.Length > 0 Then
                         md = dr.Item(1).ToString
                         If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
                         For Each d As String In col
                             If md = Right(d, 5) Then
-                                typedates = d & vbTab & "F" & vbTab & signifdatedt.Replace("'", "''")
+                                typedates = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                 Exit For
                             End If
                         Next
                     Else
                         For Each d As String In col
                             If TDateTime.GetWeekdayOrdinal(CDate(d)) Like "*" & dr.Item(2).ToString & "*" Then
-                                typedates = d & vbTab & "F" & vbTab & signifdatedt.Replace("'", "''")
+                                typedates = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                 Exit For
                             End If
                         Next
@@ -135,65 +135,65 @@ Module Searcher
 
                     Select Case dr.Item(4).ToString
                         Case "A"
-                            quettos = vbTab
-                            quetccos = vbTab
+                            contactList = vbTab
+                            empList = vbTab
                             sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, lname, nickname, title, gender, category, template, cc, bcc FROM contacts" + wherecond
                             ds = ss.RetrieveSet(sql)
                             For Each dr2 As DataRow In ds.Rows
-                                quettos += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
+                                contactList += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
                             Next
 
                             sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, a.bcc, b.name FROM emps a, enterstruc b WHERE a.dept = b.id" + wherecond2
                             ds = ss.RetrieveSet(sql)
                             For Each dr2 As DataRow In ds.Rows
-                                quetccos += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
+                                empList += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
                             Next
 
-                            If quettos = vbTab Then
-                                quettos = ""
+                            If contactList = vbTab Then
+                                contactList = ""
                             Else
                             End If
-                            If quetccos = vbTab Then
-                                quetccos = ""
+                            If empList = vbTab Then
+                                empList = ""
                             Else
                             End If
                         Case "C"
-                            quettos = vbTab
-                            quetccos = ""
+                            contactList = vbTab
+                            empList = ""
 
                             sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, lname, nickname, title, gender, category, template, cc, bcc FROM contacts" + wherecond
                             ds = ss.RetrieveSet(sql)
                             For Each dr2 As DataRow In ds.Rows
-                                quettos += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
+                                contactList += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
                             Next
-                            If quettos = vbTab Then
-                                quettos = ""
+                            If contactList = vbTab Then
+                                contactList = ""
                             Else
                             End If
                         Case "E"
-                            quettos = ""
-                            quetccos = vbTab
+                            contactList = ""
+                            empList = vbTab
 
                             sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, a.bcc, b.name FROM emps a, enterstruc b WHERE a.dept = b.id" + wherecond2
                             ds = ss.RetrieveSet(sql)
                             For Each dr2 As DataRow In ds.Rows
-                                quetccos += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
+                                empList += dr2.Item(0).ToString + " <" + dr2.Item(1).ToString + ">" + vbTab
                             Next
 
-                            If quetccos = vbTab Then
-                                quetccos = ""
+                            If empList = vbTab Then
+                                empList = ""
                             Else
                             End If
                         Case "D"
-                            quettos = dr.Item(5).ToString
-                            quetccos = dr.Item(6).ToString
+                            contactList = dr.Item(5).ToString
+                            empList = dr.Item(6).ToString
                         Case Else
                     End Select
                     ' A failed query leaves the previous query's rows in ds, so the festival is logged instead of queued.
                     If Err.Number <> 0 Then
                         ' Read before NewNow, whose own error handling clears Err.
                         Dim errDesc As String = Err.Description
-                        SelfService.WriteLog(Format(SelfService.NewNow(), "D") & " " & Format(SelfService.NewNow(), "T") & " " & signifdatedt & vbCrLf & errDesc)
+                        SelfService.WriteLog(Format(SelfService.NewNow(), "D") & " " & Format(SelfService.NewNow(), "T") & " " & festName & vbCrLf & errDesc)
                     ElseIf ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
                         sn = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
                         sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " _
@@ -201,14 +201,14 @@ Module Searcher
                                 + "'" + dr.Item(3).ToString.Replace("'", "''") + "', " _
                                 + "'" + typedates + "', " _
                                 + "'W', '', 0, " _
-                                + "'" + IIf(festSM = "T", quettos, "").ToString.Replace("'", "''") + "', " _
+                                + "'" + IIf(festSM = "T", contactList, "").ToString.Replace("'", "''") + "', " _
                                 + "'', " _
-                                + "'" + IIf(festSM = "B", quettos, "").ToString.Replace("'", "''") + "', " _
-                                + "'" + IIf(festSM = "O", quettos, "").ToString.Replace("'", "''") + "', " _
-                                + "'" + IIf(festSM = "T", quetccos, "").ToString.Replace("'", "''") + "', " _
+                                + "'" + IIf(festSM = "B", contactList, "").ToString.Replace("'", "''") + "', " _
+                                + "'" + IIf(festSM = "O", contactList, "").ToString.Replace("'", "''") + "', " _
+                                + "'" + IIf(festSM = "T", empList, "").ToString.Replace("'", "''") + "', " _
                                 + "'', " _
-                                + "'" + IIf(festSM = "B", quetccos, "").ToString.Replace("'", "''") + "', " _
-                                + "'" + IIf(festSM = "O", quetccos, "").ToString.Replace("'", "''") + "'"
+                                + "'" + IIf(festSM = "B", empList, "").ToString.Replace("'", "''") + "', " _
+                                + "'" + IIf(festSM = "O", empList, "").ToString.Replace("'", "''") + "'"
                         ss.Modify(sql)
                     End If
                 Next
