@@ -14,7 +14,6 @@ Module Searcher
         Dim typedates As String = String.Empty
         Dim wherebd As String = String.Empty
         Dim wherebd2 As String = String.Empty
-        Dim aheads As Integer
         Dim col As Collection
         Dim festName As String
 
@@ -23,9 +22,8 @@ Module Searcher
 
             wherebd = "'"
             wherebd2 = "'"
-            aheads = aheadDays
             col = New Collection
-            For i As Integer = 0 To aheads
+            For i As Integer = 0 To aheadDays
                 col.Add(Format(Today.AddDays(i), "yyyy-MM-dd"))
                 wherebd += Right(col.Item(i + 1).ToString, 5) + "', '"
                 wherebd2 += TDateTime.GetWeekdayOrdinal(Today.AddDays(i)) + "!!"
