@@ -28,7 +28,7 @@ Module Searcher
                 wherebd += Right(col.Item(i + 1).ToString, 5) + "', '"
                 wherebd2 += TDateTime.GetWeekdayOrdinal(Today.AddDays(i)) + "!!"
             Next
-            If Weekday(Today, FirstDayOfWeek.Sunday) = DayOfWeek.Saturday Then
+            If Weekday(Today, FirstDayOfWeek.Sunday) = FirstDayOfWeek.Friday Then
                 If weekend2Friday Then
                     col.Add(Format(Today.AddDays(1 + aheadDays), "yyyy-MM-dd"))
                     wherebd += Right(col.Item(col.Count).ToString, 5) + "', '"
