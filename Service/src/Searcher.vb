@@ -51,7 +51,7 @@ Module Searcher
                 If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
                 For Each d As String In col
                     If md = Right(d, 5) Then
-                        typedates = d.ToString + vbTab + "BC" + vbTab _
+                        typedates = d + vbTab + "BC" + vbTab _
                         + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">"
                         Exit For
                     End If
@@ -78,7 +78,7 @@ Module Searcher
                 If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
                 For Each d As String In col
                     If md = Right(d, 5) Then
-                        typedates = d.ToString + vbTab + "BE" + vbTab _
+                        typedates = d + vbTab + "BE" + vbTab _
                         + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">"
                         Exit For
                     End If
