@@ -1,7 +1,6 @@
 Imports System.Net
 Imports System.Net.Mail
 Imports System.Text
-Imports TSSFL.Net.Mail
 Imports TSSFL.Utility
 Imports Starksoft.Net.Proxy
 
