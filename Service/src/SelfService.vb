@@ -123,11 +123,11 @@ exitTestSMTP:
         If SelfService.TestProxy(defProxy) Then
             Return defProxy
         Else
-            Dim ss1 As String = String.Empty
+            Dim sql As String = String.Empty
 
-            ss1 = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || IFNULL(user, '') || x'09' || " & _
+            sql = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || IFNULL(user, '') || x'09' || " & _
                   "IFNULL(passwd, '') AS col FROM proxies WHERE col <> '" & defProxy.Replace("'", "''") & "'"
-            Dim dt As DataTable = ss.RetrieveSet(ss1)
+            Dim dt As DataTable = ss.RetrieveSet(sql)
 
             For Each r As DataRow In dt.Rows
                 If SelfService.TestProxy(r(0).ToString) Then
@@ -155,13 +155,13 @@ exitTestSMTP:
         If SelfService.TestSMTP(defSMTPSettings, proxy) Then
             Return defSMTPSettings
         Else
-            Dim ss1 As String = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || " & _
+            Dim sql As String = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || " & _
                                                      "IFNULL(user, '') || x'09' || IFNULL(passwd, '') || x'09' || " & _
                                                      "IFNULL(dname, '') || x'09' || email || x'09' || IFNULL(receiptname, '') || x'09' || " & _
                                                      "IFNULL(receiptemail, '') || x'09' || IFNULL(sendername, '') || x'09' || IFNULL(senderemail, '') || x'09' || " & _
                                                      "IFNULL(replyname, '') || x'09' || IFNULL(replyemail, '') FROM smtps WHERE TOLOWER(email) <> '" & _
                                                      defSMTP.Replace("'", "''").ToLower & "'"
-            Dim dt As DataTable = ss.RetrieveSet(ss1)
+            Dim dt As DataTable = ss.RetrieveSet(sql)
 
             For Each r As DataRow In dt.Rows
                 If SelfService.TestSMTP(r(0).ToString, proxy) Then
@@ -179,23 +179,23 @@ exitTestSMTP:
         QueueChecker = String.Empty
 
         Dim tss() As String
-        Dim ss3 As String = String.Empty
-        ss3 = ss.Retrieve1V("SELECT template FROM queuelog WHERE sn = " & Val(sn))
-        If ss3.InStrings("BUILDIN_FEST_TEMP", "BUILDIN_BIRTHDAY_TEMP", "{DEFAULT}") Then
+        Dim field As String = String.Empty
+        field = ss.Retrieve1V("SELECT template FROM queuelog WHERE sn = " & Val(sn))
+        If field.InStrings("BUILDIN_FEST_TEMP", "BUILDIN_BIRTHDAY_TEMP", "{DEFAULT}") Then
             'Do Nothing
         Else
-            If ss.Count("templates", "TOLOWER(name) = '" & ss3.Replace("'", "''").ToLower & "'") < 1 Then
+            If ss.Count("templates", "TOLOWER(name) = '" & field.Replace("'", "''").ToLower & "'") < 1 Then
                 QueueChecker = Nosa("temp_no_exist")
                 Exit Function
             End If
         End If
 
-        ss3 = ss.Retrieve1V("SELECT typedate FROM queuelog WHERE sn = " & Val(sn))
-        If ss3 Like "*" & vbTab & "BC" & vbTab & "*" Or ss3 Like "*" & vbTab & "BE" & vbTab & "*" Then
-            tss = Split(ss3.Substring(14).Replace("'", "''").ToLower, " <")
+        field = ss.Retrieve1V("SELECT typedate FROM queuelog WHERE sn = " & Val(sn))
+        If field Like "*" & vbTab & "BC" & vbTab & "*" Or field Like "*" & vbTab & "BE" & vbTab & "*" Then
+            tss = Split(field.Substring(14).Replace("'", "''").ToLower, " <")
             tss(1) = Left(tss(1), tss(1).Length - 1)
         End If
-        If ss3 Like "*" & vbTab & "BC" & vbTab & "*" Then
+        If field Like "*" & vbTab & "BC" & vbTab & "*" Then
             'chk contact
             If ss.Count("contacts", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
                 QueueChecker = Nosa("no_con")
@@ -204,7 +204,7 @@ exitTestSMTP:
                 GoTo chk_reci
             End If
         End If
-        If ss3 Like "*" & vbTab & "BE" & vbTab & "*" Then
+        If field Like "*" & vbTab & "BE" & vbTab & "*" Then
             'chk employee
             If ss.Count("emps", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
                 QueueChecker = Nosa("no_emp")
@@ -221,14 +221,14 @@ exitTestSMTP:
         For Each dr As DataRow In dt.Rows
             fName = dr(0).ToString
             If fName Like "_*_" Then 'e.g. _new_year_
-                If Nosa(fName).ToLower = ss3.Substring(13).ToLower Then
+                If Nosa(fName).ToLower = field.Substring(13).ToLower Then
                     fExist = True
                     Exit For
                 Else
                     Continue For
                 End If
             Else
-                If fName.ToLower = ss3.Substring(13).ToLower Then
+                If fName.ToLower = field.Substring(13).ToLower Then
                     fExist = True
                     Exit For
                 End If
