@@ -318,7 +318,7 @@ exitConnectSMTP:
     ' Macros Replace
     '------------------------------------------
     Public Sub MacrosReplace(sn As Integer, ByRef tmm As TMailMessage)
-        Dim _ss As String = String.Empty
+        Dim sql As String = String.Empty
         Dim fname As String = String.Empty
         Dim lname As String = String.Empty
         Dim nname As String = String.Empty
@@ -331,17 +331,17 @@ exitConnectSMTP:
         With tmm
             If .To.Count = 1 Then
                 If ss.Count("emps", "TOLOWER(fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(email) = '" & .[To](0).Address.Replace("'", "''").ToLower & "'") > 0 Then
-                    _ss = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, " & _
+                    sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, " & _
                           "a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, " & _
                           "a.bcc, b.name FROM emps a, enterstruc b WHERE a.dept = b.id AND TOLOWER(a.fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(a.email) = '" & _
                           .[To](0).Address.Replace("'", "''").ToLower & "'"
                 Else
-                    _ss = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, " & _
+                    sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, " & _
                           "lname, nickname, title, gender, category, template, cc, " & _
                           "bcc FROM contacts WHERE TOLOWER(fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(email) = '" & _
                           .[To](0).Address.Replace("'", "''").ToLower & "'"
                 End If
-                Dim dt As DataTable = ss.RetrieveSet(_ss)
+                Dim dt As DataTable = ss.RetrieveSet(sql)
                 If dt.Rows.Count > 0 Then
                     fname = dt.Rows(0).Item(4).ToString
                     lname = dt.Rows(0).Item(6).ToString
@@ -414,8 +414,8 @@ exitConnectSMTP:
                 .Subject = .Subject.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
             End If
 
-            _ss = "SELECT typedate FROM queuelog WHERE sn = " & sn
-            q_date_type = ss.Retrieve1V(_ss)
+            sql = "SELECT typedate FROM queuelog WHERE sn = " & sn
+            q_date_type = ss.Retrieve1V(sql)
             If q_date_type Like "*" & vbTab & "F" & vbTab & "*" Then
                 .Body = .Body.Replace("{Festival Name}", Split(q_date_type, vbTab)(2))
                 .Subject = .Subject.Replace("{Festival Name}", Split(q_date_type, vbTab)(2))
