@@ -323,7 +323,7 @@ exitConnectSMTP:
         Dim lname As String = String.Empty
         Dim nname As String = String.Empty
         Dim ttitle As String = String.Empty
-        Dim bdate As String = String.Empty, bname As String = String.Empty
+        Dim bdate As String = String.Empty
         Dim mftitle As String = String.Empty
         Dim age As Integer
         Dim q_date_type As String = String.Empty
