@@ -303,8 +303,7 @@ exitConnectSMTP:
         On Error Resume Next
         Dim recCol As New MailAddressCollection
         Dim tss() As String
-        Dim tsa() As String = recips.Split(vbTab)
-        For Each mailAddr As String In tsa
+        For Each mailAddr As String In recips.Split(vbTab)
             If mailAddr.Contains(" <") AndAlso mailAddr.Contains(">") Then
                 tss = Split(mailAddr, " <")
                 tss(1) = Left(tss(1), tss(1).Length - 1)
