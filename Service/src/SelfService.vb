@@ -505,8 +505,8 @@ exitConnectSMTP:
     Public Function CheckConnection() As Boolean
         Dim wc As New WebClient
         Try
-            Dim tsv As String = wc.DownloadString(My.Settings.u_ver)
-            If tsv.Length > 2 AndAlso tsv.Length < 10 Then
+            Dim lastVer As String = wc.DownloadString(My.Settings.u_ver)
+            If lastVer.Length > 2 AndAlso lastVer.Length < 10 Then
                 CheckConnection = True
             Else
                 CheckConnection = False
