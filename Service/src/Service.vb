@@ -32,14 +32,13 @@ Public Class Service
             cfgPath &= "\ZaldaNor_Software\"
             If FileIO.FileSystem.DirectoryExists(cfgPath) Then
                 Dim di As New IO.DirectoryInfo(cfgPath)
-                Dim diArr As IO.DirectoryInfo() = di.GetDirectories()
-                For Each fi As IO.DirectoryInfo In diArr
+                For Each appDir As IO.DirectoryInfo In di.GetDirectories()
                     ' Lowercasing makes the prefix match ignore case.
-                    If fi.Name.ToLower Like "auto_mail_sender_birthday*" Then
-                        For Each fiSub As IO.DirectoryInfo In fi.GetDirectories()
-                            If fiSub.Name = "14.0.52.0" Then
-                                For Each pth As IO.FileInfo In fiSub.GetFiles()
-                                    cfgPath = pth.FullName
+                    If appDir.Name.ToLower Like "auto_mail_sender_birthday*" Then
+                        For Each verDir As IO.DirectoryInfo In appDir.GetDirectories()
+                            If verDir.Name = "14.0.52.0" Then
+                                For Each cfgFile As IO.FileInfo In verDir.GetFiles()
+                                    cfgPath = cfgFile.FullName
                                     Exit Do
                                 Next
                             End If
