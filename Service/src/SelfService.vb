@@ -1,7 +1,6 @@
 Imports System.Net
 Imports System.Net.Mail
 Imports System.Text
-Imports TSSFL.Net.Mail
 Imports TSSFL.Utility
 Imports Starksoft.Net.Proxy
 
@@ -124,11 +123,11 @@ exitTestSMTP:
         If SelfService.TestProxy(defProxy) Then
             Return defProxy
         Else
-            Dim ss1 As String = String.Empty
+            Dim sql As String = String.Empty
 
-            ss1 = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || IFNULL(user, '') || x'09' || " & _
+            sql = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || IFNULL(user, '') || x'09' || " & _
                   "IFNULL(passwd, '') AS col FROM proxies WHERE col <> '" & defProxy.Replace("'", "''") & "'"
-            Dim dt As DataTable = ss.RetrieveSet(ss1)
+            Dim dt As DataTable = ss.RetrieveSet(sql)
 
             For Each r As DataRow In dt.Rows
                 If SelfService.TestProxy(r(0).ToString) Then
@@ -156,13 +155,13 @@ exitTestSMTP:
         If SelfService.TestSMTP(defSMTPSettings, proxy) Then
             Return defSMTPSettings
         Else
-            Dim ss1 As String = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || " & _
+            Dim sql As String = "SELECT server || x'09' || port || x'09' || protocol || x'09' || auth || x'09' || " & _
                                                      "IFNULL(user, '') || x'09' || IFNULL(passwd, '') || x'09' || " & _
                                                      "IFNULL(dname, '') || x'09' || email || x'09' || IFNULL(receiptname, '') || x'09' || " & _
                                                      "IFNULL(receiptemail, '') || x'09' || IFNULL(sendername, '') || x'09' || IFNULL(senderemail, '') || x'09' || " & _
                                                      "IFNULL(replyname, '') || x'09' || IFNULL(replyemail, '') FROM smtps WHERE TOLOWER(email) <> '" & _
                                                      defSMTP.Replace("'", "''").ToLower & "'"
-            Dim dt As DataTable = ss.RetrieveSet(ss1)
+            Dim dt As DataTable = ss.RetrieveSet(sql)
 
             For Each r As DataRow In dt.Rows
                 If SelfService.TestSMTP(r(0).ToString, proxy) Then
@@ -180,23 +179,23 @@ exitTestSMTP:
         QueueChecker = String.Empty
 
         Dim tss() As String
-        Dim ss3 As String = String.Empty
-        ss3 = ss.Retrieve1V("SELECT template FROM queuelog WHERE sn = " & Val(sn))
-        If ss3.InStrings("BUILDIN_FEST_TEMP", "BUILDIN_BIRTHDAY_TEMP", "{DEFAULT}") Then
+        Dim field As String = String.Empty
+        field = ss.Retrieve1V("SELECT template FROM queuelog WHERE sn = " & Val(sn))
+        If field.InStrings("BUILDIN_FEST_TEMP", "BUILDIN_BIRTHDAY_TEMP", "{DEFAULT}") Then
             'Do Nothing
         Else
-            If ss.Count("templates", "TOLOWER(name) = '" & ss3.Replace("'", "''").ToLower & "'") < 1 Then
+            If ss.Count("templates", "TOLOWER(name) = '" & field.Replace("'", "''").ToLower & "'") < 1 Then
                 QueueChecker = Nosa("temp_no_exist")
                 Exit Function
             End If
         End If
 
-        ss3 = ss.Retrieve1V("SELECT typedate FROM queuelog WHERE sn = " & Val(sn))
-        If ss3 Like "*" & vbTab & "BC" & vbTab & "*" Or ss3 Like "*" & vbTab & "BE" & vbTab & "*" Then
-            tss = Split(ss3.Substring(14).Replace("'", "''").ToLower, " <")
+        field = ss.Retrieve1V("SELECT typedate FROM queuelog WHERE sn = " & Val(sn))
+        If field Like "*" & vbTab & "BC" & vbTab & "*" Or field Like "*" & vbTab & "BE" & vbTab & "*" Then
+            tss = Split(field.Substring(14).Replace("'", "''").ToLower, " <")
             tss(1) = Left(tss(1), tss(1).Length - 1)
         End If
-        If ss3 Like "*" & vbTab & "BC" & vbTab & "*" Then
+        If field Like "*" & vbTab & "BC" & vbTab & "*" Then
             'chk contact
             If ss.Count("contacts", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
                 QueueChecker = Nosa("no_con")
@@ -205,7 +204,7 @@ exitTestSMTP:
                 GoTo chk_reci
             End If
         End If
-        If ss3 Like "*" & vbTab & "BE" & vbTab & "*" Then
+        If field Like "*" & vbTab & "BE" & vbTab & "*" Then
             'chk employee
             If ss.Count("emps", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
                 QueueChecker = Nosa("no_emp")
@@ -222,14 +221,14 @@ exitTestSMTP:
         For Each dr As DataRow In dt.Rows
             fName = dr(0).ToString
             If fName Like "_*_" Then 'e.g. _new_year_
-                If Nosa(fName).ToLower = ss3.Substring(13).ToLower Then
+                If Nosa(fName).ToLower = field.Substring(13).ToLower Then
                     fExist = True
                     Exit For
                 Else
                     Continue For
                 End If
             Else
-                If fName.ToLower = ss3.Substring(13).ToLower Then
+                If fName.ToLower = field.Substring(13).ToLower Then
                     fExist = True
                     Exit For
                 End If
@@ -304,8 +303,7 @@ exitConnectSMTP:
         On Error Resume Next
         Dim recCol As New MailAddressCollection
         Dim tss() As String
-        Dim tsa() As String = recips.Split(vbTab)
-        For Each mailAddr As String In tsa
+        For Each mailAddr As String In recips.Split(vbTab)
             If mailAddr.Contains(" <") AndAlso mailAddr.Contains(">") Then
                 tss = Split(mailAddr, " <")
                 tss(1) = Left(tss(1), tss(1).Length - 1)
@@ -319,12 +317,12 @@ exitConnectSMTP:
     ' Macros Replace
     '------------------------------------------
     Public Sub MacrosReplace(sn As Integer, ByRef tmm As TMailMessage)
-        Dim _ss As String = String.Empty
+        Dim sql As String = String.Empty
         Dim fname As String = String.Empty
         Dim lname As String = String.Empty
         Dim nname As String = String.Empty
         Dim ttitle As String = String.Empty
-        Dim bdate As String = String.Empty, bname As String = String.Empty
+        Dim bdate As String = String.Empty
         Dim mftitle As String = String.Empty
         Dim age As Integer
         Dim q_date_type As String = String.Empty
@@ -332,17 +330,17 @@ exitConnectSMTP:
         With tmm
             If .To.Count = 1 Then
                 If ss.Count("emps", "TOLOWER(fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(email) = '" & .[To](0).Address.Replace("'", "''").ToLower & "'") > 0 Then
-                    _ss = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, " & _
+                    sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), a.fname, a.mname, " & _
                           "a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, " & _
                           "a.bcc, b.name FROM emps a, enterstruc b WHERE a.dept = b.id AND TOLOWER(a.fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(a.email) = '" & _
                           .[To](0).Address.Replace("'", "''").ToLower & "'"
                 Else
-                    _ss = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, " & _
+                    sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), fname, mname, " & _
                           "lname, nickname, title, gender, category, template, cc, " & _
                           "bcc FROM contacts WHERE TOLOWER(fullname) = '" & .[To](0).DisplayName.Replace("'", "''").ToLower & "' AND TOLOWER(email) = '" & _
                           .[To](0).Address.Replace("'", "''").ToLower & "'"
                 End If
-                Dim dt As DataTable = ss.RetrieveSet(_ss)
+                Dim dt As DataTable = ss.RetrieveSet(sql)
                 If dt.Rows.Count > 0 Then
                     fname = dt.Rows(0).Item(4).ToString
                     lname = dt.Rows(0).Item(6).ToString
@@ -415,8 +413,8 @@ exitConnectSMTP:
                 .Subject = .Subject.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
             End If
 
-            _ss = "SELECT typedate FROM queuelog WHERE sn = " & sn
-            q_date_type = ss.Retrieve1V(_ss)
+            sql = "SELECT typedate FROM queuelog WHERE sn = " & sn
+            q_date_type = ss.Retrieve1V(sql)
             If q_date_type Like "*" & vbTab & "F" & vbTab & "*" Then
                 .Body = .Body.Replace("{Festival Name}", Split(q_date_type, vbTab)(2))
                 .Subject = .Subject.Replace("{Festival Name}", Split(q_date_type, vbTab)(2))
@@ -507,8 +505,8 @@ exitConnectSMTP:
     Public Function CheckConnection() As Boolean
         Dim wc As New WebClient
         Try
-            Dim tsv As String = wc.DownloadString(My.Settings.u_ver)
-            If tsv.Length > 2 AndAlso tsv.Length < 10 Then
+            Dim lastVer As String = wc.DownloadString(My.Settings.u_ver)
+            If lastVer.Length > 2 AndAlso lastVer.Length < 10 Then
                 CheckConnection = True
             Else
                 CheckConnection = False
