@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports My
-Imports TSSFL.Net.Mail.TMailMessage
 Imports TSSFL.Utility.General
 
 Public Class ContactEditor
@@ -11,18 +10,16 @@ Public Class ContactEditor
             ' Outside a path ending in "Debug", any failing statement is skipped and the handler
             ' carries on. The same guard opens every method here.
             If Not startPath Like "*Debug" Then On Error Resume Next
-            With TryCast(sender, Control)
-                If TypeOf sender Is TextBox Then
-                    Dim tb As TextBox = CType(sender, TextBox)
-                    tb.SelectAll()
-                Else
-                    ' Only TextBoxes and cbFullName are in this Handles list, so anything that is
-                    ' not a TextBox is taken to be a ComboBox. Adding another control type to the
-                    ' list would break this cast.
-                    Dim cb As ComboBox = CType(sender, ComboBox)
-                    cb.SelectAll()
-                End If
-            End With
+            If TypeOf sender Is TextBox Then
+                Dim tb As TextBox = CType(sender, TextBox)
+                tb.SelectAll()
+            Else
+                ' Only TextBoxes and cbFullName are in this Handles list, so anything that is
+                ' not a TextBox is taken to be a ComboBox. Adding another control type to the
+                ' list would break this cast.
+                Dim cb As ComboBox = CType(sender, ComboBox)
+                cb.SelectAll()
+            End If
 
     End Sub
 
@@ -105,7 +102,7 @@ Public Class ContactEditor
     Private Function CheckData() As Boolean
 
             If Not startPath Like "*Debug" Then On Error Resume Next
-            Dim bgo As Boolean = False
+            Dim valid As Boolean = False
             If tbEmail.Text.Trim.Length = 0 Then
                 MsgBox(Nosa("need_ea"), MsgBoxStyle.Information)
                 tbEmail.Select()
@@ -141,17 +138,17 @@ Public Class ContactEditor
                         ' set this caption, so both lead to an insert.
                         If Text = Nosa("add_con") Then
                             MsgBox(Nosa("con_exist"), MsgBoxStyle.Information)
-                            cbFullName.Select() : Return bgo
+                            cbFullName.Select() : Return valid
                         ElseIf cbFullName.Text.Trim.ToLower = ContactsManager.tlv.SelectedItems.Item(0).Text.ToLower AndAlso tbEmail.Text.Trim.ToLower = ContactsManager.tlv.SelectedItems.Item(0).SubItems(1).Text.ToLower Then
                         Else
                             MsgBox(Nosa("con_exist"), MsgBoxStyle.Information)
-                            cbFullName.Select() : Return bgo
+                            cbFullName.Select() : Return valid
                         End If
                     End If
-                    bgo = True
+                    valid = True
                 End If
             End If
-            Return bgo
+            Return valid
 
     End Function
 
@@ -165,15 +162,15 @@ Public Class ContactEditor
             If tbFName.Text.Trim.Length > 0 OrElse tbMName.Text.Trim.Length > 0 Then
                 cbFullName.Items.Add(String.Concat(tbFName.Text.Trim, " ",
                                                    tbMName.Text.Trim, " ",
-                                                   tbLName.Text.Trim).ToString.Trim.Replace("  ", " "))
+                                                   tbLName.Text.Trim).Trim.Replace("  ", " "))
             End If
             If tbLName.Text.Trim.Length > 0 Then
                 cbFullName.Items.Add(String.Concat(tbLName.Text.Trim, " ",
                                                    tbFName.Text.Trim, " ",
-                                                   tbMName.Text.Trim).ToString.Trim.Replace("  ", " "))
+                                                   tbMName.Text.Trim).Trim.Replace("  ", " "))
                 cbFullName.Items.Add(String.Concat(tbLName.Text.Trim, ", ",
                                                    tbFName.Text.Trim, " ",
-                                                   tbMName.Text.Trim).ToString.Trim.Replace("  ", " "))
+                                                   tbMName.Text.Trim).Trim.Replace("  ", " "))
             End If
             ' Only in add mode are the full name and email filled in automatically. The email
             ' becomes the joined names plus "@", e.g. "AnnLee@", and it is overwritten on every

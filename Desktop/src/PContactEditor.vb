@@ -1,4 +1,4 @@
-Imports GARNEREX.General, GARNEREX.Net.Mail, GARNEREX.Db, GARNEREX.Utility, System.Windows.Forms.DateTimePickerFormat
+Imports TSSFL.Utility.General, GARNEREX.Net.Mail, TSSFL.Db, TSSFL.Utility, System.Windows.Forms.DateTimePickerFormat
 
 Public Class PContactEditor
     Private Sub Editor_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
@@ -152,12 +152,12 @@ ErrHandler:
             dtp.Focus()
         Else
             'checking cc/bcc limit
-            iCC = Split(tbCC.Text, Chr(9)).Length
+            iCC = Split(tbCC.Text, vbTab).Length
             ' Each list is split on tab characters, and a split giving fewer than 3 parts counts
             ' as 0 recipients; otherwise the count is parts minus 2. For example,
             ' "a{tab}b{tab}c{tab}d" gives 4 parts, which counts as 2.
             iCC = IIf(iCC < 3, 0, iCC - 2)
-            iBCC = Split(tbBCC.Text, Chr(9)).Length
+            iBCC = Split(tbBCC.Text, vbTab).Length
             iBCC = IIf(iBCC < 3, 0, iBCC - 2)
             ' Together CC and BCC may hold at most 96 recipients; 97 or more is rejected.
             If (iCC + iBCC) > 96 Then
@@ -200,13 +200,13 @@ ErrHandler:
         ' "Lee, Ann May".
         If tbFName.Text.Trim.Length > 0 Or tbMName.Text.Trim.Length > 0 Then
             cbFullName.Items.Add( _
-                (tbFName.Text.Trim & " " & tbMName.Text.Trim & " " & tbLName.Text.Trim).ToString.Trim)
+                (tbFName.Text.Trim & " " & tbMName.Text.Trim & " " & tbLName.Text.Trim).Trim)
         End If
         If tbLName.Text.Trim.Length > 0 Then
             cbFullName.Items.Add( _
-            (tbLName.Text.Trim & " " & tbFName.Text.Trim & " " & tbMName.Text.Trim).ToString.Trim)
+            (tbLName.Text.Trim & " " & tbFName.Text.Trim & " " & tbMName.Text.Trim).Trim)
             cbFullName.Items.Add( _
-                (tbLName.Text.Trim & ", " & tbFName.Text.Trim & " " & tbMName.Text.Trim).ToString.Trim)
+                (tbLName.Text.Trim & ", " & tbFName.Text.Trim & " " & tbMName.Text.Trim).Trim)
         End If
         ' These defaults apply only when adding. Every change to a name box replaces the full name
         ' and the email, so typing "Ann" and "Lee" sets the email to "AnnLee@".
@@ -288,48 +288,48 @@ ErrHandler:
     End Function
     Private Sub InitInter()
         If ((startPath) Like "*Debug") = False Then On Error GoTo ErrHandler
-        Dim anyZ As ListViewItem
+        Dim item As ListViewItem
         ' The caller must set the manager's Tag to "E", "C" or "A" first. Any other value leaves
         ' every field as it is.
         Dim mode As String = PContactsManager.Tag.ToString
         Select Case mode
             Case "E", "C" 'load for edit or copy
-                anyZ = PContactsManager.lv.SelectedItems(0)
+                item = PContactsManager.lv.SelectedItems(0)
                 If mode = "E" Then  'edit
                     Me.Text = ov.GetLangText("EDIT_CONTACT", "") & " - " & _
-                        anyZ.Text & " (" & anyZ.SubItems(1).Text & ")"
+                        item.Text & " (" & item.SubItems(1).Text & ")"
                 Else 'add
                     Me.Text = ADD_CONTACT
                 End If
-                tbFName.Text = anyZ.SubItems(1).Tag.ToString
-                tbMName.Text = anyZ.SubItems(2).Tag.ToString
-                tbLName.Text = anyZ.SubItems(3).Tag.ToString
+                tbFName.Text = item.SubItems(1).Tag.ToString
+                tbMName.Text = item.SubItems(2).Tag.ToString
+                tbLName.Text = item.SubItems(3).Tag.ToString
                 ' This must come after the three name boxes. Their TextChanged handler regenerates
                 ' the full name and email in add or copy mode, and these two lines restore the
                 ' stored values.
-                cbFullName.Text = anyZ.Text
-                tbEmail.Text = anyZ.SubItems(1).Text
+                cbFullName.Text = item.Text
+                tbEmail.Text = item.SubItems(1).Text
                 ' The list must show birthdays in the current culture's short date pattern. Any
                 ' other format makes ParseExact throw, and ShowErr handles it.
-                dtp.Value = Date.ParseExact(anyZ.SubItems(2).Text, "d", Application.CurrentCulture)
-                tbNickname.Text = anyZ.SubItems(4).Text
-                tbTitle.Text = anyZ.SubItems(5).Text
-                cbGender.Text = anyZ.SubItems(6).Text
-                cbCategory.Text = anyZ.SubItems(7).Text
+                dtp.Value = Date.ParseExact(item.SubItems(2).Text, "d", Application.CurrentCulture)
+                tbNickname.Text = item.SubItems(4).Text
+                tbTitle.Text = item.SubItems(5).Text
+                cbGender.Text = item.SubItems(6).Text
+                cbCategory.Text = item.SubItems(7).Text
                 ' These are the stored markers that Save writes for the default and built-in
                 ' templates. The two mappings must stay in step.
-                If anyZ.SubItems(4).Tag.ToString = "{DEFAULT}" Then
+                If item.SubItems(4).Tag.ToString = "{DEFAULT}" Then
                     cbTemp.Text = DEF_BT
-                ElseIf anyZ.SubItems(4).Tag.ToString = "BUILDIN_BIRTHDAY_TEMP" Then
+                ElseIf item.SubItems(4).Tag.ToString = "BUILDIN_BIRTHDAY_TEMP" Then
                     cbTemp.Text = BUILDIN_BT
                 Else
-                    cbTemp.Text = anyZ.SubItems(4).Tag.ToString
+                    cbTemp.Text = item.SubItems(4).Tag.ToString
                 End If
                 ' With a drop-down list, a template name that is not in the list leaves nothing
                 ' selected, so the default template is used instead.
                 If cbTemp.SelectedIndex < 0 Then cbTemp.Text = DEF_BT
-                tbCC.Text = anyZ.SubItems(5).Tag.ToString
-                tbBCC.Text = anyZ.SubItems(6).Tag.ToString
+                tbCC.Text = item.SubItems(5).Tag.ToString
+                tbBCC.Text = item.SubItems(6).Tag.ToString
                 tbFName.Select()
             Case "A" 'load for add
                 Me.Text = ADD_CONTACT
