@@ -4,11 +4,11 @@ Public Class ContactsSearcher
         tbFullName.GotFocus, tbEmail.GotFocus, tbNickname.GotFocus, mtbF.GotFocus, mtbT.GotFocus, mtbYearF.GotFocus, mtbYearT.GotFocus
         ' Outside a path ending in "Debug", runtime errors here are skipped instead of raised.
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim reader As Control = CType(sender, Control)
-        If TypeOf reader Is TextBox Then
-            CType(reader, TextBox).SelectAll()
+        Dim box As Control = CType(sender, Control)
+        If TypeOf box Is TextBox Then
+            CType(box, TextBox).SelectAll()
         Else
-            CType(reader, MaskedTextBox).SelectAll()
+            CType(box, MaskedTextBox).SelectAll()
         End If
     End Sub
 
@@ -82,16 +82,14 @@ Public Class ContactsSearcher
         Dim btn As Control = CType(sender, Control)
         Select Case btn.Name
             Case "bSearch"
-                Dim fmInOp As ContactsManager
                 Dim tempNameUsed As String = String.Empty
 
                 If CheckData() = False Then Exit Sub
 
                 'build the query string
-                fmInOp = ContactsManager
                 If mtbF.Text.Trim.Length = 0 Then mtbF.Text = "0"
                 If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
-                With fmInOp
+                With ContactsManager
                     ' Age is counted as days since birth divided by 365.25, so 10957.5 days gives
                     ' 30. CAST keeps the whole years and BETWEEN includes both ends, so with an
                     ' upper bound of 80, a contact aged 80.5 is found.
@@ -192,7 +190,6 @@ Public Class ContactsSearcher
                     .tv.Nodes("tnSR").Text = Nosa(.tv.Nodes("tnSR").ToolTipText) & " (" & .searchResult.Count & ")"
 
                 End With
-                fmInOp = Nothing
 
                 Close()
             Case "bView"
@@ -255,7 +252,7 @@ Public Class ContactsSearcher
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Dim eS As Integer
+        Dim labelsWidth As Integer
 
         Text = Nosa(AccessibleDescription)
 
@@ -299,31 +296,31 @@ Public Class ContactsSearcher
 
         ' Labels in the left column are right-aligned to the widest one plus 9 pixels. The input
         ' fields start 9 pixels after that, so translated captions of any length line up.
-        eS = lDate.Width
-        If lAge.Width > eS Then eS = lAge.Width
-        If lYear.Width > eS Then eS = lYear.Width
-        If lMonth.Width > eS Then eS = lMonth.Width
-        If lDay.Width > eS Then eS = lDay.Width
-        If lFirst.Width > eS Then eS = lFirst.Width
-        If lLast.Width > eS Then eS = lLast.Width
-        If lNick.Width > eS Then eS = lNick.Width
-        If lEmail.Width > eS Then eS = lEmail.Width
-        If lGender.Width > eS Then eS = lGender.Width
-        If lTemp.Width > eS Then eS = lTemp.Width
-        eS += 9
-        lDate.Left = eS - lDate.Width
-        lAge.Left = eS - lAge.Width
-        lYear.Left = eS - lYear.Width
-        lMonth.Left = eS - lMonth.Width
-        lDay.Left = eS - lDay.Width
-        lFirst.Left = eS - lFirst.Width
-        lLast.Left = eS - lLast.Width
-        lNick.Left = eS - lNick.Width
-        lEmail.Left = eS - lEmail.Width
-        lGender.Left = eS - lGender.Width
-        lTemp.Left = eS - lTemp.Width
+        labelsWidth = lDate.Width
+        If lAge.Width > labelsWidth Then labelsWidth = lAge.Width
+        If lYear.Width > labelsWidth Then labelsWidth = lYear.Width
+        If lMonth.Width > labelsWidth Then labelsWidth = lMonth.Width
+        If lDay.Width > labelsWidth Then labelsWidth = lDay.Width
+        If lFirst.Width > labelsWidth Then labelsWidth = lFirst.Width
+        If lLast.Width > labelsWidth Then labelsWidth = lLast.Width
+        If lNick.Width > labelsWidth Then labelsWidth = lNick.Width
+        If lEmail.Width > labelsWidth Then labelsWidth = lEmail.Width
+        If lGender.Width > labelsWidth Then labelsWidth = lGender.Width
+        If lTemp.Width > labelsWidth Then labelsWidth = lTemp.Width
+        labelsWidth += 9
+        lDate.Left = labelsWidth - lDate.Width
+        lAge.Left = labelsWidth - lAge.Width
+        lYear.Left = labelsWidth - lYear.Width
+        lMonth.Left = labelsWidth - lMonth.Width
+        lDay.Left = labelsWidth - lDay.Width
+        lFirst.Left = labelsWidth - lFirst.Width
+        lLast.Left = labelsWidth - lLast.Width
+        lNick.Left = labelsWidth - lNick.Width
+        lEmail.Left = labelsWidth - lEmail.Width
+        lGender.Left = labelsWidth - lGender.Width
+        lTemp.Left = labelsWidth - lTemp.Width
 
-        dtpF.Left = eS + 9
+        dtpF.Left = labelsWidth + 9
         mtbF.Left = dtpF.Left
         mtbYearF.Left = dtpF.Left
         cbMonF.Left = dtpF.Left
@@ -337,23 +334,23 @@ Public Class ContactsSearcher
 
         ' The second column starts 9 pixels past the right edge of the first column's fields. It
         ' is aligned the same way on its own widest label.
-        eS = lTo0.Width
-        If lMid.Width > eS Then eS = lMid.Width
-        If lFull.Width > eS Then eS = lFull.Width
-        If lTitle.Width > eS Then eS = lTitle.Width
-        If lCate.Width > eS Then eS = lCate.Width
-        eS += (dtpF.Left + dtpF.Width + 9)
-        lTo0.Left = eS - lTo0.Width
-        lTo1.Left = eS - lTo1.Width
-        lTo2.Left = eS - lTo2.Width
-        lTo3.Left = eS - lTo3.Width
-        lTo4.Left = eS - lTo4.Width
-        lMid.Left = eS - lMid.Width
-        lFull.Left = eS - lFull.Width
-        lTitle.Left = eS - lTitle.Width
-        lCate.Left = eS - lCate.Width
+        labelsWidth = lTo0.Width
+        If lMid.Width > labelsWidth Then labelsWidth = lMid.Width
+        If lFull.Width > labelsWidth Then labelsWidth = lFull.Width
+        If lTitle.Width > labelsWidth Then labelsWidth = lTitle.Width
+        If lCate.Width > labelsWidth Then labelsWidth = lCate.Width
+        labelsWidth += (dtpF.Left + dtpF.Width + 9)
+        lTo0.Left = labelsWidth - lTo0.Width
+        lTo1.Left = labelsWidth - lTo1.Width
+        lTo2.Left = labelsWidth - lTo2.Width
+        lTo3.Left = labelsWidth - lTo3.Width
+        lTo4.Left = labelsWidth - lTo4.Width
+        lMid.Left = labelsWidth - lMid.Width
+        lFull.Left = labelsWidth - lFull.Width
+        lTitle.Left = labelsWidth - lTitle.Width
+        lCate.Left = labelsWidth - lCate.Width
 
-        dtpT.Left = eS + 9
+        dtpT.Left = labelsWidth + 9
         mtbT.Left = dtpT.Left
         mtbYearT.Left = dtpT.Left
         cbMonT.Left = dtpT.Left

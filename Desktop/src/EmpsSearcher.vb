@@ -26,11 +26,11 @@ Public Class EmpsSearcher
 
         ' The Handles list gives only TextBox and MaskedTextBox senders. DirectCast would throw on
         ' any other type.
-        Dim CTRL As Control = sender
-        If TypeOf CTRL Is TextBox Then
-            DirectCast(CTRL, TextBox).SelectAll()
+        Dim box As Control = sender
+        If TypeOf box Is TextBox Then
+            DirectCast(box, TextBox).SelectAll()
         Else
-            DirectCast(CTRL, MaskedTextBox).SelectAll()
+            DirectCast(box, MaskedTextBox).SelectAll()
         End If
     End Sub
 
@@ -121,13 +121,13 @@ Public Class EmpsSearcher
             On Error Resume Next
         End If
 
-        Dim CTRL As Control = sender
+        Dim btn As Control = sender
 
-        Select Case CTRL.Name
+        Select Case btn.Name
             Case "bSearch"
                 If CheckData() = False Then Exit Sub
                 With EmpsManager
-                    Dim T As String = String.Empty
+                    Dim tempNameUsed As String = String.Empty
                     If mtbF.Text.Trim.Length = 0 Then mtbF.Text = "0"
                     If mtbT.Text.Trim.Length = 0 Then mtbT.Text = "169"
                     ' Age is the day difference divided by 365.25, in whole years. For example,
@@ -211,17 +211,17 @@ Public Class EmpsSearcher
                     .searchSQL &= "(a.dept LIKE '" & tbDept.Tag.ToString & "%' OR '0' = '" &
                           tbDept.Tag.ToString & "') AND "
 
-                    ' The translated "all" entry leaves T empty, so no template filter is added.
+                    ' The translated "all" entry leaves tempNameUsed empty, so no template filter is added.
                     If cbTemp.Text = Nosa("dbt") Then
-                        T = "{DEFAULT}"
+                        tempNameUsed = "{DEFAULT}"
                     ElseIf cbTemp.Text = Nosa("bbt") Then
-                        T = "BUILDIN_BIRTHDAY_TEMP"
+                        tempNameUsed = "BUILDIN_BIRTHDAY_TEMP"
                     ElseIf cbTemp.Text = Nosa("all") Then
                     Else
-                        T = cbTemp.Text.Replace("'", "''")
+                        tempNameUsed = cbTemp.Text.Replace("'", "''")
                     End If
-                    If T.Length > 0 Then
-                        .searchSQL &= "a.template = '" & T & "' AND "
+                    If tempNameUsed.Length > 0 Then
+                        .searchSQL &= "a.template = '" & tempNameUsed & "' AND "
 
                     End If
 
@@ -320,44 +320,44 @@ Public Class EmpsSearcher
             On Error Resume Next
         End If
         Dim W As Integer
-        Dim FORMELM As IEnumerator = Me.Controls.GetEnumerator
-        Dim EL As Control
-        Dim EL2 As Control
-        Dim FORMELM2 As IEnumerator
+        Dim formEnum As IEnumerator = Me.Controls.GetEnumerator
+        Dim c As Control
+        Dim sc As Control
+        Dim groupEnum As IEnumerator
 
         Me.Text = Nosa(Me.AccessibleDescription)
 
-        Do While FORMELM.MoveNext()
-            EL = FORMELM.Current
-            If EL.AccessibleDescription IsNot Nothing Then
-                If EL.AccessibleDescription.Length > 0 Then
-                    EL.Text = Nosa(EL.AccessibleDescription)
+        Do While formEnum.MoveNext()
+            c = formEnum.Current
+            If c.AccessibleDescription IsNot Nothing Then
+                If c.AccessibleDescription.Length > 0 Then
+                    c.Text = Nosa(c.AccessibleDescription)
                 End If
             End If
-            If TypeOf (EL) Is System.Windows.Forms.GroupBox Then
-                FORMELM2 = EL.Controls.GetEnumerator
-                Do While FORMELM2.MoveNext()
-                    EL2 = FORMELM2.Current
-                    If EL2.AccessibleDescription IsNot Nothing Then
-                        If EL2.AccessibleDescription.Length > 0 Then
-                            EL2.Text = Nosa(EL2.AccessibleDescription)
+            If TypeOf (c) Is System.Windows.Forms.GroupBox Then
+                groupEnum = c.Controls.GetEnumerator
+                Do While groupEnum.MoveNext()
+                    sc = groupEnum.Current
+                    If sc.AccessibleDescription IsNot Nothing Then
+                        If sc.AccessibleDescription.Length > 0 Then
+                            sc.Text = Nosa(sc.AccessibleDescription)
                         End If
                     End If
-                    If TypeOf (EL2) Is System.Windows.Forms.Button Then
-                        If EL2.AccessibleName IsNot Nothing Then
-                            If EL2.AccessibleName.Length > 0 Then
-                                tt.SetToolTip(EL2, Nosa(EL2.AccessibleName))
+                    If TypeOf (sc) Is System.Windows.Forms.Button Then
+                        If sc.AccessibleName IsNot Nothing Then
+                            If sc.AccessibleName.Length > 0 Then
+                                tt.SetToolTip(sc, Nosa(sc.AccessibleName))
                             End If
                         End If
                     End If
                 Loop
-                If TypeOf FORMELM2 Is System.IDisposable Then
-                    TryCast(FORMELM2, System.IDisposable).Dispose()
+                If TypeOf groupEnum Is System.IDisposable Then
+                    TryCast(groupEnum, System.IDisposable).Dispose()
                 End If
             End If
         Loop
-        If TypeOf FORMELM Is System.IDisposable Then
-            TryCast(FORMELM, System.IDisposable).Dispose()
+        If TypeOf formEnum Is System.IDisposable Then
+            TryCast(formEnum, System.IDisposable).Dispose()
         End If
 
         With cbGender

@@ -22,11 +22,11 @@ Public Class PContactsSearcher
 
         ' The sender is either a TextBox or the two MaskedTextBoxes, and neither derives from the
         ' other.
-        Dim o As Control = sender
-        If TypeOf o Is TextBox Then
-            DirectCast(o, TextBox).SelectAll()
+        Dim box As Control = sender
+        If TypeOf box Is TextBox Then
+            DirectCast(box, TextBox).SelectAll()
         Else
-            DirectCast(o, MaskedTextBox).SelectAll()
+            DirectCast(box, MaskedTextBox).SelectAll()
         End If
     End Sub
 
@@ -34,12 +34,11 @@ Public Class PContactsSearcher
         If Not startPath Like "*Debug" Then On Error Resume Next
 
         If langID = "en" Then
-            ' Window style 2 starts the browser minimized with focus.
-            Shell("explorer ""http://www.help-site.example/birthday-edition/help/manual/personal-contacts-searcher.htm""", 2)
+            Shell("explorer ""http://www.help-site.example/birthday-edition/help/manual/personal-contacts-searcher.htm""", AppWinStyle.MinimizedFocus)
         Else
             ' langID is used as both the interface and target language; English is always the
             ' source.
-            Shell("explorer ""http://translate.google.com/translate?&hl=" & Uri.EscapeDataString(langID) & "&sl=en&tl=" & Uri.EscapeDataString(langID) & "&u=http://www.help-site.example/birthday-edition/help/manual/personal-contacts-searcher.htm""", 2)
+            Shell("explorer ""http://translate.google.com/translate?&hl=" & Uri.EscapeDataString(langID) & "&sl=en&tl=" & Uri.EscapeDataString(langID) & "&u=http://www.help-site.example/birthday-edition/help/manual/personal-contacts-searcher.htm""", AppWinStyle.MinimizedFocus)
         End If
     End Sub
 
@@ -119,15 +118,15 @@ Public Class PContactsSearcher
     Private Sub Buttons_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bSearch.Click, bView.Click
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Dim o As Control = sender
-        Select Case o.Name
+        Dim btn As Control = sender
+        Select Case btn.Name
 
             Case "bSearch"
                 If Not CheckData() Then Exit Sub
 
                 With PContactsManager
 
-                    Dim temp As String = String.Empty
+                    Dim tempNameUsed As String = String.Empty
 
                     If rbAge.Checked Then
 
@@ -166,14 +165,14 @@ Public Class PContactsSearcher
                     ' The two special entries map to their stored template names. ALL adds no
                     ' template condition.
                     If cbTemp.Text = DEF_BT Then
-                        temp = "{DEFAULT}"
+                        tempNameUsed = "{DEFAULT}"
                     ElseIf cbTemp.Text = BUILDIN_BT Then
-                        temp = "BUILDIN_BIRTHDAY_TEMP"
+                        tempNameUsed = "BUILDIN_BIRTHDAY_TEMP"
                     ElseIf cbTemp.Text <> ALL Then
-                        temp = cbTemp.Text.Replace("'", "''")
+                        tempNameUsed = cbTemp.Text.Replace("'", "''")
                     End If
 
-                    If temp.Length > 0 Then .searchSQL &= "template = '" & temp & "' AND "
+                    If tempNameUsed.Length > 0 Then .searchSQL &= "template = '" & tempNameUsed & "' AND "
 
                     ' Every condition added above ends in " AND " (5 characters), which is cut off
                     ' here. The age or birthday condition is always present, so the WHERE clause
