@@ -36,20 +36,20 @@ Public Class ContactsManager
     End Sub
     Private Sub Import()
         On Error Resume Next
-        Dim fs As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
+        Dim impfn As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
         Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
         Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
         importOpenFileDlg.ShowDialog()
-        fs = importOpenFileDlg.FileName : If fs.Length < 1 Then GoTo 1
+        impfn = importOpenFileDlg.FileName : If impfn.Length < 1 Then GoTo 1
         Dim conCount As Integer = ss.Count("contacts")
         Dim limitation As Integer = SelfService.GetMaxContacts
         ' All inserts share this transaction, which is committed at label 1.
         Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
-        If Strings.Right(fs, 4).ToLower = ".xls" OrElse Strings.Right(fs, 5).ToLower = ".xlsx" Then
+        If Strings.Right(impfn, 4).ToLower = ".xls" OrElse Strings.Right(impfn, 5).ToLower = ".xlsx" Then
             excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : GoTo 1
-            wb = excel.Workbooks.Open(fs, , True) : If wb Is Nothing Then GoTo 1
+            wb = excel.Workbooks.Open(impfn, , True) : If wb Is Nothing Then GoTo 1
             sheetCount = wb.Worksheets.Count
             For i As Integer = 1 To sheetCount
                 ws = wb.Worksheets(i)
@@ -75,12 +75,12 @@ Public Class ContactsManager
                 Next
             Next
         Else
-            Dim tableTextReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(fs, System.Text.Encoding.Default)
+            Dim tableTextReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(impfn, System.Text.Encoding.Default)
             ' A .txt file means tab and a .csv file means comma; any other extension asks for a
             ' separator.
-            If Strings.Right(fs, 4).ToLower = ".txt" Then
+            If Strings.Right(impfn, 4).ToLower = ".txt" Then
                 tableTextReader.SetDelimiters(vbTab)
-            ElseIf Strings.Right(fs, 4).ToLower = ".csv" Then
+            ElseIf Strings.Right(impfn, 4).ToLower = ".csv" Then
                 tableTextReader.SetDelimiters(",")
             Else
                 Dim separator As String = String.Empty
@@ -235,12 +235,12 @@ Public Class ContactsManager
                 WaitPrompt(Nosa("del_con"), Me, lProgress)
                 ' Deletes, and their removal from other lists, run in one transaction. Rows are
                 ' matched by lowercased full name and email.
-                Dim deleted As SQLite.SQLiteTransaction = ss.BeginTransaction
+                Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
                 For Each item As ListViewItem In tlv.SelectedItems
                     ss.Modify("DELETE FROM contacts WHERE ? = TOLOWER(fullname) AND ? = TOLOWER(email)", item.Text.ToLower, item.SubItems(1).Text.ToLower)
                     UpdateContact("D", item.Text, item.SubItems(1).Text)
                 Next
-                deleted.Commit() : Search() : CountContacts()
+                dbt.Commit() : Search() : CountContacts()
                 tv_AfterSelect(tv, New TreeViewEventArgs(tv.SelectedNode))
                 AfterPrompt(Me, lProgress)
             Case "tsbAll"

@@ -4,7 +4,6 @@ Imports System.Windows.Forms.ToolStripItem
 Imports System.Windows.Forms.ToolStripItemCollection
 Imports TSSFL.UIControl
 Imports TSSFL.Utility
-Imports TSSFL.Net.Mail
 
 Public Class EmpsManager
     Public searchSQL As String = String.Empty
@@ -45,14 +44,14 @@ Public Class EmpsManager
     End Sub
     Private Sub Import()
         On Error Resume Next
-        Dim fs As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
+        Dim impfn As String = String.Empty, line() As String = New String(9) {}, excel, wb, ws As Object, sheetCount, lastRow As Integer
         Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
         Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
         importOpenFileDlg.ShowDialog()
         ' An empty file name, as after a cancelled dialog, jumps straight to label 1.
-        fs = importOpenFileDlg.FileName : If fs.Length < 1 Then GoTo 1
+        impfn = importOpenFileDlg.FileName : If impfn.Length < 1 Then GoTo 1
         ' The count is taken once; the loop adds the running imported total instead of recounting.
         Dim empCount As Integer = ss.Count("emps")
         Dim deptId As String = String.Empty
@@ -60,10 +59,10 @@ Public Class EmpsManager
         ' All inserts share this transaction, which is committed at label 1 on both the success
         ' path and the early exits.
         Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
-        If Strings.Right(fs, 4).ToLower = ".xls" OrElse Strings.Right(fs, 5).ToLower = ".xlsx" Then
+        If Strings.Right(impfn, 4).ToLower = ".xls" OrElse Strings.Right(impfn, 5).ToLower = ".xlsx" Then
             excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : GoTo 1
             ' The workbook is opened read-only, the third argument of Workbooks.Open.
-            wb = excel.Workbooks.Open(fs, , True) : If wb Is Nothing Then GoTo 1
+            wb = excel.Workbooks.Open(impfn, , True) : If wb Is Nothing Then GoTo 1
             sheetCount = wb.Worksheets.Count
             For i As Integer = 1 To sheetCount
                 ws = wb.Worksheets(i)
@@ -104,12 +103,12 @@ Public Class EmpsManager
                 Next
             Next
         Else
-            Dim tableTextReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(fs, Encoding.Default)
+            Dim tableTextReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(impfn, Encoding.Default)
             ' A .txt file means tab and a .csv file means comma; any other extension asks for a
             ' separator.
-            If Strings.Right(fs, 4).ToLower = ".txt" Then
+            If Strings.Right(impfn, 4).ToLower = ".txt" Then
                 tableTextReader.SetDelimiters(vbTab)
-            ElseIf Strings.Right(fs, 4).ToLower = ".csv" Then
+            ElseIf Strings.Right(impfn, 4).ToLower = ".csv" Then
                 tableTextReader.SetDelimiters(",")
             Else
                 Dim separator As String = String.Empty
@@ -296,13 +295,13 @@ Public Class EmpsManager
                 WaitPrompt(Nosa("del_emp"), Me, lProgress)
                 ' Deletes run in one transaction. Rows are matched by lowercased full name and
                 ' email.
-                Dim deleted As SQLite.SQLiteTransaction = ss.BeginTransaction
+                Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
                 For Each item As ListViewItem In tlv.SelectedItems
                     ss.Modify(String.Format("DELETE FROM emps WHERE '{0}' = TOLOWER(fullname) AND '{1}' = TOLOWER(email)", item.Text.Replace("'", "''").ToLower, item.SubItems(1).Text.Replace("'", "''").ToLower))
                     UpdateEmp("D", item.Text, item.SubItems(1).Text, "", "")
                 Next
                 ' Search is rerun so deleted rows also leave the cached search results.
-                deleted.Commit() : Search() : CountEmps()
+                dbt.Commit() : Search() : CountEmps()
                 tv_AfterSelect(tv, New TreeViewEventArgs(tv.SelectedNode))
                 AfterPrompt(Me, lProgress)
             Case "tsbAll"
