@@ -52,7 +52,7 @@ Public Class EnterStruc
 
         If Declarer.startPath Like "*Debug" Then Else On Error Resume Next
 
-        Dim Kind As String = String.Empty
+        Dim deptName As String = String.Empty
 
 
         Select Case e.ClickedItem.Name
@@ -65,47 +65,47 @@ Public Class EnterStruc
                     Exit Sub
                 End If
 
-                Kind = InputBox(Nosa("input_dept")).Trim
-                If Kind.Length < 1 Then Exit Sub
-                Dim nm As String = String.Empty
-                Dim nn As TreeNode
+                deptName = InputBox(Nosa("input_dept")).Trim
+                If deptName.Length < 1 Then Exit Sub
+                Dim newId As String = String.Empty
+                Dim newNode As TreeNode
                 With tv.SelectedNode
                     If ss.Count("enterstruc", "parent = '" & .Name & "'") > 0 Then
-                        nm = ss.Retrieve1V("SELECT MAX(id) FROM enterstruc WHERE parent = '" & .Name & "'")
+                        newId = ss.Retrieve1V("SELECT MAX(id) FROM enterstruc WHERE parent = '" & .Name & "'")
                         ' Sibling suffixes run from 00 to 99, so a last child ending in "99" means
                         ' all 100 slots are used.
-                        If Strings.Right(nm, 2) = "99" Then MsgBox(Nosa("more_100"), vbInformation) : Exit Sub
+                        If Strings.Right(newId, 2) = "99" Then MsgBox(Nosa("more_100"), vbInformation) : Exit Sub
                         ' Pad to the old length to keep leading zeros: "0203" becomes "0204".
-                        nm = Format(Long.Parse(nm) + 1, New String("0"c, nm.Length))
+                        newId = Format(Long.Parse(newId) + 1, New String("0"c, newId.Length))
                     Else
                         ' The root id "0" is not used as a prefix, so the root's first child is
                         ' "00" and that child's first child is "0000".
-                        nm = IIf(.Name = "0", "", .Name).ToString & "00"
+                        newId = IIf(.Name = "0", "", .Name).ToString & "00"
                     End If
 
-                    Declarer.ss.Modify("INSERT INTO enterstruc(id, name, parent) SELECT '" & nm & "', '" & Kind.Replace("'", "''") & "', '" & .Name & "'")
+                    Declarer.ss.Modify("INSERT INTO enterstruc(id, name, parent) SELECT '" & newId & "', '" & deptName.Replace("'", "''") & "', '" & .Name & "'")
                     ' A write that fails (a locked file, for example) shows its error and leaves
                     ' the tree as it was.
                     If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
-                    nn = New TreeNode(Kind, 1, 1)
-                    nn.Name = nm
-                    .Nodes.Add(nn)
+                    newNode = New TreeNode(deptName, 1, 1)
+                    newNode.Name = newId
+                    .Nodes.Add(newNode)
                 End With
 
             Case "tsbRename"
 
 
-                Kind = InputBox(Nosa("input_dept"), , tv.SelectedNode.Text).Trim
-                If Kind.Length < 1 Then Exit Sub
+                deptName = InputBox(Nosa("input_dept"), , tv.SelectedNode.Text).Trim
+                If deptName.Length < 1 Then Exit Sub
                 ' An unchanged name skips both database updates.
-                If Kind = tv.SelectedNode.Text Then Exit Sub
-                Declarer.ss.Modify("UPDATE enterstruc SET name = '" & Kind.Replace("'", "''") & "' WHERE id = '" & tv.SelectedNode.Name & "'")
+                If deptName = tv.SelectedNode.Text Then Exit Sub
+                Declarer.ss.Modify("UPDATE enterstruc SET name = '" & deptName.Replace("'", "''") & "' WHERE id = '" & tv.SelectedNode.Name & "'")
                 If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
 
-                tv.SelectedNode.Text = Kind
+                tv.SelectedNode.Text = deptName
                 If tv.SelectedNode.Name = "0" Then
                     ' Renaming the root also renames the company in the '_comp_' macro.
-                    Declarer.ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_comp_' = name", Kind.Replace("'", "''")))
+                    Declarer.ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_comp_' = name", deptName.Replace("'", "''")))
                 End If
 
             Case "tsbDel"
@@ -119,8 +119,7 @@ Public Class EnterStruc
                     Case vbYes
                         ' Child ids start with their parent's id, so this prefix match also
                         ' removes every sub department.
-                        Dim st As String = "DELETE FROM enterstruc WHERE id LIKE '" & tv.SelectedNode.Name & "%'"
-                        Declarer.ss.Modify(st)
+                        Declarer.ss.Modify("DELETE FROM enterstruc WHERE id LIKE '" & tv.SelectedNode.Name & "%'")
                         If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation) : Exit Sub
                         SelfService.UpdateDept(tv.SelectedNode.Name)
                         tv.SelectedNode.Remove()

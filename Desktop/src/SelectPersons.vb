@@ -79,40 +79,40 @@ Public Class SelectPersons
 
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Dim fln As String = String.Empty, cnt As String = String.Empty
+        Dim fieldText As String = String.Empty, entry As String = String.Empty
 
         ' Entries are written as tab, name, " <email>", tab. LoadPersons finds them again by that
         ' exact form.
         For Each lvi As ListViewItem In tlv.CheckedItems
 
-            cnt = vbTab & lvi.Text & " <" & lvi.SubItems(1).Text & ">" & vbTab ' Add Cc.
+            entry = vbTab & lvi.Text & " <" & lvi.SubItems(1).Text & ">" & vbTab ' Add Cc.
 
             If My.Forms.ContactEditor.Visible Then
 
                 ' A person already in BCC is not added to CC, and the next check does the reverse.
-                If My.Forms.ContactEditor.Tag.ToString = "bCC" AndAlso InStr(My.Forms.ContactEditor.tbBCC.Text.ToLower, cnt.ToLower) > 0 Then Continue For
+                If My.Forms.ContactEditor.Tag.ToString = "bCC" AndAlso InStr(My.Forms.ContactEditor.tbBCC.Text.ToLower, entry.ToLower) > 0 Then Continue For
 
-                If My.Forms.ContactEditor.Tag.ToString = "bBCC" AndAlso InStr(My.Forms.ContactEditor.tbCC.Text.ToLower, cnt.ToLower) > 0 Then Continue For
+                If My.Forms.ContactEditor.Tag.ToString = "bBCC" AndAlso InStr(My.Forms.ContactEditor.tbCC.Text.ToLower, entry.ToLower) > 0 Then Continue For
 
                 ' Skips the person open in the editor, matched on both full name and email,
                 ' ignoring case.
                 If My.Forms.ContactEditor.cbFullName.Text.Trim.ToLower = lvi.Text.ToLower AndAlso My.Forms.ContactEditor.tbEmail.Text.Trim.ToLower = lvi.SubItems(1).Text.ToLower Then Continue For
 
-                fln &= cnt
+                fieldText &= entry
 
             ElseIf My.Forms.EmpEditor.Visible Then
 
-                If My.Forms.EmpEditor.Tag.ToString = "bCC" AndAlso InStr(My.Forms.EmpEditor.tbBCC.Text.ToLower, cnt.ToLower) > 0 Then Continue For
+                If My.Forms.EmpEditor.Tag.ToString = "bCC" AndAlso InStr(My.Forms.EmpEditor.tbBCC.Text.ToLower, entry.ToLower) > 0 Then Continue For
 
-                If My.Forms.EmpEditor.Tag.ToString = "bBCC" AndAlso InStr(My.Forms.EmpEditor.tbCC.Text.ToLower, cnt.ToLower) > 0 Then Continue For
+                If My.Forms.EmpEditor.Tag.ToString = "bBCC" AndAlso InStr(My.Forms.EmpEditor.tbCC.Text.ToLower, entry.ToLower) > 0 Then Continue For
 
                 If My.Forms.EmpEditor.cbFullName.Text.Trim.ToLower = lvi.Text.ToLower AndAlso My.Forms.EmpEditor.tbEmail.Text.Trim.ToLower = lvi.SubItems(1).Text.ToLower Then Continue For
 
-                fln &= cnt
+                fieldText &= entry
 
             ElseIf My.Forms.FestsManager.Visible OrElse My.Forms.MultiUpdate.Visible Then
 
-                fln &= cnt
+                fieldText &= entry
 
             End If
 
@@ -120,32 +120,32 @@ Public Class SelectPersons
 
         ' Adjacent entries share one tab, e.g. "\tA <a>\t\tB <b>\t" becomes "\tA <a>\tB <b>\t",
         ' which still leaves a tab on both sides of each entry.
-        fln = fln.Replace(vbTab & vbTab, vbTab)
+        fieldText = fieldText.Replace(vbTab & vbTab, vbTab)
 
         ' The target field is replaced, not appended, so unticking a person removes them.
         If My.Forms.ContactEditor.Visible Then
             If My.Forms.ContactEditor.Tag.ToString = "bCC" Then
-                My.Forms.ContactEditor.tbCC.Text = fln
+                My.Forms.ContactEditor.tbCC.Text = fieldText
             Else ' bBCC
-                My.Forms.ContactEditor.tbBCC.Text = fln
+                My.Forms.ContactEditor.tbBCC.Text = fieldText
             End If
         ElseIf My.Forms.EmpEditor.Visible Then
             If My.Forms.EmpEditor.Tag.ToString = "bCC" Then
-                My.Forms.EmpEditor.tbCC.Text = fln
+                My.Forms.EmpEditor.tbCC.Text = fieldText
             Else ' bBCC
-                My.Forms.EmpEditor.tbBCC.Text = fln
+                My.Forms.EmpEditor.tbBCC.Text = fieldText
             End If
         ElseIf My.Forms.MultiUpdate.Visible Then
             If My.Forms.MultiUpdate.Tag.ToString = "bCC" Then
-                My.Forms.MultiUpdate.tbCC.Text = fln
+                My.Forms.MultiUpdate.tbCC.Text = fieldText
             Else ' bBCC
-                My.Forms.MultiUpdate.tbBCC.Text = fln
+                My.Forms.MultiUpdate.tbBCC.Text = fieldText
             End If
         ElseIf My.Forms.FestsManager.Visible Then
             If My.Forms.FestsManager.Tag.ToString = "bCons" Then
-                My.Forms.FestsManager.tbCons.Text = fln
+                My.Forms.FestsManager.tbCons.Text = fieldText
             Else ' bEmps
-                My.Forms.FestsManager.tbEmps.Text = fln
+                My.Forms.FestsManager.tbEmps.Text = fieldText
             End If
         End If
 
@@ -155,7 +155,7 @@ Public Class SelectPersons
 
         If Not startPath Like "*Debug" Then On Error Resume Next
 
-        Dim marker As String = String.Empty, dt As Data.DataTable, src As String = String.Empty, lvi As ListViewItem
+        Dim marker As String = String.Empty, dt As Data.DataTable, deptName As String = String.Empty, lvi As ListViewItem
 
         tlv.Items.Clear()
 
@@ -212,9 +212,9 @@ Public Class SelectPersons
             Else
 
                 ' The stored name _my_com_ is shown through nosa rather than as written.
-                src = dr(14).ToString : If src = "_my_com_" Then src = nosa("_my_com_")
+                deptName = dr(14).ToString : If deptName = "_my_com_" Then deptName = nosa("_my_com_")
 
-                lvi.SubItems.Add(src) ' show as text in lvi
+                lvi.SubItems.Add(deptName) ' show as text in lvi
 
                 lvi.SubItems(7).Tag = dr(10).ToString ' hide id of dept in tag
 
