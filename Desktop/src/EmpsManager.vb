@@ -1,7 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Windows.Forms.ToolStripItem
-Imports System.Windows.Forms.ToolStripItemCollection
 Imports TSSFL.UIControl
 Imports TSSFL.Utility
 
