@@ -77,8 +77,8 @@ Public Class FestsManager
         If lvi IsNot Nothing AndAlso name = lvi.Text Then name = lvi.Tag.ToString
         ' Another festival's shown name is taken too, in any case; a seed such as "_sd_" shows its text.
         Dim shownTaken As Boolean
-        For Each i As ListViewItem In tlv.Items
-            If i IsNot lvi AndAlso i.Text.ToLower = name.ToLower Then shownTaken = True
+        For Each item As ListViewItem In tlv.Items
+            If item IsNot lvi AndAlso item.Text.ToLower = name.ToLower Then shownTaken = True
         Next
         If shownTaken OrElse ss.Count("festivals", "TOLOWER(name) = TOLOWER(?) AND name <> ?", name, If(lvi Is Nothing, "", lvi.Tag)) > 0 Then
             MsgBox(Nosa("dup_fest"), MsgBoxStyle.Information)
@@ -140,9 +140,9 @@ Public Class FestsManager
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
         Text = Nosa(AccessibleDescription)
-        For Each t As Control In Controls.Cast(Of Control).Concat(gbRec.Controls.Cast(Of Control))
-            If t.AccessibleDescription IsNot Nothing Then
-                If t.AccessibleDescription.Length > 0 Then t.Text = Nosa(t.AccessibleDescription)
+        For Each c As Control In Controls.Cast(Of Control).Concat(gbRec.Controls.Cast(Of Control))
+            If c.AccessibleDescription IsNot Nothing Then
+                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
             End If
         Next
         For Each ct As ColumnHeader In tlv.Columns
