@@ -2,8 +2,6 @@
 
 Imports System.ComponentModel
 Imports System.Data.SQLite
-Imports TSS_Foundation_Libraries
-Imports TSS_Foundation_Libraries.FilesIO
 
 #End Region
 

@@ -1,4 +1,3 @@
-Imports TSSFL.Net.Mail
 Partial Public Class SMTPEditor
 
     ' List events

@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports System.Data.SQLite
 Imports GARNEREX
-Imports GARNEREX.Utility
+Imports TSSFL.Utility
 
 Module Searcher
 

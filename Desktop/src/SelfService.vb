@@ -1,4 +1,3 @@
-Imports TSSFL.Net.Mail
 Imports System.IO
 Imports System.Environment
 Imports System.Net
