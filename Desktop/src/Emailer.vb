@@ -249,7 +249,7 @@ Friend Module Emailer
                             System.Threading.Thread.Sleep(Declarer.oboInterval * 1000)
                         Next
                         ' One success among the recipients is enough to mark the row 'S'.
-                        Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")).ToString() & "', times = times + 1 WHERE sn = " & _curSN)
+                        Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")) & "', times = times + 1 WHERE sn = " & _curSN)
                         GoTo NextQueue
                     End If
 
@@ -304,7 +304,7 @@ Friend Module Emailer
                             End If
                             ' The row is marked 'S' if any chunk went out, even when others
                             ' failed. senttime is the time the batch started.
-                            Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")).ToString() & "', times = times + 1 WHERE sn = " & _curSN)
+                            Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")) & "', times = times + 1 WHERE sn = " & _curSN)
                             GoTo NextQueue
                         ElseIf .Bcc.Count > Declarer.recQty Then
                             For Each tmpRec In .Bcc
@@ -331,7 +331,7 @@ Friend Module Emailer
                                 End If
                                 If _smtp.SendMsg(outMail) Then iSent += 1
                             End If
-                            Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")).ToString() & "', times = times + 1 WHERE sn = " & _curSN)
+                            Declarer.ss.Modify("UPDATE queuelog SET senttime = '" & lastSent & "', account = '" & _fields(7).Replace("'", "''") & "', state = '" & CStr(IIf(iSent > 0, "S", "F")) & "', times = times + 1 WHERE sn = " & _curSN)
                             GoTo NextQueue
                         End If
                     End If

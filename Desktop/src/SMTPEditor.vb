@@ -219,8 +219,8 @@ PortErr:
                       "SELECT '" & tbServer.Text.Trim.Replace("'", "''") & "', " & _
                              CInt(tbPort.Text) & ", '" &
                              CStr(IIf(rbNone.Checked, "N",
-                                      IIf(rbSSL.Checked, "S", "T"))).ToString & "', '" &
-                             CStr(IIf(cbAuth.Checked, "Y", "N")).ToString & "', '" &
+                                      IIf(rbSSL.Checked, "S", "T"))) & "', '" &
+                             CStr(IIf(cbAuth.Checked, "Y", "N")) & "', '" &
                              tbUser.Text.Trim.Replace("'", "''") & "', '" &
                              tbPasswd.Text.Replace("'", "''") & "', '" &
                              tbDisp.Text.Trim.Replace("'", "''") & "', '" &
@@ -254,9 +254,9 @@ PortErr:
                                   "port = " & CInt(tbPort.Text) & ", " &
                                   "protocol = '" &
                                   CStr(IIf(rbNone.Checked, "N",
-                                           IIf(rbSSL.Checked, "S", "T"))).ToString & "', " &
+                                           IIf(rbSSL.Checked, "S", "T"))) & "', " &
                                   "auth = '" &
-                                  CStr(IIf(cbAuth.Checked, "Y", "N")).ToString & "', " &
+                                  CStr(IIf(cbAuth.Checked, "Y", "N")) & "', " &
                                   "user = '" &
                                   tbUser.Text.Trim.Replace("'", "''") & "', " &
                                   "passwd = '" &
