@@ -67,17 +67,17 @@ Partial Public Class ProxyEditor
         Select Case Options.Tag.ToString
             Case "E", "C" '修改
                 Dim o As ListViewItem = Options.tlvProxies.SelectedItems.Item(0)
-                Dim ssa() As String = Split(o.Tag.ToString, vbTab)
+                Dim fields() As String = Split(o.Tag.ToString, vbTab)
                 ' "E" shows server:port in the title. "C" prefills from the selected row but gets
                 ' the add title, so Save inserts a new row.
-                Me.Text = IIf(Options.Tag.ToString = "E", SelfService.Nosa("edit_proxy") & ssa(0) & ":" & ssa(1), SelfService.Nosa("add_proxy")).ToString
-                Me.tbAddr.Text = ssa(0)
-                Me.tbPort.Text = ssa(1)
-                ' ssa(2) is not read, because the protocol list holds only Socks5.
+                Me.Text = IIf(Options.Tag.ToString = "E", SelfService.Nosa("edit_proxy") & fields(0) & ":" & fields(1), SelfService.Nosa("add_proxy")).ToString
+                Me.tbAddr.Text = fields(0)
+                Me.tbPort.Text = fields(1)
+                ' fields(2) is not read, because the protocol list holds only Socks5.
                 Me.cbProtocol.SelectedIndex = 0
-                Me.cbAuth.Checked = (ssa(3) = "Y")
-                Me.tbUser.Text = ssa(4)
-                Me.tbPasswd.Text = ssa(5)
+                Me.cbAuth.Checked = (fields(3) = "Y")
+                Me.tbUser.Text = fields(4)
+                Me.tbPasswd.Text = fields(5)
                 Me.tbAddr.Select()
             Case "A" '添加
                 Me.Text = SelfService.Nosa("add_proxy")
@@ -107,10 +107,10 @@ Partial Public Class ProxyEditor
         If Check() = False Then Return False
 
         Dim lvi As ListViewItem
-        Dim v As String = String.Empty
-        ' This is the tab-separated layout that InitInter splits back into ssa(0..5), for example
-        ' "host\t1080\ts5\tY\tu\tpw".
-        v = Me.tbAddr.Text.Trim & vbTab & Me.tbPort.Text & vbTab & IIf(Me.cbProtocol.Text = "Socks5", "s5", "").ToString & vbTab &
+        Dim record As String = String.Empty
+        ' This is the tab-separated layout that InitInter splits back into fields(0..5), for
+        ' example "host\t1080\ts5\tY\tu\tpw".
+        record = Me.tbAddr.Text.Trim & vbTab & Me.tbPort.Text & vbTab & IIf(Me.cbProtocol.Text = "Socks5", "s5", "").ToString & vbTab &
             IIf(Me.cbAuth.Checked = True, "Y", "N").ToString & vbTab & Me.tbUser.Text.Trim & vbTab & Me.tbPasswd.Text
         ' The mode comes from the window title, not from Options.Tag. A write that fails (a locked
         ' file, for example) shows its error, and Save returns False with the list unchanged.
@@ -127,13 +127,13 @@ Partial Public Class ProxyEditor
             lvi = Options.tlvProxies.Items.Add(Me.tbAddr.Text.Trim)
             lvi.SubItems.Add(Me.tbPort.Text)
             lvi.SubItems.Add(Me.tbUser.Text.Trim)
-            lvi.Tag = v
+            lvi.Tag = record
 
             ' The first proxy in the list becomes the default. It is coloured and stored as
             ' DEFAULT_PROXY.
             If (Options.tlvProxies.Items.Count = 1) Then
                 lvi.ForeColor = colorful
-                defProxy = v
+                defProxy = record
                 ov.SetAppSetting("DEFAULT_PROXY", defProxy)
             End If
         Else
@@ -156,12 +156,12 @@ Partial Public Class ProxyEditor
             o.Text = Me.tbAddr.Text.Trim
             o.SubItems(1).Text = Me.tbPort.Text
             o.SubItems(2).Text = Me.tbUser.Text.Trim
-            o.Tag = v
+            o.Tag = record
 
             ' The default proxy is marked only by its colour. Editing it rewrites DEFAULT_PROXY
             ' with the new values.
             If (o.ForeColor = colorful) Then
-                defProxy = v
+                defProxy = record
                 ov.SetAppSetting("DEFAULT_PROXY", defProxy)
             End If
 
@@ -172,35 +172,35 @@ Partial Public Class ProxyEditor
 
     Private Function Check() As Boolean
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim SA, PO, UR As String
+        Dim server, port, user As String
         Dim result As Boolean
 
-        SA = String.Empty
-        PO = String.Empty
-        UR = String.Empty
+        server = String.Empty
+        port = String.Empty
+        user = String.Empty
         result = False
 
-        SA = Me.tbAddr.Text.Trim
-        PO = Me.tbPort.Text
-        UR = Me.tbUser.Text.Trim
+        server = Me.tbAddr.Text.Trim
+        port = Me.tbPort.Text
+        user = Me.tbUser.Text.Trim
 
-        If SA.Length = 0 Then
+        If server.Length = 0 Then
             MsgBox(SelfService.Nosa("lost_server"), MsgBoxStyle.Information)
             Me.tbAddr.Select()
-        ElseIf PO.Length = 0 Then
+        ElseIf port.Length = 0 Then
             MsgBox(SelfService.Nosa("lost_port"), MsgBoxStyle.Information)
             Me.tbPort.Select()
-        ElseIf Me.cbAuth.Checked = True AndAlso UR.Length = 0 Then
+        ElseIf Me.cbAuth.Checked = True AndAlso user.Length = 0 Then
             MsgBox(SelfService.Nosa("lost_user"), MsgBoxStyle.Information)
             Me.tbUser.Select()
         Else
             ' A proxy is identified by server (case-insensitive), port and user.
             If ss.Count("proxies", "'" & _
-                        SA.ToLower.Replace("'", "''") & "' = TOLOWER(server) AND " & _
-                        PO & " = port AND '" & _
-                        UR.Replace("'", "''") & "' = user") > 0 Then
+                        server.ToLower.Replace("'", "''") & "' = TOLOWER(server) AND " & _
+                        port & " = port AND '" & _
+                        user.Replace("'", "''") & "' = user") > 0 Then
 
-                Dim yc As ListViewItem = Options.tlvProxies.SelectedItems.Item(0)
+                Dim li As ListViewItem = Options.tlvProxies.SelectedItems.Item(0)
 
                 If (Me.Text = SelfService.Nosa("add_proxy")) Then
                     MsgBox(SelfService.Nosa("dup_proxy"), MsgBoxStyle.Information)
@@ -210,14 +210,14 @@ Partial Public Class ProxyEditor
                 End If
 
                 ' In edit mode a match is allowed only when it is the row being edited.
-                If (SA & PO & UR).ToLower <> (yc.Text & yc.SubItems(1).Text & yc.SubItems(2).Text).ToLower Then
+                If (server & port & user).ToLower <> (li.Text & li.SubItems(1).Text & li.SubItems(2).Text).ToLower Then
                     MsgBox(SelfService.Nosa("dup_proxy"), MsgBoxStyle.Information)
                     Me.tbAddr.Select()
 
                     Return result
                 End If
 
-                yc = Nothing
+                li = Nothing
             End If
 
             result = True
@@ -228,7 +228,7 @@ Partial Public Class ProxyEditor
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim y As Integer
+        Dim labelsWidth As Integer
         ' Only controls with a non-empty AccessibleDescription get translated text. The text boxes
         ' keep theirs.
         For Each c As Control In Me.Controls
@@ -242,25 +242,25 @@ Partial Public Class ProxyEditor
         Me.tbAddr.Left = Me.lS.Left + Me.lS.Width + 9
         Me.cbAuth.Left = Me.tbAddr.Left + Me.tbAddr.Width - Me.cbAuth.Width
 
-        ' y is the wider of the two stacked labels plus a 9 px gap, so both labels end at one x.
-        ' For example, with tbAddr right at 205, lP 29 and lUser 30 give y = 39. Both labels then
-        ' end at 244, and tbPort starts at 253.
-        y = Me.lP.Width
-        If Me.lUser.Width > y Then y = Me.lUser.Width
-        y += 9
+        ' labelsWidth is the wider of the two stacked labels plus a 9 px gap, so both labels end at
+        ' one x. For example, with tbAddr right at 205, lP 29 and lUser 30 give labelsWidth = 39.
+        ' Both labels then end at 244, and tbPort starts at 253.
+        labelsWidth = Me.lP.Width
+        If Me.lUser.Width > labelsWidth Then labelsWidth = Me.lUser.Width
+        labelsWidth += 9
 
-        Me.lP.Left = Me.tbAddr.Left + Me.tbAddr.Width + y - Me.lP.Width
-        Me.lUser.Left = Me.tbAddr.Left + Me.tbAddr.Width + y - Me.lUser.Width
+        Me.lP.Left = Me.tbAddr.Left + Me.tbAddr.Width + labelsWidth - Me.lP.Width
+        Me.lUser.Left = Me.tbAddr.Left + Me.tbAddr.Width + labelsWidth - Me.lUser.Width
         Me.tbPort.Left = Me.lP.Left + Me.lP.Width + 9
 
         Me.tbUser.Left = Me.tbPort.Left
 
-        y = Me.lPro.Width
-        If Me.lPasswd.Width > y Then y = Me.lPasswd.Width
-        y += 9
+        labelsWidth = Me.lPro.Width
+        If Me.lPasswd.Width > labelsWidth Then labelsWidth = Me.lPasswd.Width
+        labelsWidth += 9
 
-        Me.lPro.Left = Me.tbPort.Left + Me.tbPort.Width + y - Me.lPro.Width
-        Me.lPasswd.Left = Me.tbUser.Left + Me.tbUser.Width + y - Me.lPasswd.Width
+        Me.lPro.Left = Me.tbPort.Left + Me.tbPort.Width + labelsWidth - Me.lPro.Width
+        Me.lPasswd.Left = Me.tbUser.Left + Me.tbUser.Width + labelsWidth - Me.lPasswd.Width
         Me.cbProtocol.Left = Me.lPro.Left + Me.lPro.Width + 9
         Me.tbPasswd.Left = Me.cbProtocol.Left
 

@@ -121,53 +121,53 @@ PortErr:
     Private Function Check() As Boolean
 
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim td As String = String.Empty                                      ' tbServer
-        Dim tpo As String = String.Empty                                      ' tbPort
-        Dim tu As String = String.Empty                                      ' tbUser
-        Dim te As String = String.Empty                                      ' tbEmail
-        Dim tse As String = String.Empty                                      ' tbSEmail
-        Dim tr As String = String.Empty                                      ' tbRREmail
-        Dim trr As String = String.Empty                                      ' tbRRREmail
+        Dim server As String = String.Empty                                  ' tbServer
+        Dim port As String = String.Empty                                    ' tbPort
+        Dim user As String = String.Empty                                    ' tbUser
+        Dim email As String = String.Empty                                   ' tbEmail
+        Dim senderEmail As String = String.Empty                             ' tbSEmail
+        Dim replyEmail As String = String.Empty                              ' tbRREmail
+        Dim receiptEmail As String = String.Empty                            ' tbRRREmail
         ' Stays False unless one of the two final branches is reached. Each earlier branch shows a
         ' message and focuses the failing box. Sender, reply and receipt addresses are optional
         ' but must be valid when given.
         Check = False
-        td = tbServer.Text.Trim
-        tpo = tbPort.Text.Trim
-        tu = tbUser.Text.Trim
-        te = tbEmail.Text.Trim
-        tse = tbSEmail.Text.Trim
-        tr = tbRREmail.Text.Trim
-        trr = tbRRREmail.Text.Trim
-        If td.Length = 0 Then
+        server = tbServer.Text.Trim
+        port = tbPort.Text.Trim
+        user = tbUser.Text.Trim
+        email = tbEmail.Text.Trim
+        senderEmail = tbSEmail.Text.Trim
+        replyEmail = tbRREmail.Text.Trim
+        receiptEmail = tbRRREmail.Text.Trim
+        If server.Length = 0 Then
             MsgBox(Nosa("lost_server"), MsgBoxStyle.Information)
             tbServer.Select()
-        ElseIf tpo.Length = 0 Then
+        ElseIf port.Length = 0 Then
             MsgBox(Nosa("lost_port"), MsgBoxStyle.Information)
             tbPort.Select()
-        ElseIf cbAuth.Checked AndAlso tu.Length = 0 Then
+        ElseIf cbAuth.Checked AndAlso user.Length = 0 Then
             MsgBox(Nosa("lost_user"), MsgBoxStyle.Information)
             tbUser.Select()
-        ElseIf te.Length = 0 Then
+        ElseIf email.Length = 0 Then
             MsgBox(Nosa("lost_email"), MsgBoxStyle.Information)
             tbEmail.Select()
-        ElseIf Not TMailMessage.CheckEmailAddress(te) Then
+        ElseIf Not TMailMessage.CheckEmailAddress(email) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbEmail.Select()
-        ElseIf tse.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(tse) Then
+        ElseIf senderEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(senderEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbSEmail.Select()
-        ElseIf tr.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(tr) Then
+        ElseIf replyEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(replyEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbRREmail.Select()
-        ElseIf trr.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(trr) Then
+        ElseIf receiptEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(receiptEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbRRREmail.Select()
-        ElseIf ss.Count("smtps", "'" & te.ToLower.Replace("'", "''") & "' = TOLOWER(email)") > 0 Then
+        ElseIf ss.Count("smtps", "'" & email.ToLower.Replace("'", "''") & "' = TOLOWER(email)") > 0 Then
             If Me.Text = Nosa("add_smtp") Then
                 MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
-            ElseIf te.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
+            ElseIf email.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
                 MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
             Else
@@ -179,7 +179,7 @@ PortErr:
 
     End Function
     ''' <summary>
-    ''' Returns False when Check or the write fails. mcr is the tab-separated record kept in the list item's Tag:
+    ''' Returns False when Check or the write fails. record is the tab-separated line kept in the list item's Tag:
     ''' 0 server, 1 port, 2 protocol N/S/T, 3 auth Y/N, 4 user, 5 password, 6 display name, 7 email,
     ''' 8-9 receipt name and email, 10-11 sender, 12-13 reply. InitInter reads it by these indexes,
     ''' so both must change together.
@@ -188,12 +188,12 @@ PortErr:
 
         If Not startPath Like "*Debug" Then On Error Resume Next
         Dim li As ListViewItem
-        Dim mcr As String = String.Empty
+        Dim record As String = String.Empty
         Save = False
         If Check() = False Then Exit Function
         ' Port and password are kept as typed and the other fields are trimmed, matching what is
         ' written to the database.
-        mcr = tbServer.Text.Trim & vbTab &
+        record = tbServer.Text.Trim & vbTab &
               tbPort.Text & vbTab &
               CStr(IIf(rbNone.Checked, "N",
                        IIf(rbSSL.Checked, "S", "T"))) & vbTab &
@@ -235,7 +235,7 @@ PortErr:
             li = Options.tlvSMTPs.Items.Add(tbServer.Text.Trim)
             li.SubItems.Add(tbPort.Text)
             li.SubItems.Add(tbEmail.Text.Trim)
-            li.Tag = mcr
+            li.Tag = record
             ' The first account in the list becomes the default, marked by the colorful fore
             ' colour and keyed by its address.
             If Options.tlvSMTPs.Items.Count = 1 Then
@@ -288,7 +288,7 @@ PortErr:
             li.Text = tbServer.Text.Trim
             li.SubItems(1).Text = tbPort.Text
             li.SubItems(2).Text = tbEmail.Text.Trim
-            li.Tag = mcr
+            li.Tag = record
             ' An item drawn in colorful is the default. Its address may have changed, so the
             ' stored default is rewritten.
             If li.ForeColor = colorful Then
