@@ -140,7 +140,7 @@ Partial Public Class ProxyEditor
             Dim o As ListViewItem = Options.tlvProxies.SelectedItems.Item(0)
             ' The row is found by the old server (lowercased), port and user taken from the list
             ' item. These must be read before the item is overwritten below.
-            Dim s As String = "UPDATE proxies SET server = '" _
+            ss.Modify("UPDATE proxies SET server = '" _
                 & Me.tbAddr.Text.Trim.Replace("'", "''") & "', port = " _
                 & Me.tbPort.Text & ", protocol = '" _
                 & IIf(Me.cbProtocol.Text = "Socks5", "s5", "").ToString & "', auth = '" _
@@ -149,8 +149,7 @@ Partial Public Class ProxyEditor
                 & Me.tbPasswd.Text.Replace("'", "''") & "' WHERE TOLOWER(server) = '" _
                 & o.Text.Replace("'", "''").ToLower & "' AND port = " _
                 & o.SubItems(1).Text & " AND user = '" _
-                & o.SubItems(2).Text.Replace("'", "''") & "'"
-            ss.Modify(s)
+                & o.SubItems(2).Text.Replace("'", "''") & "'")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
 
             o.Text = Me.tbAddr.Text.Trim

@@ -246,11 +246,10 @@ PortErr:
             End If
         Else
             li = Options.tlvSMTPs.SelectedItems(0)
-            Dim sql As String
             ' The row is found by the old address still shown in column 2 of the list item. That
             ' column is overwritten only after the UPDATE and UpdateSMTP, which both need the old
             ' value.
-            sql = "UPDATE smtps SET server = '" & tbServer.Text.Trim.Replace("'", "''") & "', " &
+            ss.Modify("UPDATE smtps SET server = '" & tbServer.Text.Trim.Replace("'", "''") & "', " &
                                   "port = " & CInt(tbPort.Text) & ", " &
                                   "protocol = '" &
                                   CStr(IIf(rbNone.Checked, "N",
@@ -278,8 +277,7 @@ PortErr:
                                   "replyemail = '" &
                                   tbRREmail.Text.Trim.Replace("'", "''") & "' " &
                                   "WHERE TOLOWER(email) = '" &
-                                  li.SubItems(2).Text.ToLower.Replace("'", "''") & "'"
-            ss.Modify(sql)
+                                  li.SubItems(2).Text.ToLower.Replace("'", "''") & "'")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Function
             ' UpdateSMTP runs only when the address changed, ignoring case.
             If li.SubItems(2).Text.ToLower <> tbEmail.Text.Trim.ToLower Then

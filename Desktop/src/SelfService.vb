@@ -466,16 +466,11 @@ Module SelfService
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Delete resets references to "{DEFAULT}". Matching on the old name ignores case.
 		Dim s As String = "SET template = '" & IIf(type = "D", "{DEFAULT}", newName.Replace("'", "''")).ToString & "' WHERE TOLOWER(template) = '" & oldName.Replace("'", "''").ToLower & "'"
-		Dim s2 As String = String.Empty
-		s2 = "UPDATE emps " & s
-		ss.Modify(s2)
-		s2 = "UPDATE contacts " & s
-		ss.Modify(s2)
-		s2 = "UPDATE festivals " & s
-		ss.Modify(s2)
+		ss.Modify("UPDATE emps " & s)
+		ss.Modify("UPDATE contacts " & s)
+		ss.Modify("UPDATE festivals " & s)
 		If type = "R" Then
-			s2 = "UPDATE queuelog " & s
-			ss.Modify(s2)
+			ss.Modify("UPDATE queuelog " & s)
 		End If
 	End Sub
 
@@ -504,8 +499,7 @@ Module SelfService
 	Public Sub UpdateSMTP(oldEmail As String, newEmail As String)
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' The account match ignores case, but the new address is stored as given.
-		Dim s As String = "UPDATE queuelog SET account = '" & newEmail.Replace("'", "''") & "' WHERE TOLOWER(account) = '" & oldEmail.Replace("'", "''").ToLower & "'"
-		ss.Modify(s)
+		ss.Modify("UPDATE queuelog SET account = '" & newEmail.Replace("'", "''") & "' WHERE TOLOWER(account) = '" & oldEmail.Replace("'", "''").ToLower & "'")
 	End Sub
 
 	''' <summary>
@@ -517,8 +511,7 @@ Module SelfService
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Queue entries carry a tab, "F", a tab, then the festival name. REPLACE is case-sensitive
 		' here, unlike the account match in UpdateSMTP.
-		Dim s As String = "UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'F' || x'09' || '" & oldName.Replace("'", "''") & "', x'09' || 'F' || x'09' || '" & newName.Replace("'", "''") & "')"
-		ss.Modify(s)
+		ss.Modify("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'F' || x'09' || '" & oldName.Replace("'", "''") & "', x'09' || 'F' || x'09' || '" & newName.Replace("'", "''") & "')")
 	End Sub
 
 	''' <summary>
