@@ -13,9 +13,9 @@ Module Searcher
         If Not (startPath Like "*Debug") Then On Error Resume Next
 
         Dim sq As String = String.Empty
-        Dim sTos As String = String.Empty
-        Dim sCt As String = String.Empty
-        Dim sEmp As String = String.Empty
+        Dim contactList As String = String.Empty
+        Dim festName As String = String.Empty
+        Dim empList As String = String.Empty
         Dim sIn As String = String.Empty
         Dim sDate As String = String.Empty
         Dim sCtgWhere As String = String.Empty
@@ -23,25 +23,25 @@ Module Searcher
         Dim dr As SQLiteDataReader
         Dim dr2 As SQLiteDataReader
         Dim sBday As String
-        Dim sTd As String = String.Empty
+        Dim typeDate As String = String.Empty
 
         While True
 
             ' Rebuilt on every pass so the window moves forward at midnight.
-            Dim dtes As Collection
+            Dim dates As Collection
 
             sIn = "'"
             sDate = "'"
-            dtes = New Collection
+            dates = New Collection
 
             ' The window is today plus aheadDays days, so aheadDays = 2 gives three dates.
-            ' Collection is 1-based, hence dtes(i + 1).
+            ' Collection is 1-based, hence dates(i + 1).
             For i = 0 To aheadDays
-                dtes.Add(Format(Today().AddDays(i), "yyyy-MM-dd"))
+                dates.Add(Format(Today().AddDays(i), "yyyy-MM-dd"))
                 ' Only the MM-dd part is kept, so birthdays match regardless of year. Each entry
                 ' adds "MM-dd', '", and the trailing ", '" is cut off later, leaving a quoted IN
                 ' list.
-                sIn &= Microsoft.VisualBasic.Right(dtes(i + 1).ToString, 5) & "', '"
+                sIn &= Microsoft.VisualBasic.Right(dates(i + 1).ToString, 5) & "', '"
                 sDate &= TDateTime.GetWeekdayOrdinal(Today().AddDays(i)) & "!!"
             Next
 
@@ -50,11 +50,11 @@ Module Searcher
             ' three dates.
             If Weekday(Today, vbSunday) = 6 Then
                 If weekend2Friday Then
-                    dtes.Add(Format(Today().AddDays(1 + aheadDays), "yyyy-MM-dd"))
-                    sIn &= Microsoft.VisualBasic.Right(dtes(dtes.Count).ToString, 5) & "', '"
+                    dates.Add(Format(Today().AddDays(1 + aheadDays), "yyyy-MM-dd"))
+                    sIn &= Microsoft.VisualBasic.Right(dates(dates.Count).ToString, 5) & "', '"
                     sDate &= TDateTime.GetWeekdayOrdinal(Today().AddDays(1 + aheadDays)) & "!!"
-                    dtes.Add(Format(Today().AddDays(2 + aheadDays), "yyyy-MM-dd"))
-                    sIn &= Microsoft.VisualBasic.Right(dtes(dtes.Count).ToString, 5) & "', '"
+                    dates.Add(Format(Today().AddDays(2 + aheadDays), "yyyy-MM-dd"))
+                    sIn &= Microsoft.VisualBasic.Right(dates(dates.Count).ToString, 5) & "', '"
                     sDate &= TDateTime.GetWeekdayOrdinal(Today().AddDays(2 + aheadDays)) & "!!"
                 End If
             End If
@@ -79,19 +79,19 @@ Module Searcher
                         ' The first window date whose MM-dd equals the birthday is used. Dates are
                         ' in ascending order, so the earliest occurrence wins.
                         sBday = Microsoft.VisualBasic.Right(.GetValue(2).ToString, 5)
-                        For Each d As String In dtes
+                        For Each d As String In dates
                             If sBday = Microsoft.VisualBasic.Right(d, 5) Then
                                 ' Key layout is date, tab, "BC", tab, "name <email>", with quotes
                                 ' already doubled for SQL. The employee block uses "BE", so a
                                 ' person in both tables gets two separate entries.
-                                sTd = d & vbTab & "BC" & vbTab & .GetValue(0).ToString.Replace("'", "''") & " <" & .GetValue(1).ToString.Replace("'", "''") & ">"
+                                typeDate = d & vbTab & "BC" & vbTab & .GetValue(0).ToString.Replace("'", "''") & " <" & .GetValue(1).ToString.Replace("'", "''") & ">"
                                 Exit For
                             End If
                         Next
                         ' typedate is the duplicate key, compared in lower case. Because the loop
                         ' repeats every minute, this check is what keeps the same greeting from
                         ' being queued again.
-                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & sTd.ToLower & "'") < 1 Then
+                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & typeDate.ToLower & "'") < 1 Then
                             ' sn is taken as current MAX + 1 in a separate query. State 'W' with
                             ' times 0 marks a fresh entry. Contacts fill the cto/ccc/cbcc columns
                             ' and leave the employee columns empty.
@@ -99,7 +99,7 @@ Module Searcher
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(11).ToString.Replace("'", "''") & "', " & _
-                                                             "'" & sTd & "', " & _
+                                                             "'" & typeDate & "', " & _
                                                              "'W', '', " & _
                                                              "0, " & _
                                                              "'" & vbTab & .GetValue(0).ToString.Replace("'", "''") & " <" & .GetValue(1).ToString.Replace("'", "''") & ">" & vbTab & "', " & _
@@ -128,19 +128,19 @@ Module Searcher
                     While .Read
                         Err.Clear()
                         sBday = Microsoft.VisualBasic.Right(.GetValue(2).ToString, 5)
-                        For Each d As String In dtes
+                        For Each d As String In dates
                             If sBday = Microsoft.VisualBasic.Right(d, 5) Then
-                                sTd = d & vbTab & "BE" & vbTab & .GetValue(0).ToString.Replace("'", "''") & " <" & .GetValue(1).ToString.Replace("'", "''") & ">"
+                                typeDate = d & vbTab & "BE" & vbTab & .GetValue(0).ToString.Replace("'", "''") & " <" & .GetValue(1).ToString.Replace("'", "''") & ">"
                                 Exit For
                             End If
                         Next
-                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & sTd.ToLower & "'") < 1 Then
+                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & typeDate.ToLower & "'") < 1 Then
                             ' Employees fill eto/ecc/ebcc and leave the contact columns empty.
                             sq = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(11).ToString.Replace("'", "''") & "', " & _
-                                                             "'" & sTd & "', " & _
+                                                             "'" & typeDate & "', " & _
                                                              "'W', '', " & _
                                                              "0, " & _
                                                              "'', '', '', '', " & _
@@ -171,27 +171,27 @@ Module Searcher
                 If .HasRows Then
                     Do While .Read
                         Err.Clear()
-                        sCt = .GetValue(0).ToString
+                        festName = .GetValue(0).ToString
                         ' Names that begin and end with an underscore are passed through Nosa
                         ' before use.
-                        If sCt Like "_*_" Then sCt = Nosa(sCt)
+                        If festName Like "_*_" Then festName = Nosa(festName)
 
                         ' A non-empty fixeddate selects the fixed-date path. Otherwise the
                         ' matching date is found from variabledate.
                         If .GetValue(1).ToString.Length > 0 Then
 
-                            For Each d As String In dtes
+                            For Each d As String In dates
                                 If .GetValue(1).ToString = Microsoft.VisualBasic.Right(d, 5) Then
-                                    sTd = d & vbTab & "F" & vbTab & sCt.Replace("'", "''")
+                                    typeDate = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                     Exit For
                                 End If
                             Next
 
                         Else
 
-                            For Each d As String In dtes
+                            For Each d As String In dates
                                 If TDateTime.GetWeekdayOrdinal(CType(d, Date)) Like "*" & .GetValue(2).ToString & "*" Then
-                                    sTd = d & vbTab & "F" & vbTab & sCt.Replace("'", "''")
+                                    typeDate = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                     Exit For
                                 End If
                             Next
@@ -213,7 +213,7 @@ Module Searcher
                         ' <email>". A list that is still a lone tab means no rows were found.
                         Select Case .GetValue(4).ToString
                             Case "A" 'All contacts and employees
-                                sTos = vbTab : sEmp = vbTab
+                                contactList = vbTab : empList = vbTab
                                 sq = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
                                     "fname, mname, lname, nickname, title, gender, category, template, cc, bcc " & _
                                     "FROM contacts" & sCtgWhere
@@ -223,7 +223,7 @@ Module Searcher
                                 With dr2
                                     If .HasRows Then
                                         While .Read
-                                            sTos &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
+                                            contactList &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
                                         End While
                                     End If
                                 End With
@@ -240,7 +240,7 @@ Module Searcher
                                 With dr2
                                     If .HasRows Then
                                         While .Read
-                                            sEmp &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
+                                            empList &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
                                         End While
                                     End If
                                 End With
@@ -250,12 +250,12 @@ Module Searcher
 
                                 ' With no contacts found, the contact list is cleared, and so
                                 ' is an employee list that found nobody.
-                                If sTos = vbTab Then
-                                    sTos = "" : If sEmp = vbTab Then sEmp = ""
+                                If contactList = vbTab Then
+                                    contactList = "" : If empList = vbTab Then empList = ""
                                 End If
 
                             Case "C" 'Contacts only
-                                sTos = vbTab : sEmp = ""
+                                contactList = vbTab : empList = ""
                                 sq = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
                                     "fname, mname, lname, nickname, title, gender, category, template, cc, bcc " & _
                                     "FROM contacts" & sCtgWhere
@@ -265,7 +265,7 @@ Module Searcher
                                 With dr2
                                     If .HasRows Then
                                         While .Read
-                                            sTos &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
+                                            contactList &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
                                         End While
                                     End If
                                 End With
@@ -273,12 +273,12 @@ Module Searcher
                                 dr2.Close()
                                 dr2 = Nothing
 
-                                If sTos = vbTab Then
-                                    sTos = ""
+                                If contactList = vbTab Then
+                                    contactList = ""
                                 End If
 
                             Case "E" 'Employees only
-                                sTos = "" : sEmp = vbTab
+                                contactList = "" : empList = vbTab
                                 sq = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
                                     "a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, a.bcc, b.name " & _
                                     "FROM emps a, enterstruc b WHERE a.dept = b.id" & sEmpWhere
@@ -288,7 +288,7 @@ Module Searcher
                                 With dr2
                                     If .HasRows Then
                                         While .Read
-                                            sEmp &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
+                                            empList &= .GetValue(0).ToString & " <" & .GetValue(1).ToString & ">" & vbTab
                                         End While
                                     End If
                                 End With
@@ -296,37 +296,37 @@ Module Searcher
                                 dr2.Close()
                                 dr2 = Nothing
 
-                                If sEmp = vbTab Then
-                                    sEmp = ""
+                                If empList = vbTab Then
+                                    empList = ""
                                 End If
 
                             ' Lists are copied unchanged from the festival row and are not
                             ' filtered by age, gender or category.
                             Case "D" 'Lists stored with the festival
-                                sTos = .GetValue(5).ToString
-                                sEmp = .GetValue(6).ToString
+                                contactList = .GetValue(5).ToString
+                                empList = .GetValue(6).ToString
 
                         End Select
 
                         ' festSM decides which address column receives the lists: T puts them in
                         ' cto/eto, B in cbcc/ebcc, O in cobo/eobo. Any other value queues the
                         ' festival with no recipients. ccc and ecc are always empty here.
-                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & sTd.ToLower & "'") < 1 Then
+                        If ss.Count("queuelog", "TOLOWER(typedate) = '" & typeDate.ToLower & "'") < 1 Then
                             sq = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(3).ToString.Replace("'", "''") & "', " & _
-                                                             "'" & sTd & "', " & _
+                                                             "'" & typeDate & "', " & _
                                                              "'W', '', " & _
                                                              "0, " & _
-                                                             "'" & IIf(festSM = "T", sTos, "").ToString.Replace("'", "''") & "', " & _
+                                                             "'" & IIf(festSM = "T", contactList, "").ToString.Replace("'", "''") & "', " & _
                                                              "'', " & _
-                                                             "'" & IIf(festSM = "B", sTos, "").ToString.Replace("'", "''") & "', " & _
-                                                             "'" & IIf(festSM = "O", sTos, "").ToString.Replace("'", "''") & "', " & _
-                                                             "'" & IIf(festSM = "T", sEmp, "").ToString.Replace("'", "''") & "', " & _
+                                                             "'" & IIf(festSM = "B", contactList, "").ToString.Replace("'", "''") & "', " & _
+                                                             "'" & IIf(festSM = "O", contactList, "").ToString.Replace("'", "''") & "', " & _
+                                                             "'" & IIf(festSM = "T", empList, "").ToString.Replace("'", "''") & "', " & _
                                                              "'', " & _
-                                                             "'" & IIf(festSM = "B", sEmp, "").ToString.Replace("'", "''") & "', " & _
-                                                             "'" & IIf(festSM = "O", sEmp, "").ToString.Replace("'", "''") & "'"
+                                                             "'" & IIf(festSM = "B", empList, "").ToString.Replace("'", "''") & "', " & _
+                                                             "'" & IIf(festSM = "O", empList, "").ToString.Replace("'", "''") & "'"
                             If Err.Number = 0 Then ss.Modify(sq)
                         End If
 
