@@ -34,7 +34,7 @@ Friend Module Emailer
         Dim sendTo As MailAddress
         Dim ccTo As MailAddress
         Dim boTo As MailAddress
-        Dim srBase As DataTableReader, sqldr As DataTableReader
+        Dim queueRows As DataTableReader, sqldr As DataTableReader
         Dim curAttach As String = String.Empty
         Dim template As String = String.Empty
         Dim content As String = String.Empty, subj As String = String.Empty
@@ -50,7 +50,7 @@ Friend Module Emailer
             ' after that minute proceeds until midnight.
             If Format(Now, "HH:mm") < Declarer.sendTime Then GoTo ComingNew
             '開始處理
-            srBase = Declarer.ss.RetrieveSet(String.Format("{0} WHERE state = 'W' OR (state = 'F' AND times < {1} AND senttime < '{2}')",
+            queueRows = Declarer.ss.RetrieveSet(String.Format("{0} WHERE state = 'W' OR (state = 'F' AND times < {1} AND senttime < '{2}')",
                                                         "SELECT sn, senttime, account, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo FROM queuelog",
                                                         Declarer.tryTimes + 1, Format(Now.AddMinutes(0 - Declarer.tryInterval), "yyyy-MM-dd HH:mm:ss"))).CreateDataReader()
 
@@ -58,8 +58,8 @@ Friend Module Emailer
             ' whose last attempt is older than tryInterval minutes. With tryTimes 3 and
             ' tryInterval 30 at 10:00, a failed row with times 2 and senttime 09:20:00 is retried.
             ' senttime compares as "yyyy-MM-dd HH:mm:ss" text, which sorts like time.
-            If Not srBase.HasRows Then
-                srBase.Close()
+            If Not queueRows.HasRows Then
+                queueRows.Close()
                 GoTo ComingNew
             End If
 
@@ -69,7 +69,7 @@ Friend Module Emailer
                 lstProxies = SelfService.SelectProxy()
                 If lstProxies.Length < 1 Then
                     MsgBox(SelfService.Nosa("unsent_no_proxy"), MsgBoxStyle.Exclamation)
-                    srBase.Close()
+                    queueRows.Close()
                     GoTo ComingNew
                 End If
             Else
@@ -79,7 +79,7 @@ Friend Module Emailer
             _account = SelfService.SelectSMTP(lstProxies)
             If _account.Length < 1 Then
                 MsgBox(SelfService.Nosa("unsent_no_smtp"), MsgBoxStyle.Exclamation)
-                srBase.Close()
+                queueRows.Close()
                 GoTo ComingNew
             End If
 
@@ -88,14 +88,14 @@ Friend Module Emailer
             ' 10/11, 12/13 and 8/9 are name/address pairs for From, Reply-To and the read receipt.
             _fields = Split(_account, vbTab)
 
-            While srBase.Read()
+            While queueRows.Read()
                 _smtp = New SMTP()
                 ' When connecting fails, the row keeps its state and times, so a later pass picks
                 ' it up again.
                 If Not SelfService.ConnectSMTP(_smtp, _account, lstProxies) Then
                     Continue While
                 End If
-                _curSN = CInt(srBase.GetValue(0))
+                _curSN = CInt(queueRows.GetValue(0))
                 curAttach = SelfService.QueueChecker(_curSN.ToString())
                 ' A non-empty result from QueueChecker marks the row failed, records that text as
                 ' the reason, and counts as an attempt.
@@ -148,14 +148,14 @@ Friend Module Emailer
 
                     ' "{DEFAULT}" picks defFT for batch-mode rows (tab-delimited "F" in column 4)
                     ' and defBT otherwise.
-                    If srBase.GetValue(3).ToString() = "{DEFAULT}" Then
-                        If srBase.GetValue(4).ToString() Like "*" & vbTab & "F" & vbTab & "*" Then
+                    If queueRows.GetValue(3).ToString() = "{DEFAULT}" Then
+                        If queueRows.GetValue(4).ToString() Like "*" & vbTab & "F" & vbTab & "*" Then
                             template = Declarer.defFT
                         Else
                             template = Declarer.defBT
                         End If
                     Else
-                        template = srBase.GetValue(3).ToString()
+                        template = queueRows.GetValue(3).ToString()
                     End If
 
 
@@ -226,11 +226,11 @@ Friend Module Emailer
                     ' Columns 11 and 15 hold one-by-one recipients. When either is non-empty, each
                     ' address gets its own message, and the To, CC and Bcc columns below are not
                     ' used for this row.
-                    If srBase.GetValue(11).ToString.Length + srBase.GetValue(15).ToString.Length > 0 Then
+                    If queueRows.GetValue(11).ToString.Length + queueRows.GetValue(15).ToString.Length > 0 Then
                         'needs to outmail each one
                         Dim iSent As Integer = 0
                         lastSent = Format(Now, "yyyy-MM-dd HH:mm:ss")
-                        For Each sendTo In SelfService.GetRecipients(srBase.GetValue(11).ToString() & srBase.GetValue(15).ToString())
+                        For Each sendTo In SelfService.GetRecipients(queueRows.GetValue(11).ToString() & queueRows.GetValue(15).ToString())
                             .To.Clear()
                             .To.Add(sendTo)
                             ' Body and Subject are reset to the saved template text before each
@@ -254,22 +254,22 @@ Friend Module Emailer
                     End If
 
 
-                    For Each sendTo In SelfService.GetRecipients(srBase.GetValue(8).ToString() & srBase.GetValue(12).ToString())
+                    For Each sendTo In SelfService.GetRecipients(queueRows.GetValue(8).ToString() & queueRows.GetValue(12).ToString())
                         .To.Add(sendTo)
                     Next
 
-                    For Each ccTo In SelfService.GetRecipients(srBase.GetValue(9).ToString() & srBase.GetValue(13).ToString())
+                    For Each ccTo In SelfService.GetRecipients(queueRows.GetValue(9).ToString() & queueRows.GetValue(13).ToString())
                         .CC.Add(ccTo)
                     Next
 
-                    For Each boTo In SelfService.GetRecipients(srBase.GetValue(10).ToString() & srBase.GetValue(14).ToString())
+                    For Each boTo In SelfService.GetRecipients(queueRows.GetValue(10).ToString() & queueRows.GetValue(14).ToString())
                         .Bcc.Add(boTo)
                     Next
 
                     SelfService.MacrosReplace(_curSN, outMail)
 
                     '在此必須分辨是一般發信模式還是TSW轉郵件模式
-                    If srBase.GetValue(4).ToString() Like "*" & vbTab & "F" & vbTab & "*" Then
+                    If queueRows.GetValue(4).ToString() Like "*" & vbTab & "F" & vbTab & "*" Then
                         Dim newList As New MailAddressCollection
                         Dim iSent As Integer = 0
                         lastSent = Format(Now, "yyyy-MM-dd HH:mm:ss")
@@ -354,7 +354,7 @@ NextQueue:
 
             End While
 
-            srBase.Close()
+            queueRows.Close()
 
 ComingNew:
             Threading.Thread.Sleep(60000)
