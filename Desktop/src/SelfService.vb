@@ -80,26 +80,26 @@ Module SelfService
 		' The display name and email come back as one value joined by "$%^$", a separator that
 		' cannot be confused with the spaces inside a name. The match is case-insensitive.
 		s = ss.Retrieve1V(String.Format("SELECT dname || '$%^$' || email FROM smtps WHERE TOLOWER(email) = '{0}'", defSMTP.Replace("'", "''").ToLower))
-		Dim y() As String = Split(s, "$%^$")
+		Dim account() As String = Split(s, "$%^$")
 		' Macros are only updated, never created, when the row is missing.
 		If ss.Count("macros", "'_my_first_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_first_' = name")
 			' A macro is only filled while its text is blank, so values the user has entered are
 			' never overwritten. The first word is used: "Jane Q Doe" gives "Jane".
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_first_' = name", Split(y(0), " ")(0).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_first_' = name", Split(account(0), " ")(0).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_last_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_last_' = name")
 			' The last word is used: "Jane Q Doe" gives "Doe".
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_last_' = name", Split(y(0), " ")(Split(y(0), " ").Length - 1).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_last_' = name", Split(account(0), " ")(Split(account(0), " ").Length - 1).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_full_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_full_' = name")
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_full_' = name", y(0).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_full_' = name", account(0).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_email_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_email_' = name")
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_email_' = name", y(1).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_email_' = name", account(1).Replace("'", "''")))
 		End If
 	End Sub
 
