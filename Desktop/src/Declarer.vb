@@ -29,7 +29,7 @@ Public Module Declarer
     Public checkedInternet As Boolean
 
     ' The colour that marks the default SMTP account and proxy
-    Public colorful As Color = Color.Blue
+    Public defaultColor As Color = Color.Blue
 
     ' The service: its threads, and whether the Searcher's pass is done
     Public searcherThread, emailerThread As Threading.Thread

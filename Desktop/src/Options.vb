@@ -46,7 +46,7 @@ Public Class Options
                 End Select
                 lv.Items.Remove(li)
                 ' A deleted default hands its place to the first row left, or to none.
-                If li.ForeColor = colorful Then SetDefault(lv, If(lv.Items.Count > 0, lv.Items(0), Nothing))
+                If li.ForeColor = defaultColor Then SetDefault(lv, If(lv.Items.Count > 0, lv.Items(0), Nothing))
             Case "bSDef", "bPDef", "bGDef"
                 SetDefault(lv, lv.SelectedItems(0))
             Case "bSTest"
@@ -124,7 +124,7 @@ Public Class Options
             li.SubItems.Add(r("port").ToString)
             li.SubItems.Add(r("email").ToString)
             li.Tag = Join(Array.ConvertAll(r.ItemArray, Function(o) o.ToString), vbTab)
-            If li.SubItems(2).Text.ToLower = defSMTP.ToLower Then li.ForeColor = colorful
+            If li.SubItems(2).Text.ToLower = defSMTP.ToLower Then li.ForeColor = defaultColor
         Next
         tlvProxies.Items.Clear()
         For Each r As DataRow In ss.RetrieveSet("SELECT * FROM proxies").Rows
@@ -132,7 +132,7 @@ Public Class Options
             li.SubItems.Add(r("port").ToString)
             li.SubItems.Add(r("user").ToString)
             li.Tag = Join(Array.ConvertAll(r.ItemArray, Function(o) o.ToString), vbTab)
-            If li.Tag.ToString = defProxy Then li.ForeColor = colorful
+            If li.Tag.ToString = defProxy Then li.ForeColor = defaultColor
         Next
         ' A signature row keeps its type in the Tag: "T" text, "F" a file path.
         tlvSigns.Items.Clear()
@@ -140,7 +140,7 @@ Public Class Options
             li = tlvSigns.Items.Add(r(0).ToString)
             li.SubItems.Add(r(2).ToString)
             li.Tag = r(1).ToString
-            If li.Text = defSign Then li.ForeColor = colorful
+            If li.Text = defSign Then li.ForeColor = defaultColor
         Next
     End Sub
 
@@ -152,7 +152,7 @@ Public Class Options
         For Each o As ListViewItem In lv.Items
             o.ForeColor = lv.ForeColor
         Next
-        If li IsNot Nothing Then li.ForeColor = colorful
+        If li IsNot Nothing Then li.ForeColor = defaultColor
         If lv Is tlvSMTPs Then
             defSMTP = If(li Is Nothing, "", li.SubItems(2).Text)
             ov.SetAppSetting("DEFAULT_SMTP", defSMTP)
@@ -197,7 +197,7 @@ Public Class Options
             ss.Modify("UPDATE signs SET name = ?, type = ?, content = ? WHERE name = ?", nm, typ, tbSContent.Text, li.Text)
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
             ' A renamed default stays the default.
-            If li.ForeColor = colorful Then defSign = nm : ov.SetAppSetting("DEFAULT_SIGN", nm)
+            If li.ForeColor = defaultColor Then defSign = nm : ov.SetAppSetting("DEFAULT_SIGN", nm)
         End If
         li.Text = nm
         li.SubItems(1).Text = tbSContent.Text

@@ -132,7 +132,7 @@ Partial Public Class ProxyEditor
             ' The first proxy in the list becomes the default. It is coloured and stored as
             ' DEFAULT_PROXY.
             If (Options.tlvProxies.Items.Count = 1) Then
-                lvi.ForeColor = colorful
+                lvi.ForeColor = defaultColor
                 defProxy = record
                 ov.SetAppSetting("DEFAULT_PROXY", defProxy)
             End If
@@ -159,7 +159,7 @@ Partial Public Class ProxyEditor
 
             ' The default proxy is marked only by its colour. Editing it rewrites DEFAULT_PROXY
             ' with the new values.
-            If (o.ForeColor = colorful) Then
+            If (o.ForeColor = defaultColor) Then
                 defProxy = record
                 ov.SetAppSetting("DEFAULT_PROXY", defProxy)
             End If

@@ -236,10 +236,10 @@ PortErr:
             li.SubItems.Add(tbPort.Text)
             li.SubItems.Add(tbEmail.Text.Trim)
             li.Tag = record
-            ' The first account in the list becomes the default, marked by the colorful fore
+            ' The first account in the list becomes the default, marked by defaultColor as fore
             ' colour and keyed by its address.
             If Options.tlvSMTPs.Items.Count = 1 Then
-                li.ForeColor = colorful
+                li.ForeColor = defaultColor
                 defSMTP = li.SubItems(2).Text
                 ov.SetAppSetting("DEFAULT_SMTP", defSMTP)
                 UpdateMacros()                                               ' Update macros
@@ -287,9 +287,9 @@ PortErr:
             li.SubItems(1).Text = tbPort.Text
             li.SubItems(2).Text = tbEmail.Text.Trim
             li.Tag = record
-            ' An item drawn in colorful is the default. Its address may have changed, so the
+            ' An item drawn in defaultColor is the default. Its address may have changed, so the
             ' stored default is rewritten.
-            If li.ForeColor = colorful Then
+            If li.ForeColor = defaultColor Then
                 defSMTP = li.SubItems(2).Text
                 ov.SetAppSetting("DEFAULT_SMTP", defSMTP)
                 UpdateMacros()                                               ' Update macros

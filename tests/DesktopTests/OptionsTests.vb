@@ -19,7 +19,7 @@ Public Class OptionsTests
     End Function
 
     Private Shared Function Rows(lv As ListView) As String()
-        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.Text, i.SubItems(1).Text, i.SubItems(2).Text, i.Tag, i.ForeColor = colorful)).ToArray
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.Text, i.SubItems(1).Text, i.SubItems(2).Text, i.Tag, i.ForeColor = defaultColor)).ToArray
     End Function
 
     <Fact>
@@ -75,13 +75,13 @@ Public Class OptionsTests
         Dim o = Opened("INSERT INTO smtps VALUES('127.0.0.1', 25, 'N', 'N', '', '', 'Ann Lee', 'ann@test.example', '', '', '', '', '', '')," &
                        "('127.0.0.1', 26, 'N', 'N', '', '', 'Bob Q Ray', 'Bob@Test.example', '', '', '', '', '', '');" &
                        "INSERT INTO appsettings VALUES('DEFAULT_SMTP', 'ann@test.example')")
-        Assert.Equal(colorful, o.tlvSMTPs.Items(0).ForeColor)
+        Assert.Equal(defaultColor, o.tlvSMTPs.Items(0).ForeColor)
         o.tlvSMTPs.Items(1).Selected = True
         o.Buttons_Click(o.bSDef, EventArgs.Empty)
         Assert.Equal("Bob@Test.example", ov.GetAppSetting("DEFAULT_SMTP"))
         Assert.Equal("Bob@Test.example", defSMTP)
-        Assert.NotEqual(colorful, o.tlvSMTPs.Items(0).ForeColor)
-        Assert.Equal(colorful, o.tlvSMTPs.Items(1).ForeColor)
+        Assert.NotEqual(defaultColor, o.tlvSMTPs.Items(0).ForeColor)
+        Assert.Equal(defaultColor, o.tlvSMTPs.Items(1).ForeColor)
         Assert.Equal({"Bob", "Ray", "Bob Q Ray", "Bob@Test.example"},
                      {"_my_first_", "_my_last_", "_my_full_", "_my_email_"}.Select(Function(n) ss.Retrieve1V("SELECT text FROM macros WHERE name = ?", n)))
     End Sub
@@ -95,7 +95,7 @@ Public Class OptionsTests
         Dim rec = "127.0.0.1" & vbTab & "1081" & vbTab & "s5" & vbTab & "Y" & vbTab & "u" & vbTab & "p"
         Assert.Equal(rec, ov.GetAppSetting("DEFAULT_PROXY"))
         Assert.Equal(rec, defProxy)
-        Assert.Equal({False, True}, o.tlvProxies.Items.Cast(Of ListViewItem).Select(Function(i) i.ForeColor = colorful))
+        Assert.Equal({False, True}, o.tlvProxies.Items.Cast(Of ListViewItem).Select(Function(i) i.ForeColor = defaultColor))
     End Sub
 
     <Fact>
