@@ -30,10 +30,10 @@ Friend Module Emailer
 
         Dim fileList() As String
         Dim lstProxies As String = String.Empty
-        Dim attachs As String
+        Dim attachPath As String
         Dim sendTo As MailAddress
         Dim ccTo As MailAddress
-        Dim boTo As MailAddress
+        Dim bccTo As MailAddress
         Dim queueRows As DataTableReader, sqldr As DataTableReader
         Dim curAttach As String = String.Empty
         Dim template As String = String.Empty
@@ -195,8 +195,8 @@ Friend Module Emailer
                             ' Attachment paths are separated by "|". Paths that do not exist are
                             ' skipped without notice.
                             fileList = Split(sqldr.GetValue(2).ToString(), "|")
-                            For Each attachs In fileList
-                                curAttach = attachs
+                            For Each attachPath In fileList
+                                curAttach = attachPath
                                 If FileIO.FileSystem.FileExists(curAttach) Then .Attachments.Add(New IO.FileInfo(curAttach))
                             Next
                         End If
@@ -262,8 +262,8 @@ Friend Module Emailer
                         .CC.Add(ccTo)
                     Next
 
-                    For Each boTo In SelfService.GetRecipients(queueRows.GetValue(10).ToString() & queueRows.GetValue(14).ToString())
-                        .Bcc.Add(boTo)
+                    For Each bccTo In SelfService.GetRecipients(queueRows.GetValue(10).ToString() & queueRows.GetValue(14).ToString())
+                        .Bcc.Add(bccTo)
                     Next
 
                     SelfService.MacrosReplace(_curSN, outMail)
