@@ -48,7 +48,7 @@ Module Searcher
             ' Weekday with vbSunday returns 6 for Friday. The two days after the normal window are
             ' then added, so aheadDays = 0 on a Friday also covers Saturday and Sunday, giving
             ' three dates.
-            If Weekday(Today, vbSunday) = 6 Then
+            If Weekday(Today, vbSunday) = vbFriday Then
                 If weekend2Friday Then
                     dates.Add(Format(Today().AddDays(1 + aheadDays), "yyyy-MM-dd"))
                     sIn &= Microsoft.VisualBasic.Right(dates(dates.Count).ToString, 5) & "', '"
