@@ -926,7 +926,7 @@ Module SelfService
 	Public Sub OpenRes(uri As String)
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Double quotes are removed so the value stays a single quoted argument to explorer.
-		Shell("explorer """ & uri.Replace("""", String.Empty) & """", 1, Wait:=False)
+		Shell("explorer """ & uri.Replace("""", String.Empty) & """", AppWinStyle.NormalFocus, Wait:=False)
 	End Sub
 
 	''' <summary>
