@@ -1,4 +1,3 @@
-Imports TSSFL.Net.Mail
 Partial Public Class SMTPEditor
 
     ' List events
@@ -122,53 +121,53 @@ PortErr:
     Private Function Check() As Boolean
 
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Dim td As String = String.Empty                                      ' tbServer
-        Dim tpo As String = String.Empty                                      ' tbPort
-        Dim tu As String = String.Empty                                      ' tbUser
-        Dim te As String = String.Empty                                      ' tbEmail
-        Dim tse As String = String.Empty                                      ' tbSEmail
-        Dim tr As String = String.Empty                                      ' tbRREmail
-        Dim trr As String = String.Empty                                      ' tbRRREmail
+        Dim server As String = String.Empty                                  ' tbServer
+        Dim port As String = String.Empty                                    ' tbPort
+        Dim user As String = String.Empty                                    ' tbUser
+        Dim email As String = String.Empty                                   ' tbEmail
+        Dim senderEmail As String = String.Empty                             ' tbSEmail
+        Dim replyEmail As String = String.Empty                              ' tbRREmail
+        Dim receiptEmail As String = String.Empty                            ' tbRRREmail
         ' Stays False unless one of the two final branches is reached. Each earlier branch shows a
         ' message and focuses the failing box. Sender, reply and receipt addresses are optional
         ' but must be valid when given.
         Check = False
-        td = tbServer.Text.Trim
-        tpo = tbPort.Text.Trim
-        tu = tbUser.Text.Trim
-        te = tbEmail.Text.Trim
-        tse = tbSEmail.Text.Trim
-        tr = tbRREmail.Text.Trim
-        trr = tbRRREmail.Text.Trim
-        If td.Length = 0 Then
+        server = tbServer.Text.Trim
+        port = tbPort.Text.Trim
+        user = tbUser.Text.Trim
+        email = tbEmail.Text.Trim
+        senderEmail = tbSEmail.Text.Trim
+        replyEmail = tbRREmail.Text.Trim
+        receiptEmail = tbRRREmail.Text.Trim
+        If server.Length = 0 Then
             MsgBox(Nosa("lost_server"), MsgBoxStyle.Information)
             tbServer.Select()
-        ElseIf tpo.Length = 0 Then
+        ElseIf port.Length = 0 Then
             MsgBox(Nosa("lost_port"), MsgBoxStyle.Information)
             tbPort.Select()
-        ElseIf cbAuth.Checked AndAlso tu.Length = 0 Then
+        ElseIf cbAuth.Checked AndAlso user.Length = 0 Then
             MsgBox(Nosa("lost_user"), MsgBoxStyle.Information)
             tbUser.Select()
-        ElseIf te.Length = 0 Then
+        ElseIf email.Length = 0 Then
             MsgBox(Nosa("lost_email"), MsgBoxStyle.Information)
             tbEmail.Select()
-        ElseIf Not TMailMessage.CheckEmailAddress(te) Then
+        ElseIf Not TMailMessage.CheckEmailAddress(email) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbEmail.Select()
-        ElseIf tse.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(tse) Then
+        ElseIf senderEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(senderEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbSEmail.Select()
-        ElseIf tr.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(tr) Then
+        ElseIf replyEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(replyEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbRREmail.Select()
-        ElseIf trr.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(trr) Then
+        ElseIf receiptEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(receiptEmail) Then
             MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
             tbRRREmail.Select()
-        ElseIf ss.Count("smtps", "'" & te.ToLower.Replace("'", "''") & "' = TOLOWER(email)") > 0 Then
+        ElseIf ss.Count("smtps", "'" & email.ToLower.Replace("'", "''") & "' = TOLOWER(email)") > 0 Then
             If Me.Text = Nosa("add_smtp") Then
                 MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
-            ElseIf te.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
+            ElseIf email.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
                 MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
             Else
@@ -180,7 +179,7 @@ PortErr:
 
     End Function
     ''' <summary>
-    ''' Returns False when Check or the write fails. mcr is the tab-separated record kept in the list item's Tag:
+    ''' Returns False when Check or the write fails. record is the tab-separated line kept in the list item's Tag:
     ''' 0 server, 1 port, 2 protocol N/S/T, 3 auth Y/N, 4 user, 5 password, 6 display name, 7 email,
     ''' 8-9 receipt name and email, 10-11 sender, 12-13 reply. InitInter reads it by these indexes,
     ''' so both must change together.
@@ -189,12 +188,12 @@ PortErr:
 
         If Not startPath Like "*Debug" Then On Error Resume Next
         Dim li As ListViewItem
-        Dim mcr As String = String.Empty
+        Dim record As String = String.Empty
         Save = False
         If Check() = False Then Exit Function
         ' Port and password are kept as typed and the other fields are trimmed, matching what is
         ' written to the database.
-        mcr = tbServer.Text.Trim & vbTab &
+        record = tbServer.Text.Trim & vbTab &
               tbPort.Text & vbTab &
               CStr(IIf(rbNone.Checked, "N",
                        IIf(rbSSL.Checked, "S", "T"))) & vbTab &
@@ -220,8 +219,8 @@ PortErr:
                       "SELECT '" & tbServer.Text.Trim.Replace("'", "''") & "', " & _
                              CInt(tbPort.Text) & ", '" &
                              CStr(IIf(rbNone.Checked, "N",
-                                      IIf(rbSSL.Checked, "S", "T"))).ToString & "', '" &
-                             CStr(IIf(cbAuth.Checked, "Y", "N")).ToString & "', '" &
+                                      IIf(rbSSL.Checked, "S", "T"))) & "', '" &
+                             CStr(IIf(cbAuth.Checked, "Y", "N")) & "', '" &
                              tbUser.Text.Trim.Replace("'", "''") & "', '" &
                              tbPasswd.Text.Replace("'", "''") & "', '" &
                              tbDisp.Text.Trim.Replace("'", "''") & "', '" &
@@ -236,28 +235,27 @@ PortErr:
             li = Options.tlvSMTPs.Items.Add(tbServer.Text.Trim)
             li.SubItems.Add(tbPort.Text)
             li.SubItems.Add(tbEmail.Text.Trim)
-            li.Tag = mcr
-            ' The first account in the list becomes the default, marked by the colorful fore
+            li.Tag = record
+            ' The first account in the list becomes the default, marked by defaultColor as fore
             ' colour and keyed by its address.
             If Options.tlvSMTPs.Items.Count = 1 Then
-                li.ForeColor = colorful
+                li.ForeColor = defaultColor
                 defSMTP = li.SubItems(2).Text
                 ov.SetAppSetting("DEFAULT_SMTP", defSMTP)
                 UpdateMacros()                                               ' Update macros
             End If
         Else
             li = Options.tlvSMTPs.SelectedItems(0)
-            Dim sql As String
             ' The row is found by the old address still shown in column 2 of the list item. That
             ' column is overwritten only after the UPDATE and UpdateSMTP, which both need the old
             ' value.
-            sql = "UPDATE smtps SET server = '" & tbServer.Text.Trim.Replace("'", "''") & "', " &
+            ss.Modify("UPDATE smtps SET server = '" & tbServer.Text.Trim.Replace("'", "''") & "', " &
                                   "port = " & CInt(tbPort.Text) & ", " &
                                   "protocol = '" &
                                   CStr(IIf(rbNone.Checked, "N",
-                                           IIf(rbSSL.Checked, "S", "T"))).ToString & "', " &
+                                           IIf(rbSSL.Checked, "S", "T"))) & "', " &
                                   "auth = '" &
-                                  CStr(IIf(cbAuth.Checked, "Y", "N")).ToString & "', " &
+                                  CStr(IIf(cbAuth.Checked, "Y", "N")) & "', " &
                                   "user = '" &
                                   tbUser.Text.Trim.Replace("'", "''") & "', " &
                                   "passwd = '" &
@@ -279,8 +277,7 @@ PortErr:
                                   "replyemail = '" &
                                   tbRREmail.Text.Trim.Replace("'", "''") & "' " &
                                   "WHERE TOLOWER(email) = '" &
-                                  li.SubItems(2).Text.ToLower.Replace("'", "''") & "'"
-            ss.Modify(sql)
+                                  li.SubItems(2).Text.ToLower.Replace("'", "''") & "'")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Function
             ' UpdateSMTP runs only when the address changed, ignoring case.
             If li.SubItems(2).Text.ToLower <> tbEmail.Text.Trim.ToLower Then
@@ -289,10 +286,10 @@ PortErr:
             li.Text = tbServer.Text.Trim
             li.SubItems(1).Text = tbPort.Text
             li.SubItems(2).Text = tbEmail.Text.Trim
-            li.Tag = mcr
-            ' An item drawn in colorful is the default. Its address may have changed, so the
+            li.Tag = record
+            ' An item drawn in defaultColor is the default. Its address may have changed, so the
             ' stored default is rewritten.
-            If li.ForeColor = colorful Then
+            If li.ForeColor = defaultColor Then
                 defSMTP = li.SubItems(2).Text
                 ov.SetAppSetting("DEFAULT_SMTP", defSMTP)
                 UpdateMacros()                                               ' Update macros

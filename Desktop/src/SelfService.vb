@@ -1,4 +1,3 @@
-Imports TSSFL.Net.Mail
 Imports System.IO
 Imports System.Environment
 Imports System.Net
@@ -81,26 +80,26 @@ Module SelfService
 		' The display name and email come back as one value joined by "$%^$", a separator that
 		' cannot be confused with the spaces inside a name. The match is case-insensitive.
 		s = ss.Retrieve1V(String.Format("SELECT dname || '$%^$' || email FROM smtps WHERE TOLOWER(email) = '{0}'", defSMTP.Replace("'", "''").ToLower))
-		Dim y() As String = Split(s, "$%^$")
+		Dim account() As String = Split(s, "$%^$")
 		' Macros are only updated, never created, when the row is missing.
 		If ss.Count("macros", "'_my_first_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_first_' = name")
 			' A macro is only filled while its text is blank, so values the user has entered are
 			' never overwritten. The first word is used: "Jane Q Doe" gives "Jane".
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_first_' = name", Split(y(0), " ")(0).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_first_' = name", Split(account(0), " ")(0).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_last_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_last_' = name")
 			' The last word is used: "Jane Q Doe" gives "Doe".
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_last_' = name", Split(y(0), " ")(Split(y(0), " ").Length - 1).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_last_' = name", Split(account(0), " ")(Split(account(0), " ").Length - 1).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_full_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_full_' = name")
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_full_' = name", y(0).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_full_' = name", account(0).Replace("'", "''")))
 		End If
 		If ss.Count("macros", "'_my_email_' = name") > 0 Then
 			s = ss.Retrieve1V("SELECT text FROM macros WHERE '_my_email_' = name")
-			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_email_' = name", y(1).Replace("'", "''")))
+			If s.Trim.Length < 1 Then ss.Modify(String.Format("UPDATE macros SET text = '{0}' WHERE '_my_email_' = name", account(1).Replace("'", "''")))
 		End If
 	End Sub
 
@@ -467,16 +466,11 @@ Module SelfService
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Delete resets references to "{DEFAULT}". Matching on the old name ignores case.
 		Dim s As String = "SET template = '" & IIf(type = "D", "{DEFAULT}", newName.Replace("'", "''")).ToString & "' WHERE TOLOWER(template) = '" & oldName.Replace("'", "''").ToLower & "'"
-		Dim s2 As String = String.Empty
-		s2 = "UPDATE emps " & s
-		ss.Modify(s2)
-		s2 = "UPDATE contacts " & s
-		ss.Modify(s2)
-		s2 = "UPDATE festivals " & s
-		ss.Modify(s2)
+		ss.Modify("UPDATE emps " & s)
+		ss.Modify("UPDATE contacts " & s)
+		ss.Modify("UPDATE festivals " & s)
 		If type = "R" Then
-			s2 = "UPDATE queuelog " & s
-			ss.Modify(s2)
+			ss.Modify("UPDATE queuelog " & s)
 		End If
 	End Sub
 
@@ -505,8 +499,7 @@ Module SelfService
 	Public Sub UpdateSMTP(oldEmail As String, newEmail As String)
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' The account match ignores case, but the new address is stored as given.
-		Dim s As String = "UPDATE queuelog SET account = '" & newEmail.Replace("'", "''") & "' WHERE TOLOWER(account) = '" & oldEmail.Replace("'", "''").ToLower & "'"
-		ss.Modify(s)
+		ss.Modify("UPDATE queuelog SET account = '" & newEmail.Replace("'", "''") & "' WHERE TOLOWER(account) = '" & oldEmail.Replace("'", "''").ToLower & "'")
 	End Sub
 
 	''' <summary>
@@ -518,8 +511,7 @@ Module SelfService
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Queue entries carry a tab, "F", a tab, then the festival name. REPLACE is case-sensitive
 		' here, unlike the account match in UpdateSMTP.
-		Dim s As String = "UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'F' || x'09' || '" & oldName.Replace("'", "''") & "', x'09' || 'F' || x'09' || '" & newName.Replace("'", "''") & "')"
-		ss.Modify(s)
+		ss.Modify("UPDATE queuelog SET typedate = REPLACE(typedate, x'09' || 'F' || x'09' || '" & oldName.Replace("'", "''") & "', x'09' || 'F' || x'09' || '" & newName.Replace("'", "''") & "')")
 	End Sub
 
 	''' <summary>
@@ -934,7 +926,7 @@ Module SelfService
 	Public Sub OpenRes(uri As String)
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' Double quotes are removed so the value stays a single quoted argument to explorer.
-		Shell("explorer """ & uri.Replace("""", String.Empty) & """", 1, Wait:=False)
+		Shell("explorer """ & uri.Replace("""", String.Empty) & """", AppWinStyle.NormalFocus, Wait:=False)
 	End Sub
 
 	''' <summary>
