@@ -44,7 +44,7 @@ Public Class About
 
         ' Free licenses show the localized "anybody" instead of any stored name.
         If licenseType = "F" Then
-            lCUName.Text = Nosa("anybody")
+            lCUName.Text = LangText("anybody")
             lCUName.ForeColor = Color.FromArgb(243, 82, 37)
         End If
     End Sub
@@ -98,14 +98,14 @@ Public Class About
         Else
             On Error Resume Next
         End If
-        Me.Text = Nosa("about") & "Auto Mail Sender™ Birthday Edition"
-        lMember.Text = Nosa("tms")
-        lVer.Text = Nosa("version") & "14.0 (" & Nosa("build") & "052)"
-        lCopyright.Text = Nosa("copyright") & copyright & " ZaldaNor Software. " & Nosa("rights")
-        lLicensed.Text = Nosa("licensed_to")
-        tt.SetToolTip(pbCompLogo, Nosa("comp_home"))
-        tt.SetToolTip(pbProdLogo, Nosa("prod_home"))
-        bOK.Text = Nosa("ok")
+        Me.Text = LangText("about") & "Auto Mail Sender™ Birthday Edition"
+        lMember.Text = LangText("tms")
+        lVer.Text = LangText("version") & "14.0 (" & LangText("build") & "052)"
+        lCopyright.Text = LangText("copyright") & copyright & " ZaldaNor Software. " & LangText("rights")
+        lLicensed.Text = LangText("licensed_to")
+        tt.SetToolTip(pbCompLogo, LangText("comp_home"))
+        tt.SetToolTip(pbProdLogo, LangText("prod_home"))
+        bOK.Text = LangText("ok")
         ' Right-aligns the auto-sized company logo with a 3-pixel gap, e.g. 556 - 132 - 3 = 421.
         pbCompLogo.Left = p.Width - pbCompLogo.Width - 3
     End Sub

@@ -78,7 +78,7 @@ Public Class ContactEditor
                     ' licence skip it. Whatever the answer to the prompt, nothing is saved.
                     If ContactsManager.Tag.ToString <> "E" Then
                         If ss.Count("contacts") > GetMaxContacts() AndAlso licenseType <> "CU" Then
-                            Select Case MsgBox(Nosa("con_lim"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
+                            Select Case MsgBox(LangText("con_lim"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel)
                                 Case MsgBoxResult.Yes : Purchase(False)
                             End Select
                             Exit Sub
@@ -104,19 +104,19 @@ Public Class ContactEditor
             If Not startPath Like "*Debug" Then On Error Resume Next
             Dim valid As Boolean = False
             If tbEmail.Text.Trim.Length = 0 Then
-                MsgBox(Nosa("need_ea"), MsgBoxStyle.Information)
+                MsgBox(LangText("need_ea"), MsgBoxStyle.Information)
                 tbEmail.Select()
             ElseIf cbFullName.Text.Trim.Length = 0 Then
-                MsgBox(Nosa("need_fn"), MsgBoxStyle.Information)
+                MsgBox(LangText("need_fn"), MsgBoxStyle.Information)
                 cbFullName.Select()
             ElseIf Not CheckEmailAddress(tbEmail.Text) Then
-                MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+                MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
                 tbEmail.Select()
             ElseIf dtp.Value > Now Then
-                MsgBox(Nosa("invalid_birth"), MsgBoxStyle.Information)
+                MsgBox(LangText("invalid_birth"), MsgBoxStyle.Information)
                 dtp.Select()
             ElseIf Now.Year - dtp.Value.Year > 169 Then
-                MsgBox(Nosa("old_ctc"), MsgBoxStyle.Information)
+                MsgBox(LangText("old_ctc"), MsgBoxStyle.Information)
                 dtp.Select()
             Else
                 ' Counts tab-separated pieces minus two, and fewer than three pieces count as
@@ -128,7 +128,7 @@ Public Class ContactEditor
                 bcc_length = CType(IIf(bcc_length < 3, 0, bcc_length - 2), Integer)
 
                 If cc_length + bcc_length > 96 Then
-                    MsgBox(Nosa("many_cc"), MsgBoxStyle.Information)
+                    MsgBox(LangText("many_cc"), MsgBoxStyle.Information)
                     bCC.Select()
                 Else
                     ' Duplicate rule: trimmed full name and email are compared without regard to
@@ -136,12 +136,12 @@ Public Class ContactEditor
                     If ss.Count("contacts", $"'{cbFullName.Text.Trim.ToLower.Replace("'", "''")}' = TOLOWER(fullname) AND '{tbEmail.Text.Trim.ToLower.Replace("'", "''")}' = TOLOWER(email)") > 0 Then
                         ' The add/edit mode is read from the window caption. Tags "A" and "C" both
                         ' set this caption, so both lead to an insert.
-                        If Text = Nosa("add_con") Then
-                            MsgBox(Nosa("con_exist"), MsgBoxStyle.Information)
+                        If Text = LangText("add_con") Then
+                            MsgBox(LangText("con_exist"), MsgBoxStyle.Information)
                             cbFullName.Select() : Return valid
                         ElseIf cbFullName.Text.Trim.ToLower = ContactsManager.tlv.SelectedItems.Item(0).Text.ToLower AndAlso tbEmail.Text.Trim.ToLower = ContactsManager.tlv.SelectedItems.Item(0).SubItems(1).Text.ToLower Then
                         Else
-                            MsgBox(Nosa("con_exist"), MsgBoxStyle.Information)
+                            MsgBox(LangText("con_exist"), MsgBoxStyle.Information)
                             cbFullName.Select() : Return valid
                         End If
                     End If
@@ -175,8 +175,8 @@ Public Class ContactEditor
             ' Only in add mode are the full name and email filled in automatically. The email
             ' becomes the joined names plus "@", e.g. "AnnLee@", and it is overwritten on every
             ' name keystroke.
-            If cbFullName.Items.Count > 0 AndAlso Text = Nosa("add_con") Then cbFullName.Text = cbFullName.Items(0).ToString
-            If tbFName.Text.Trim.Length + tbMName.Text.Trim.Length + tbLName.Text.Trim.Length > 0 AndAlso Text = Nosa("add_con") Then tbEmail.Text = tbFName.Text.Trim & tbMName.Text.Trim & tbLName.Text.Trim & "@"
+            If cbFullName.Items.Count > 0 AndAlso Text = LangText("add_con") Then cbFullName.Text = cbFullName.Items(0).ToString
+            If tbFName.Text.Trim.Length + tbMName.Text.Trim.Length + tbLName.Text.Trim.Length > 0 AndAlso Text = LangText("add_con") Then tbEmail.Text = tbFName.Text.Trim & tbMName.Text.Trim & tbLName.Text.Trim & "@"
 
     End Sub
 
@@ -188,7 +188,7 @@ Public Class ContactEditor
             ' A write that fails (a locked file, for example) shows its error, and Save returns
             ' False with the form kept as it is.
             Err.Clear()
-            If Text = Nosa("add_con") Then
+            If Text = LangText("add_con") Then
                 ' Gender is stored as 1 for the first list item and 0 otherwise. Category is
                 ' stored as the list index, so the order of items added in LoadLangText must stay
                 ' fixed. The localised template names map to the markers "{DEFAULT}" and
@@ -204,7 +204,7 @@ Public Class ContactEditor
                                  $"'{tbTitle.Text.Replace("'", "''")}', " +
                                  $"{CType(IIf(cbGender.SelectedIndex = 0, "1", "0"), String)}, " +
                                  $"{cbCategory.SelectedIndex}, " +
-                                 $"'{IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}", IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString.Replace("'", "''")}', " +
+                                 $"'{IIf(cbTemp.Text = LangText("dbt"), "{DEFAULT}", IIf(cbTemp.Text = LangText("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString.Replace("'", "''")}', " +
                                  $"'{tbCC.Text.Replace("'", "''")}', " +
                                  $"'{tbBCC.Text.Replace("'", "''")}'")
                 If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
@@ -222,7 +222,7 @@ Public Class ContactEditor
                                       $"birthday = '{Format(dtp.Value, "yyyy-MM-dd")}', " +
                                       $"gender = {CType(IIf(cbGender.SelectedIndex = 0, "1", "0"), String)}, " +
                                       $"category = {cbCategory.SelectedIndex}, " +
-                                      $"template = '{IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}", IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString.Replace("'", "''")}', " +
+                                      $"template = '{IIf(cbTemp.Text = LangText("dbt"), "{DEFAULT}", IIf(cbTemp.Text = LangText("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString.Replace("'", "''")}', " +
                                       $"cc = '{tbCC.Text.Replace("'", "''")}', " +
                                       $"bcc = '{tbBCC.Text.Replace("'", "''")}' " +
                                   $"WHERE TOLOWER(fullname) = '{ContactsManager.tlv.SelectedItems.Item(0).Text.Replace("'", "''").ToLower}' AND " +
@@ -248,9 +248,9 @@ Public Class ContactEditor
                 Case "E", "C"
                     With ContactsManager.tlv.SelectedItems.Item(0)
                         If ContactsManager.Tag.ToString = "E" Then
-                            Text = $"{Nosa("ec")}{.Text} <{ .SubItems(1).Text}>"
+                            Text = $"{LangText("ec")}{.Text} <{ .SubItems(1).Text}>"
                         Else
-                            Text = Nosa("add_con")
+                            Text = LangText("add_con")
                         End If
                         ' The list item keeps the name parts, template, CC and BCC in the SubItem
                         ' Tags, apart from the visible text. The name boxes are filled before the
@@ -269,22 +269,22 @@ Public Class ContactEditor
                         cbGender.Text = .SubItems(6).Text
                         cbCategory.Text = .SubItems(7).Text
                         If .SubItems(4).Tag.ToString = "{DEFAULT}" Then
-                            cbTemp.Text = Nosa("dbt")
+                            cbTemp.Text = LangText("dbt")
                         ElseIf .SubItems(4).Tag.ToString = "BUILDIN_BIRTHDAY_TEMP" Then
-                            cbTemp.Text = Nosa("bbt")
+                            cbTemp.Text = LangText("bbt")
                         Else
                             cbTemp.Text = .SubItems(4).Tag.ToString
                         End If
                         ' A stored template name that is no longer in the list leaves no item
                         ' selected, so the default template is used instead.
-                        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = Nosa("dbt")
+                        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = LangText("dbt")
                         tbCC.Text = .SubItems(5).Tag.ToString
                         tbBCC.Text = .SubItems(6).Tag.ToString
                         tbFName.Select()
                     End With
                 Case "A"
-                    Text = Nosa("add_con")
-                    cbGender.Text = Nosa("male")
+                    Text = LangText("add_con")
+                    cbGender.Text = LangText("male")
                     tbFName.Text = ""
                     tbMName.Text = ""
                     tbLName.Text = ""
@@ -293,16 +293,16 @@ Public Class ContactEditor
                     dtp.Value = Now.AddYears(-25)
                     tbNickname.Text = ""
                     tbTitle.Text = ""
-                    cbTemp.Text = Nosa("dbt")
+                    cbTemp.Text = LangText("dbt")
                     tbCC.Text = ""
                     tbBCC.Text = ""
                     ' The category of a new contact follows the selected tree node. The
                     ' "tnContacts" and "tnSR" nodes use "other". Any other node's ToolTipText is
                     ' used as the text key.
                     If InStrings(ContactsManager.tv.SelectedNode.Name, "tnContacts", "tnSR") Then
-                        cbCategory.Text = Nosa("other")
+                        cbCategory.Text = LangText("other")
                     Else
-                        cbCategory.Text = Nosa(ContactsManager.tv.SelectedNode.ToolTipText)
+                        cbCategory.Text = LangText(ContactsManager.tv.SelectedNode.ToolTipText)
                     End If
                     tbFName.Select()
             End Select
@@ -315,31 +315,31 @@ Public Class ContactEditor
                 ' AccessibleDescription holds the text key, and a button's AccessibleName holds
                 ' its tooltip key. Only top-level controls and direct GroupBox children are
                 ' translated.
-                If c.AccessibleDescription IsNot Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription IsNot Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
                 If TypeOf c Is GroupBox Then
                     For Each sc As Control In c.Controls
-                        If sc.AccessibleDescription IsNot Nothing Then If sc.AccessibleDescription.Length > 0 Then sc.Text = Nosa(sc.AccessibleDescription)
+                        If sc.AccessibleDescription IsNot Nothing Then If sc.AccessibleDescription.Length > 0 Then sc.Text = LangText(sc.AccessibleDescription)
                         If TypeOf sc Is Button Then
-                            If sc.AccessibleName IsNot Nothing Then If sc.AccessibleName.Length > 0 Then tt.SetToolTip(sc, Nosa(sc.AccessibleName))
+                            If sc.AccessibleName IsNot Nothing Then If sc.AccessibleName.Length > 0 Then tt.SetToolTip(sc, LangText(sc.AccessibleName))
                         End If
                     Next
                 End If
             Next
             With cbGender
                 .Items.Clear()
-                .Items.Add(Nosa("male"))
-                .Items.Add(Nosa("female"))
+                .Items.Add(LangText("male"))
+                .Items.Add(LangText("female"))
             End With
             With cbCategory
                 .Items.Clear()
-                .Items.Add(Nosa("friends"))
-                .Items.Add(Nosa("tx"))
-                .Items.Add(Nosa("ts"))
-                .Items.Add(Nosa("family"))
-                .Items.Add(Nosa("qs"))
-                .Items.Add(Nosa("ls"))
-                .Items.Add(Nosa("yw"))
-                .Items.Add(Nosa("other"))
+                .Items.Add(LangText("friends"))
+                .Items.Add(LangText("tx"))
+                .Items.Add(LangText("ts"))
+                .Items.Add(LangText("family"))
+                .Items.Add(LangText("qs"))
+                .Items.Add(LangText("ls"))
+                .Items.Add(LangText("yw"))
+                .Items.Add(LangText("other"))
             End With
 
             ' Left labels are right-aligned to the widest translated label, and the inputs start 9

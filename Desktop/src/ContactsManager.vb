@@ -40,7 +40,7 @@ Public Class ContactsManager
         Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
-        Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
+        Dim importOpenFileDlg As New OpenFileDialog With {.Filter = LangText("ams_filter"), .Multiselect = False}
         importOpenFileDlg.ShowDialog()
         impfn = importOpenFileDlg.FileName : If impfn.Length < 1 Then GoTo 1
         Dim conCount As Integer = ss.Count("contacts")
@@ -48,7 +48,7 @@ Public Class ContactsManager
         ' All inserts share this transaction, which is committed at label 1.
         Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
         If Strings.Right(impfn, 4).ToLower = ".xls" OrElse Strings.Right(impfn, 5).ToLower = ".xlsx" Then
-            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : GoTo 1
+            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(LangText("excel"), MsgBoxStyle.Exclamation) : GoTo 1
             wb = excel.Workbooks.Open(impfn, , True) : If wb Is Nothing Then GoTo 1
             sheetCount = wb.Worksheets.Count
             For i As Integer = 1 To sheetCount
@@ -85,7 +85,7 @@ Public Class ContactsManager
             Else
                 Dim separator As String = String.Empty
                 ' An empty answer, as from Cancel, ends the import.
-                separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
+                separator = InputBox(LangText("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
                 If separator.ToLower = "{tab}" Then tableTextReader.SetDelimiters(vbTab) Else tableTextReader.SetDelimiters(separator)
             End If
             Do Until tableTextReader.EndOfData
@@ -101,9 +101,9 @@ Public Class ContactsManager
         ' Only the rows that went in are told as imported.
         imported -= failed
         If imported < 1 Then
-            MsgBox(Nosa("no_import_con"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_import_con"), MsgBoxStyle.Information)
         Else
-            MsgBox(Nosa("succ_import_con") & imported, MsgBoxStyle.Information)
+            MsgBox(LangText("succ_import_con") & imported, MsgBoxStyle.Information)
             Search()
             CountContacts()
             tv_AfterSelect(tv, New TreeViewEventArgs(tv.SelectedNode))
@@ -118,7 +118,7 @@ Public Class ContactsManager
         If startPath Like "*Debug" = False Then On Error Resume Next
         Dim category As Integer = 7
         For i As Integer = 0 To 7
-            If Nosa(cats(i)).ToLower = line(9).ToLower Then category = i
+            If LangText(cats(i)).ToLower = line(9).ToLower Then category = i
         Next
         ss.Modify("INSERT INTO contacts(fullname, email, birthday, fname, mname, lname, nickname, title, gender, category, template, cc, bcc) " &
                   "VALUES(?, ?, ?, ?, ?, ?, ?, ?, ?, ?, '{DEFAULT}', '', '')", line(0), line(1), Format(CDate(line(2)), "yyyy-MM-dd"), line(3), line(4), line(5),
@@ -158,14 +158,14 @@ Public Class ContactsManager
         item.SubItems.Add(row(3).ToString)
         item.SubItems.Add(row(7).ToString)
         item.SubItems.Add(row(8).ToString)
-        item.SubItems.Add(IIf(row(9).ToString = "1", Nosa("male"), Nosa("female")).ToString)
+        item.SubItems.Add(IIf(row(9).ToString = "1", LangText("male"), LangText("female")).ToString)
         item.SubItems.Add(CategoryText(row(10)))
         item.SubItems(1).Tag = row(4) : item.SubItems(2).Tag = row(5) : item.SubItems(3).Tag = row(6)
         item.SubItems(4).Tag = row(11) : item.SubItems(5).Tag = row(12) : item.SubItems(6).Tag = row(13)
         Return item
     End Function
     ''' <summary>
-    ''' Node texts are the Nosa text of their ToolTipText key plus the count. "tnSR" shows the size
+    ''' Node texts are the language text of their ToolTipText key plus the count. "tnSR" shows the size
     ''' of the last Search result.
     ''' </summary>
     Public Sub CountContacts()
@@ -173,12 +173,12 @@ Public Class ContactsManager
         For Each n0 As TreeNode In tv.Nodes
             Select Case n0.Name
                 Case "tnContacts"
-                    n0.Text = Nosa(n0.ToolTipText) & " (" & ss.Count("contacts").ToString & ")"
+                    n0.Text = LangText(n0.ToolTipText) & " (" & ss.Count("contacts").ToString & ")"
                     For Each n1 As TreeNode In n0.Nodes
-                        n1.Text = Nosa(n1.ToolTipText) & " (" & ss.Count("contacts", "category = ?", n1.Name).ToString & ")"
+                        n1.Text = LangText(n1.ToolTipText) & " (" & ss.Count("contacts", "category = ?", n1.Name).ToString & ")"
                     Next
                 Case "tnSR"
-                    n0.Text = Nosa(n0.ToolTipText) & " (" & searchResult.Count & ")"
+                    n0.Text = LangText(n0.ToolTipText) & " (" & searchResult.Count & ")"
             End Select
         Next
     End Sub
@@ -202,7 +202,7 @@ Public Class ContactsManager
                 ' Adding is refused while the count is above the limit, unless licenseType is
                 ' "CU". Answering Yes calls Purchase.
                 If ss.Count("contacts") > limitation AndAlso licenseType <> "CU" Then
-                    If MsgBox(Nosa("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
                 Else : Me.Tag = "A" : ContactEditor.ShowDialog()
                 End If
@@ -210,9 +210,9 @@ Public Class ContactsManager
                 ' Edit and copy leave exactly one item selected, the first selected one or else
                 ' the first row, before the editor opens.
                 If tlv.Items.Count < 1 Then
-                    MsgBox(IIf(tsi.Name Like "*Edit", Nosa("no_con_ed"), Nosa("no_con_co")).ToString, MsgBoxStyle.Information) : Exit Sub
+                    MsgBox(IIf(tsi.Name Like "*Edit", LangText("no_con_ed"), LangText("no_con_co")).ToString, MsgBoxStyle.Information) : Exit Sub
                 ElseIf tsi.Name Like "*Copy" AndAlso ss.Count("contacts") > limitation AndAlso licenseType <> "CU" Then
-                    If MsgBox(Nosa("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
                 ElseIf tlv.SelectedItems.Count > 0 Then
                     Dim focusedItem As ListViewItem = tlv.SelectedItems(0)
@@ -223,16 +223,16 @@ Public Class ContactsManager
                 ' Me.Tag tells ContactEditor the mode: "A" add, "E" edit, "C" copy.
                 Me.Tag = IIf(tsi.Name Like "*Edit", "E", "C").ToString : ContactEditor.ShowDialog()
             Case "tsbMUpdate", "tsmiMUpdate"
-                If tlv.Items.Count < 1 Then MsgBox(Nosa("no_con_up"), MsgBoxStyle.Information) : Exit Sub
-                If tlv.SelectedItems.Count < 2 Then MsgBox(Nosa("two_more_con"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.Items.Count < 1 Then MsgBox(LangText("no_con_up"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.SelectedItems.Count < 2 Then MsgBox(LangText("two_more_con"), MsgBoxStyle.Information) : Exit Sub
                 MultiUpdate.ShowDialog()
             Case "tsbDel", "tsmiDel"
-                If tlv.Items.Count < 1 Then MsgBox(Nosa("no_con_del"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.Items.Count < 1 Then MsgBox(LangText("no_con_del"), MsgBoxStyle.Information) : Exit Sub
                 If tlv.SelectedItems.Count > 0 Then
-                    If MsgBox(Nosa("del_con_prompt"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
-                Else : MsgBox(Nosa("sel_con_del"), MsgBoxStyle.Information) : Exit Sub
+                    If MsgBox(LangText("del_con_prompt"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
+                Else : MsgBox(LangText("sel_con_del"), MsgBoxStyle.Information) : Exit Sub
                 End If
-                WaitPrompt(Nosa("del_con"), Me, lProgress)
+                WaitPrompt(LangText("del_con"), Me, lProgress)
                 ' Deletes, and their removal from other lists, run in one transaction. Rows are
                 ' matched by lowercased full name and email.
                 Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
@@ -251,12 +251,12 @@ Public Class ContactsManager
             Case "tsbImport"
                 ' This only gates starting an import; Import checks the limit again row by row.
                 If ss.Count("contacts") > limitation AndAlso licenseType <> "CU" Then
-                    If MsgBox(Nosa("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("con_lim"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
-                Else : WaitPrompt(Nosa("imp_con"), Me, lProgress) : Import() : AfterPrompt(Me, lProgress)
+                Else : WaitPrompt(LangText("imp_con"), Me, lProgress) : Import() : AfterPrompt(Me, lProgress)
                 End If
             Case "tsbExport"
-                WaitPrompt(Nosa("exp_con"), Me, lProgress) : Export() : AfterPrompt(Me, lProgress)
+                WaitPrompt(LangText("exp_con"), Me, lProgress) : Export() : AfterPrompt(Me, lProgress)
         End Select
     End Sub
     Public Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
@@ -283,7 +283,7 @@ Public Class ContactsManager
         ilTV.Images.Add(My.Resources.category16)
         ilTV.Images.Add(My.Resources.search16)
         LoadLangText()
-        ' Node ToolTipTexts hold Nosa keys; ContactEditor takes a new contact's category from the
+        ' Node ToolTipTexts hold language keys; ContactEditor takes a new contact's category from the
         ' selected category node's key. Category nodes are named by their stored code.
         tv.Nodes.Clear()
         Dim cnode As TreeNode = tv.Nodes.Add("tnContacts", "", 0, 0) : cnode.ToolTipText = "all_con"
@@ -300,8 +300,8 @@ Public Class ContactsManager
     Private Sub Export()
         On Error Resume Next
         Dim excel, ws As Object, expfn As String = String.Empty
-        If ss.Count("contacts") < 1 Then MsgBox(Nosa("no_con_exp"), MsgBoxStyle.Information) : Exit Sub
-        Dim exportSaveFileDlg As New SaveFileDialog With {.Filter = Nosa("ams_filter"), .FileName = "ContactsBackup_" & Format(Now, "yyyyMMdd")}
+        If ss.Count("contacts") < 1 Then MsgBox(LangText("no_con_exp"), MsgBoxStyle.Information) : Exit Sub
+        Dim exportSaveFileDlg As New SaveFileDialog With {.Filter = LangText("ams_filter"), .FileName = "ContactsBackup_" & Format(Now, "yyyyMMdd")}
         Select Case exportSaveFileDlg.ShowDialog
             Case DialogResult.OK, DialogResult.Yes
                 expfn = exportSaveFileDlg.FileName
@@ -313,7 +313,7 @@ Public Class ContactsManager
         Kill(expfn)
         If FileIO.FileSystem.FileExists(expfn) Then
             Dim fi As New IO.FileInfo(expfn), nfn As String = fi.DirectoryName & "\new-copy-" & fi.Name
-            MsgBox(Nosa("in_use2") & vbCrLf & vbCrLf & Nosa("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
+            MsgBox(LangText("in_use2") & vbCrLf & vbCrLf & LangText("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
             expfn = nfn
         End If
         ' Kill fails harmlessly where there is no such file; from here on an error means the file
@@ -322,7 +322,7 @@ Public Class ContactsManager
         Dim rs As DataTable = ss.RetrieveSet("SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " &
                                              "fname, mname, lname, nickname, title, gender, category, template, cc, bcc FROM contacts")
         If Strings.Right(expfn, 4).ToLower = ".xls" OrElse Strings.Right(expfn, 5).ToLower = ".xlsx" Then
-            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : Exit Sub
+            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(LangText("excel"), MsgBoxStyle.Exclamation) : Exit Sub
             excel.Workbooks.Add() : ws = excel.Worksheets(1)
             ' The whole sheet is set to text format before filling, so birthdays and the gender
             ' "1"/"0" stay as the strings written.
@@ -349,7 +349,7 @@ Public Class ContactsManager
                 fdelim = ","
             Else
                 ' An empty answer, as from Cancel, ends the export before the file is written.
-                fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
+                fdelim = InputBox(LangText("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
                 If fdelim.ToLower = "{tab}" Then fdelim = vbTab
             End If
             ' The file is written as UTF-8 and replaces any file of that name. Only comma output
@@ -363,19 +363,19 @@ Public Class ContactsManager
             textwr.Close()
         End If
         If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
-        MsgBox(Nosa("exped_con"), MsgBoxStyle.Information)
+        MsgBox(LangText("exped_con"), MsgBoxStyle.Information)
     End Sub
     Private Function HeaderFields() As String()
-        Return {tlv.Columns(0).Text, tlv.Columns(1).Text, tlv.Columns(2).Text, Nosa("fin"), Nosa("min"), Nosa("lan"), tlv.Columns(4).Text,
-                tlv.Columns(5).Text, tlv.Columns(6).Text, tlv.Columns(7).Text, Nosa("ut"), Nosa("cc"), Nosa("bcc")}
+        Return {tlv.Columns(0).Text, tlv.Columns(1).Text, tlv.Columns(2).Text, LangText("fin"), LangText("min"), LangText("lan"), tlv.Columns(4).Text,
+                tlv.Columns(5).Text, tlv.Columns(6).Text, tlv.Columns(7).Text, LangText("ut"), LangText("cc"), LangText("bcc")}
     End Function
     ''' <summary>
     ''' One exported row: the birthday as stored, gender "1"/"0", the category by name, and the
-    ''' template markers "{DEFAULT}" and "BUILDIN_BIRTHDAY_TEMP" as their Nosa text.
+    ''' template markers "{DEFAULT}" and "BUILDIN_BIRTHDAY_TEMP" as their language text.
     ''' </summary>
     Private Function ExportFields(ByVal row As DataRow) As String()
         Dim template As String = row(11).ToString
-        If template = "{DEFAULT}" Then template = Nosa("dbt") Else If template = "BUILDIN_BIRTHDAY_TEMP" Then template = Nosa("bbt")
+        If template = "{DEFAULT}" Then template = LangText("dbt") Else If template = "BUILDIN_BIRTHDAY_TEMP" Then template = LangText("bbt")
         Return {row(0).ToString, row(1).ToString, row(2).ToString, row(4).ToString, row(5).ToString, row(6).ToString, row(7).ToString,
                 row(8).ToString, row(9).ToString, CategoryText(row(10)), template, row(12).ToString, row(13).ToString}
     End Function
@@ -383,7 +383,7 @@ Public Class ContactsManager
     Private Function CategoryText(ByVal category As Object) As String
         Dim i As Integer = CInt(Val(category.ToString))
         If i < 0 OrElse i > 7 Then i = 7
-        Return Nosa(cats(i))
+        Return LangText(cats(i))
     End Function
     Private Function CheckFields(ByRef fields() As String) As Boolean
         If startPath Like "*Debug" = False Then On Error Resume Next
@@ -402,23 +402,23 @@ Public Class ContactsManager
     End Function
     Private Sub LoadLangText()
         If startPath Like "*Debug" = False Then On Error Resume Next
-        ' AccessibleDescription, AccessibleName and column Tag hold Nosa keys.
-        Text = Nosa(AccessibleDescription)
+        ' AccessibleDescription, AccessibleName and column Tag hold language keys.
+        Text = LangText(AccessibleDescription)
         For Each item As Object In ts.Items
             If TypeOf (item) Is ToolStripButton Then
                 With CType(item, ToolStripButton)
-                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = Nosa(.AccessibleDescription)
-                    If Not .AccessibleName Is Nothing AndAlso .AccessibleName.Length > 0 Then .ToolTipText = Nosa(.AccessibleName)
+                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = LangText(.AccessibleDescription)
+                    If Not .AccessibleName Is Nothing AndAlso .AccessibleName.Length > 0 Then .ToolTipText = LangText(.AccessibleName)
                 End With
             End If
         Next
         For Each clm As ColumnHeader In tlv.Columns
-            If Not clm.Tag Is Nothing AndAlso clm.Tag.ToString.Length > 0 Then clm.Text = Nosa(clm.Tag.ToString)
+            If Not clm.Tag Is Nothing AndAlso clm.Tag.ToString.Length > 0 Then clm.Text = LangText(clm.Tag.ToString)
         Next
         For Each item As Object In cms.Items
             If TypeOf (item) Is ToolStripMenuItem Then
                 With CType(item, ToolStripMenuItem)
-                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = Nosa(.AccessibleDescription)
+                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = LangText(.AccessibleDescription)
                 End With
             End If
         Next

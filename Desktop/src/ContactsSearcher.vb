@@ -45,28 +45,28 @@ Public Class ContactsSearcher
         If IsNumeric(mtbYearT.Text) = False Then mtbYearT.Text = (Now.Year - 8).ToString
 
         If CInt(mtbF.Text) > 169 Then
-            MsgBox(Nosa("no_old_ct"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_old_ct"), MsgBoxStyle.Information)
             mtbF.Select()
         ElseIf CInt(mtbF.Text) > CInt(mtbT.Text) Then
-            MsgBox(Nosa("from_to"), MsgBoxStyle.Information)
+            MsgBox(LangText("from_to"), MsgBoxStyle.Information)
             mtbF.Select()
         ElseIf CInt(mtbYearF.Text) > Now.Year Then
-            MsgBox(Nosa("invalid_birth"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_birth"), MsgBoxStyle.Information)
             mtbYearF.Select()
         ElseIf Now.Year - CInt(mtbYearF.Text) > 169 Then
-            MsgBox(Nosa("no_old_ct"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_old_ct"), MsgBoxStyle.Information)
             mtbYearF.Select()
         ElseIf CInt(mtbYearF.Text) > CInt(mtbYearT.Text) Then
-            MsgBox(Nosa("from_to"), MsgBoxStyle.Information)
+            MsgBox(LangText("from_to"), MsgBoxStyle.Information)
             mtbYearF.Select()
         ElseIf dtpF.Value > Now Then
-            MsgBox(Nosa("invalid_birth"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_birth"), MsgBoxStyle.Information)
             dtpF.Select()
         ElseIf Now.Year - dtpF.Value.Year > 169 Then
-            MsgBox(Nosa("no_old_ct"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_old_ct"), MsgBoxStyle.Information)
             dtpF.Select()
         ElseIf dtpF.Value > dtpT.Value Then
-            MsgBox(Nosa("from_to"), MsgBoxStyle.Information)
+            MsgBox(LangText("from_to"), MsgBoxStyle.Information)
             dtpF.Select()
         Else
             CheckData = True
@@ -145,9 +145,9 @@ Public Class ContactsSearcher
                         .searchSQL += "title LIKE '%" + tbTitle.Text.Trim.Replace("'", "''") + "%' AND "
                     End If
 
-                    If cbGender.Text = Nosa("male") Then
+                    If cbGender.Text = LangText("male") Then
                         .searchSQL += "gender = 1 AND "
-                    ElseIf cbGender.Text = Nosa("female") Then
+                    ElseIf cbGender.Text = LangText("female") Then
                         .searchSQL += "gender = 0 AND "
                     End If
 
@@ -162,11 +162,11 @@ Public Class ContactsSearcher
                     ' The two built-in templates are stored under fixed names, not under their
                     ' translated display text. "all" leaves tempNameUsed empty, so no template
                     ' filter is added.
-                    If cbTemp.Text = Nosa("dbt") Then
+                    If cbTemp.Text = LangText("dbt") Then
                         tempNameUsed = "{DEFAULT}"
-                    ElseIf cbTemp.Text = Nosa("bbt") Then
+                    ElseIf cbTemp.Text = LangText("bbt") Then
                         tempNameUsed = "BUILDIN_BIRTHDAY_TEMP"
-                    ElseIf cbTemp.Text <> Nosa("all") Then
+                    ElseIf cbTemp.Text <> LangText("all") Then
                         tempNameUsed = cbTemp.Text.Replace("'", "''")
                     End If
 
@@ -187,15 +187,15 @@ Public Class ContactsSearcher
                     .tv.SelectedNode = .tv.Nodes("tnSR")
                     ' The node's ToolTipText holds its language key. The match count is appended
                     ' to the translated caption.
-                    .tv.Nodes("tnSR").Text = Nosa(.tv.Nodes("tnSR").ToolTipText) & " (" & .searchResult.Count & ")"
+                    .tv.Nodes("tnSR").Text = LangText(.tv.Nodes("tnSR").ToolTipText) & " (" & .searchResult.Count & ")"
 
                 End With
 
                 Close()
             Case "bView"
                 ' "all" names no single template, so there is nothing to preview.
-                If cbTemp.Text = Nosa("all") Then
-                    MsgBox(Nosa("sel_tmp"), MsgBoxStyle.Information)
+                If cbTemp.Text = LangText("all") Then
+                    MsgBox(LangText("sel_tmp"), MsgBoxStyle.Information)
                 Else
                     TempsManager.ShowDialog()
                 End If
@@ -213,9 +213,9 @@ Public Class ContactsSearcher
 
         LoadLangText()
         LoadTempNames(cbTemp, "B", True)
-        cbGender.Text = Nosa("all")
-        cbCategory.Text = Nosa("all")
-        cbTemp.Text = Nosa("all")
+        cbGender.Text = LangText("all")
+        cbCategory.Text = LangText("all")
+        cbTemp.Text = LangText("all")
 
         mtbF.Text = "8"
         mtbT.Text = "80"
@@ -254,20 +254,20 @@ Public Class ContactsSearcher
 
         Dim labelsWidth As Integer
 
-        Text = Nosa(AccessibleDescription)
+        Text = LangText(AccessibleDescription)
 
         For Each ctl As Control In Controls
             If ctl.AccessibleDescription IsNot Nothing Then
-                If ctl.AccessibleDescription.Length > 0 Then ctl.Text = Nosa(ctl.AccessibleDescription)
+                If ctl.AccessibleDescription.Length > 0 Then ctl.Text = LangText(ctl.AccessibleDescription)
             End If
             If TypeOf ctl Is GroupBox Then
                 For Each sctl As Control In ctl.Controls
                     If sctl.AccessibleDescription IsNot Nothing Then
-                        If sctl.AccessibleDescription.Length > 0 Then sctl.Text = Nosa(sctl.AccessibleDescription)
+                        If sctl.AccessibleDescription.Length > 0 Then sctl.Text = LangText(sctl.AccessibleDescription)
                     End If
                     If TypeOf sctl Is Button Then
                         If sctl.AccessibleName IsNot Nothing Then
-                            If sctl.AccessibleName.Length > 0 Then tt.SetToolTip(sctl, Nosa(sctl.AccessibleName))
+                            If sctl.AccessibleName.Length > 0 Then tt.SetToolTip(sctl, LangText(sctl.AccessibleName))
                         End If
                     End If
                 Next
@@ -276,22 +276,22 @@ Public Class ContactsSearcher
 
         With cbGender
             .Items.Clear()
-            .Items.Add(Nosa("all"))
-            .Items.Add(Nosa("male"))
-            .Items.Add(Nosa("female"))
+            .Items.Add(LangText("all"))
+            .Items.Add(LangText("male"))
+            .Items.Add(LangText("female"))
         End With
 
         With cbCategory
             .Items.Clear()
-            .Items.Add(Nosa("all"))
-            .Items.Add(Nosa("friends"))
-            .Items.Add(Nosa("tx"))
-            .Items.Add(Nosa("ts"))
-            .Items.Add(Nosa("family"))
-            .Items.Add(Nosa("qs"))
-            .Items.Add(Nosa("ls"))
-            .Items.Add(Nosa("yw"))
-            .Items.Add(Nosa("other"))
+            .Items.Add(LangText("all"))
+            .Items.Add(LangText("friends"))
+            .Items.Add(LangText("tx"))
+            .Items.Add(LangText("ts"))
+            .Items.Add(LangText("family"))
+            .Items.Add(LangText("qs"))
+            .Items.Add(LangText("ls"))
+            .Items.Add(LangText("yw"))
+            .Items.Add(LangText("other"))
         End With
 
         ' Labels in the left column are right-aligned to the widest one plus 9 pixels. The input

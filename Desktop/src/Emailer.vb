@@ -68,7 +68,7 @@ Friend Module Emailer
             If Declarer.useProxy Then
                 lstProxies = SelfService.SelectProxy()
                 If lstProxies.Length < 1 Then
-                    MsgBox(SelfService.Nosa("unsent_no_proxy"), MsgBoxStyle.Exclamation)
+                    MsgBox(SelfService.LangText("unsent_no_proxy"), MsgBoxStyle.Exclamation)
                     queueRows.Close()
                     GoTo ComingNew
                 End If
@@ -78,7 +78,7 @@ Friend Module Emailer
 
             _account = SelfService.SelectSMTP(lstProxies)
             If _account.Length < 1 Then
-                MsgBox(SelfService.Nosa("unsent_no_smtp"), MsgBoxStyle.Exclamation)
+                MsgBox(SelfService.LangText("unsent_no_smtp"), MsgBoxStyle.Exclamation)
                 queueRows.Close()
                 GoTo ComingNew
             End If
@@ -203,16 +203,16 @@ Friend Module Emailer
 
                         .Subject = sqldr.GetValue(1).ToString()
 
-                        .Body = CStr(IIf(Declarer.licenseType = "F", sqldr.GetValue(6).ToString() & vbCrLf & SelfService.Nosa("self_ad") & "<br /><a href=""http://www.product-site.example/birthday-edition/"">" & SelfService.Nosa("more_detail") & "</a>", sqldr.GetValue(6).ToString()))
+                        .Body = CStr(IIf(Declarer.licenseType = "F", sqldr.GetValue(6).ToString() & vbCrLf & SelfService.LangText("self_ad") & "<br /><a href=""http://www.product-site.example/birthday-edition/"">" & SelfService.LangText("more_detail") & "</a>", sqldr.GetValue(6).ToString()))
                         .Body = sqldr.GetValue(6).ToString()
                         '底下這段是免費版的專屬廣告
                         If Declarer.licenseType = "F" Then
                             ' The free-license footer is added as HTML or as plain text to match
                             ' the body type.
                             If .IsBodyHtml Then
-                                .Body = .Body & "<br /><br />" & SelfService.Nosa("self_ad") & "<br /><a href=""http://www.product-site.example/birthday-edition/"">" & SelfService.Nosa("more_detail") & "</a>"
+                                .Body = .Body & "<br /><br />" & SelfService.LangText("self_ad") & "<br /><a href=""http://www.product-site.example/birthday-edition/"">" & SelfService.LangText("more_detail") & "</a>"
                             Else
-                                .Body = .Body & vbCrLf & vbCrLf & SelfService.Nosa("self_ad") & vbCrLf & "http://www.product-site.example/birthday-edition/"
+                                .Body = .Body & vbCrLf & vbCrLf & SelfService.LangText("self_ad") & vbCrLf & "http://www.product-site.example/birthday-edition/"
                             End If
                         End If
 

@@ -45,7 +45,7 @@ Public Class EmpEditor
                     ' Adding and copying meet the employee limit, as EmpsManager does; nothing is saved then.
                     If EmpsManager.Tag.ToString <> "E" Then
                         If ss.Count("emps") > GetMaxEmps() AndAlso licenseType <> "EU" Then
-                            If MsgBox(Nosa("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                            If MsgBox(LangText("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                             Exit Sub
                         End If
                     End If
@@ -66,22 +66,22 @@ Public Class EmpEditor
 
             If Not startPath Like "*Debug" Then On Error Resume Next
             If tbEmail.Text.Trim.Length = 0 Then
-                MsgBox(Nosa("need_ea"), MsgBoxStyle.Information) : tbEmail.Select()
+                MsgBox(LangText("need_ea"), MsgBoxStyle.Information) : tbEmail.Select()
             ElseIf cbFullName.Text.Trim.Length = 0 Then
-                MsgBox(Nosa("need_fn"), MsgBoxStyle.Information) : cbFullName.Select()
+                MsgBox(LangText("need_fn"), MsgBoxStyle.Information) : cbFullName.Select()
             ElseIf Not CheckEmailAddress(tbEmail.Text) Then
-                MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information) : tbEmail.Select()
+                MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information) : tbEmail.Select()
             ElseIf dtp.Value > Now Then
-                MsgBox(Nosa("invalid_birth"), MsgBoxStyle.Information) : dtp.Select()
+                MsgBox(LangText("invalid_birth"), MsgBoxStyle.Information) : dtp.Select()
             ElseIf Now.Year - dtp.Value.Year > 169 Then
-                MsgBox(Nosa("old_ctc"), MsgBoxStyle.Information) : dtp.Select()
+                MsgBox(LangText("old_ctc"), MsgBoxStyle.Information) : dtp.Select()
             ElseIf Math.Max(Split(tbCC.Text, vbTab).Length - 2, 0) + Math.Max(Split(tbBCC.Text, vbTab).Length - 2, 0) > 96 Then
                 ' A list of n people holds n + 1 tabs, so it splits into n + 2 pieces.
-                MsgBox(Nosa("many_cc"), MsgBoxStyle.Information) : bCC.Select()
+                MsgBox(LangText("many_cc"), MsgBoxStyle.Information) : bCC.Select()
             ElseIf ss.Count("emps", "TOLOWER(fullname) = ? AND TOLOWER(email) = ?", cbFullName.Text.Trim.ToLower, tbEmail.Text.Trim.ToLower) > 0 AndAlso
-                   (Text = Nosa("add_emp") OrElse cbFullName.Text.Trim.ToLower <> EmpsManager.tlv.SelectedItems(0).Text.ToLower OrElse tbEmail.Text.Trim.ToLower <> EmpsManager.tlv.SelectedItems(0).SubItems(1).Text.ToLower) Then
+                   (Text = LangText("add_emp") OrElse cbFullName.Text.Trim.ToLower <> EmpsManager.tlv.SelectedItems(0).Text.ToLower OrElse tbEmail.Text.Trim.ToLower <> EmpsManager.tlv.SelectedItems(0).SubItems(1).Text.ToLower) Then
                 ' Another employee has this name and address; the one being edited may keep its own.
-                MsgBox(Nosa("emp_exist"), MsgBoxStyle.Information) : cbFullName.Select()
+                MsgBox(LangText("emp_exist"), MsgBoxStyle.Information) : cbFullName.Select()
             Else
                 Return True
             End If
@@ -102,8 +102,8 @@ Public Class EmpEditor
                 cbFullName.Items.Add(String.Concat(tbLName.Text.Trim, ", ", tbFName.Text.Trim, " ", tbMName.Text.Trim).Trim.Replace("  ", " "))
             End If
             ' Only when adding are the full name and the start of the address filled in.
-            If cbFullName.Items.Count > 0 AndAlso Text = Nosa("add_emp") Then cbFullName.Text = cbFullName.Items(0).ToString
-            If tbFName.Text.Trim.Length + tbMName.Text.Trim.Length + tbLName.Text.Trim.Length > 0 AndAlso Text = Nosa("add_emp") Then tbEmail.Text = tbFName.Text.Trim & tbMName.Text.Trim & tbLName.Text.Trim & "@"
+            If cbFullName.Items.Count > 0 AndAlso Text = LangText("add_emp") Then cbFullName.Text = cbFullName.Items(0).ToString
+            If tbFName.Text.Trim.Length + tbMName.Text.Trim.Length + tbLName.Text.Trim.Length > 0 AndAlso Text = LangText("add_emp") Then tbEmail.Text = tbFName.Text.Trim & tbMName.Text.Trim & tbLName.Text.Trim & "@"
 
     End Sub
 
@@ -112,13 +112,13 @@ Public Class EmpEditor
             If Not startPath Like "*Debug" Then On Error Resume Next
             If Not CheckData() Then Return False
 
-            Dim temp As String = IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}", IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString
+            Dim temp As String = IIf(cbTemp.Text = LangText("dbt"), "{DEFAULT}", IIf(cbTemp.Text = LangText("bbt"), "BUILDIN_BIRTHDAY_TEMP", cbTemp.Text)).ToString
             Dim values() As Object = {tbFName.Text.Trim, tbMName.Text.Trim, tbLName.Text.Trim, cbFullName.Text.Trim, tbNickname.Text.Trim, tbTitle.Text.Trim, tbEmail.Text.Trim,
                                       Format(dtp.Value, "yyyy-MM-dd"), If(cbGender.SelectedIndex = 0, 1, 0), tbDept.Tag.ToString, temp, tbCC.Text, tbBCC.Text}
             ' A write that fails (a locked file, for example) shows its error, and Save returns
             ' False with the form kept as it is.
             Err.Clear()
-            If Text = Nosa("add_emp") Then
+            If Text = LangText("add_emp") Then
                 ss.Modify("INSERT INTO emps(fname, mname, lname, fullname, nickname, title, email, birthday, gender, dept, template, cc, bcc) " &
                           "VALUES(?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
                 If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
@@ -146,7 +146,7 @@ Public Class EmpEditor
                     ' The row keeps first, middle and last name, template, CC, BCC and the
                     ' department id in the Tags of SubItems 1 to 7 (EmpsManager.LoadEmps).
                     With EmpsManager.tlv.SelectedItems(0)
-                        Text = If(EmpsManager.Tag.ToString = "E", $"{Nosa("ee")}{ .Text} <{ .SubItems(1).Text}>", Nosa("add_emp"))
+                        Text = If(EmpsManager.Tag.ToString = "E", $"{LangText("ee")}{ .Text} <{ .SubItems(1).Text}>", LangText("add_emp"))
                         tbFName.Text = .SubItems(1).Tag.ToString
                         tbMName.Text = .SubItems(2).Tag.ToString
                         tbLName.Text = .SubItems(3).Tag.ToString
@@ -159,20 +159,20 @@ Public Class EmpEditor
                         tbDept.Text = .SubItems(7).Text
                         tbDept.Tag = .SubItems(7).Tag.ToString
                         If .SubItems(4).Tag.ToString = "{DEFAULT}" Then
-                            cbTemp.Text = Nosa("dbt")
+                            cbTemp.Text = LangText("dbt")
                         ElseIf .SubItems(4).Tag.ToString = "BUILDIN_BIRTHDAY_TEMP" Then
-                            cbTemp.Text = Nosa("bbt")
+                            cbTemp.Text = LangText("bbt")
                         Else
                             cbTemp.Text = .SubItems(4).Tag.ToString
                         End If
                         ' A template no longer in the list falls back to the default one.
-                        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = Nosa("dbt")
+                        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = LangText("dbt")
                         tbCC.Text = .SubItems(5).Tag.ToString
                         tbBCC.Text = .SubItems(6).Tag.ToString
                     End With
                 Case "A"
-                    Text = Nosa("add_emp")
-                    cbGender.Text = Nosa("male")
+                    Text = LangText("add_emp")
+                    cbGender.Text = LangText("male")
                     tbFName.Text = ""
                     tbMName.Text = ""
                     tbLName.Text = ""
@@ -181,7 +181,7 @@ Public Class EmpEditor
                     dtp.Value = Now.AddYears(-25)
                     tbNickname.Text = ""
                     tbTitle.Text = ""
-                    cbTemp.Text = Nosa("dbt")
+                    cbTemp.Text = LangText("dbt")
                     tbCC.Text = ""
                     tbBCC.Text = ""
                     ' A new employee goes to the selected department; from the search node, to the root.
@@ -198,20 +198,20 @@ Public Class EmpEditor
             If Not startPath Like "*Debug" Then On Error Resume Next
             ' AccessibleDescription holds the text key, a button's AccessibleName its tooltip key.
             For Each c As Control In Controls
-                If c.AccessibleDescription IsNot Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription IsNot Nothing Then If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
                 If TypeOf c Is GroupBox Then
                     For Each sc As Control In c.Controls
-                        If sc.AccessibleDescription IsNot Nothing Then If sc.AccessibleDescription.Length > 0 Then sc.Text = Nosa(sc.AccessibleDescription)
+                        If sc.AccessibleDescription IsNot Nothing Then If sc.AccessibleDescription.Length > 0 Then sc.Text = LangText(sc.AccessibleDescription)
                         If TypeOf sc Is Button Then
-                            If sc.AccessibleName IsNot Nothing Then If sc.AccessibleName.Length > 0 Then tt.SetToolTip(sc, Nosa(sc.AccessibleName))
+                            If sc.AccessibleName IsNot Nothing Then If sc.AccessibleName.Length > 0 Then tt.SetToolTip(sc, LangText(sc.AccessibleName))
                         End If
                     Next
                 End If
             Next
             With cbGender
                 .Items.Clear()
-                .Items.Add(Nosa("male"))
-                .Items.Add(Nosa("female"))
+                .Items.Add(LangText("male"))
+                .Items.Add(LangText("female"))
             End With
 
             ' Left labels end 9 px after the widest one, and the inputs start 9 px further.

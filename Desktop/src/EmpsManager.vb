@@ -46,7 +46,7 @@ Public Class EmpsManager
         Dim imported As Integer = 0, failed As Integer = 0
         ' Cancelling the explanation dialog ends the import before a file is chosen.
         If ImportExplain.ShowDialog = DialogResult.Cancel Then Exit Sub
-        Dim importOpenFileDlg As New OpenFileDialog With {.Filter = Nosa("ams_filter"), .Multiselect = False}
+        Dim importOpenFileDlg As New OpenFileDialog With {.Filter = LangText("ams_filter"), .Multiselect = False}
         importOpenFileDlg.ShowDialog()
         ' An empty file name, as after a cancelled dialog, jumps straight to label 1.
         impfn = importOpenFileDlg.FileName : If impfn.Length < 1 Then GoTo 1
@@ -58,7 +58,7 @@ Public Class EmpsManager
         ' path and the early exits.
         Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
         If Strings.Right(impfn, 4).ToLower = ".xls" OrElse Strings.Right(impfn, 5).ToLower = ".xlsx" Then
-            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : GoTo 1
+            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(LangText("excel"), MsgBoxStyle.Exclamation) : GoTo 1
             ' The workbook is opened read-only, the third argument of Workbooks.Open.
             wb = excel.Workbooks.Open(impfn, , True) : If wb Is Nothing Then GoTo 1
             sheetCount = wb.Worksheets.Count
@@ -111,7 +111,7 @@ Public Class EmpsManager
             Else
                 Dim separator As String = String.Empty
                 ' An empty answer, as from Cancel, ends the import.
-                separator = InputBox(Nosa("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
+                separator = InputBox(LangText("separator"), , "{Tab}") : If separator.Length < 1 Then tableTextReader.Close() : GoTo 1
                 If separator.ToLower = "{tab}" Then tableTextReader.SetDelimiters(vbTab) Else tableTextReader.SetDelimiters(separator)
             End If
             ' TextFieldParser treats double quotes as field enclosures by default, so the quoted
@@ -135,9 +135,9 @@ Public Class EmpsManager
         ' Only the rows that went in are told as imported.
         imported -= failed
         If imported < 1 Then
-            MsgBox(Nosa("no_import"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_import"), MsgBoxStyle.Information)
         Else
-            MsgBox(Nosa("succ_import") & imported, MsgBoxStyle.Information)
+            MsgBox(LangText("succ_import") & imported, MsgBoxStyle.Information)
             ' The last search is rerun so the search node holds the new rows. Counts are then
             ' refreshed and the current node is reloaded.
             Search()
@@ -178,10 +178,10 @@ Public Class EmpsManager
                     item.SubItems.Add(row(3).ToString)
                     item.SubItems.Add(row(7).ToString)
                     item.SubItems.Add(row(8).ToString)
-                    item.SubItems.Add(IIf(row(9).ToString = "1", Nosa("male"), Nosa("female")).ToString)
+                    item.SubItems.Add(IIf(row(9).ToString = "1", LangText("male"), LangText("female")).ToString)
                     deptName = row(14).ToString
-                    ' The stored name "_my_com_" is shown as its Nosa text.
-                    If deptName = "_my_com_" Then deptName = Nosa("_my_com_")
+                    ' The stored name "_my_com_" is shown as its language text.
+                    If deptName = "_my_com_" Then deptName = LangText("_my_com_")
                     item.SubItems.Add(deptName)
                     item.SubItems(1).Tag = row(4) : item.SubItems(2).Tag = row(5) : item.SubItems(3).Tag = row(6)
                     item.SubItems(4).Tag = row(11) : item.SubItems(5).Tag = row(12) : item.SubItems(6).Tag = row(13)
@@ -238,9 +238,9 @@ Public Class EmpsManager
                 .SubItems.Add(row(3).ToString)
                 .SubItems.Add(row(7).ToString)
                 .SubItems.Add(row(8).ToString)
-                .SubItems.Add(IIf(row(9).ToString = "1", Nosa("male"), Nosa("female")).ToString)
-                ' The stored name "_my_com_" is shown as its Nosa text, as in LoadEmps.
-                .SubItems.Add(If(row(14).ToString = "_my_com_", Nosa("_my_com_"), row(14).ToString))
+                .SubItems.Add(IIf(row(9).ToString = "1", LangText("male"), LangText("female")).ToString)
+                ' The stored name "_my_com_" is shown as its language text, as in LoadEmps.
+                .SubItems.Add(If(row(14).ToString = "_my_com_", LangText("_my_com_"), row(14).ToString))
                 .SubItems(1).Tag = row(4) : .SubItems(2).Tag = row(5) : .SubItems(3).Tag = row(6)
                 .SubItems(4).Tag = row(11) : .SubItems(5).Tag = row(12) : .SubItems(6).Tag = row(13)
                 .SubItems(7).Tag = row(10)
@@ -258,7 +258,7 @@ Public Class EmpsManager
                 ' Adding is refused while the count is above the limit, unless licenseType is
                 ' "EU". Answering Yes calls Purchase.
                 If ss.Count("emps") > limitation AndAlso licenseType <> "EU" Then
-                    If MsgBox(Nosa("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
                 Else : Me.Tag = "A" : EmpEditor.ShowDialog()
                 End If
@@ -266,9 +266,9 @@ Public Class EmpsManager
                 ' Edit and copy leave exactly one item selected, the first selected one or else
                 ' the first row, before the editor opens.
                 If tlv.Items.Count < 1 Then
-                    MsgBox(IIf(tsi.Name Like "*Edit", Nosa("no_emp_ed"), Nosa("no_emp_co")).ToString, MsgBoxStyle.Information) : Exit Sub
+                    MsgBox(IIf(tsi.Name Like "*Edit", LangText("no_emp_ed"), LangText("no_emp_co")).ToString, MsgBoxStyle.Information) : Exit Sub
                 ElseIf tsi.Name Like "*Copy" AndAlso ss.Count("emps") > limitation AndAlso licenseType <> "EU" Then
-                    If MsgBox(Nosa("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
                 ElseIf tlv.SelectedItems.Count > 0 Then
                     Dim focusedItem As ListViewItem = tlv.SelectedItems(0)
@@ -280,17 +280,17 @@ Public Class EmpsManager
                 ' before ShowDialog.
                 Me.Tag = IIf(tsi.Name Like "*Edit", "E", "C").ToString : EmpEditor.ShowDialog()
             Case "tsbMUpdate", "tsmiMUpdate"
-                If tlv.Items.Count < 1 Then MsgBox(Nosa("no_people_up"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.Items.Count < 1 Then MsgBox(LangText("no_people_up"), MsgBoxStyle.Information) : Exit Sub
                 ' Multi-update needs at least two selected employees.
-                If tlv.SelectedItems.Count < 2 Then MsgBox(Nosa("two_more"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.SelectedItems.Count < 2 Then MsgBox(LangText("two_more"), MsgBoxStyle.Information) : Exit Sub
                 MultiUpdate.ShowDialog()
             Case "tsbDel", "tsmiDel"
-                If tlv.Items.Count < 1 Then MsgBox(Nosa("no_emp_del"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.Items.Count < 1 Then MsgBox(LangText("no_emp_del"), MsgBoxStyle.Information) : Exit Sub
                 If tlv.SelectedItems.Count > 0 Then
-                    If MsgBox(Nosa("del_emp_prompt"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
-                Else : MsgBox(Nosa("sel_emp_del"), MsgBoxStyle.Information) : Exit Sub
+                    If MsgBox(LangText("del_emp_prompt"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
+                Else : MsgBox(LangText("sel_emp_del"), MsgBoxStyle.Information) : Exit Sub
                 End If
-                WaitPrompt(Nosa("del_emp"), Me, lProgress)
+                WaitPrompt(LangText("del_emp"), Me, lProgress)
                 ' Deletes run in one transaction. Rows are matched by lowercased full name and
                 ' email.
                 Dim dbt As SQLite.SQLiteTransaction = ss.BeginTransaction
@@ -308,8 +308,8 @@ Public Class EmpsManager
             Case "tsbSearch"
                 EmpsSearcher.ShowDialog()
             Case "tsbMoveTo", "tsmiMoveTo"
-                If tlv.Items.Count < 1 Then MsgBox(Nosa("no_emp_move"), MsgBoxStyle.Information) : Exit Sub
-                If tlv.SelectedItems.Count < 1 Then MsgBox(Nosa("sel_emp_move"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.Items.Count < 1 Then MsgBox(LangText("no_emp_move"), MsgBoxStyle.Information) : Exit Sub
+                If tlv.SelectedItems.Count < 1 Then MsgBox(LangText("sel_emp_move"), MsgBoxStyle.Information) : Exit Sub
                 ' tlv.Tag is cleared first, so an empty value after the dialog means no department
                 ' was chosen.
                 tlv.Tag = "" : SelectDept.ShowDialog()
@@ -326,12 +326,12 @@ Public Class EmpsManager
             Case "tsbImport"
                 ' This only gates starting an import; Import checks the limit again row by row.
                 If ss.Count("emps") > limitation AndAlso licenseType <> "EU" Then
-                    If MsgBox(Nosa("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
+                    If MsgBox(LangText("emp_limit"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Purchase(False)
                     Exit Sub
-                Else : WaitPrompt(Nosa("imp_emp"), Me, lProgress) : Import() : AfterPrompt(Me, lProgress)
+                Else : WaitPrompt(LangText("imp_emp"), Me, lProgress) : Import() : AfterPrompt(Me, lProgress)
                 End If
             Case "tsbExport"
-                WaitPrompt(Nosa("exp_emp"), Me, lProgress) : Export() : AfterPrompt(Me, lProgress)
+                WaitPrompt(LangText("exp_emp"), Me, lProgress) : Export() : AfterPrompt(Me, lProgress)
         End Select
     End Sub
     Private Sub Me_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
@@ -371,7 +371,7 @@ Public Class EmpsManager
         LoadLangText()
         LoadEnterStruc(tv)
         ' Image index 2 is the search icon, the third image added above.
-        Dim snode As New TreeNode(Nosa("found"), 2, 2)
+        Dim snode As New TreeNode(LangText("found"), 2, 2)
         snode.Name = "sr" : snode.ToolTipText = snode.Text : tv.Nodes.Add(snode)
         CountEmps()
         ' Selecting a node raises AfterSelect, which loads that list. The first department under
@@ -388,8 +388,8 @@ Public Class EmpsManager
     Private Sub Export()
         On Error Resume Next
         Dim excel, ws As Object, expfn As String = String.Empty
-        If ss.Count("emps") < 1 Then MsgBox(Nosa("no_emp_exp"), MsgBoxStyle.Information) : Exit Sub
-        Dim exportSaveFileDlg As New SaveFileDialog With {.Filter = Nosa("ams_filter"), .FileName = "EmployeesBackup_" & Format(Now, "yyyyMMdd")}
+        If ss.Count("emps") < 1 Then MsgBox(LangText("no_emp_exp"), MsgBoxStyle.Information) : Exit Sub
+        Dim exportSaveFileDlg As New SaveFileDialog With {.Filter = LangText("ams_filter"), .FileName = "EmployeesBackup_" & Format(Now, "yyyyMMdd")}
         Select Case exportSaveFileDlg.ShowDialog
             Case DialogResult.OK, DialogResult.Yes
                 expfn = exportSaveFileDlg.FileName
@@ -402,21 +402,21 @@ Public Class EmpsManager
         Kill(expfn)
         If FileIO.FileSystem.FileExists(expfn) Then
             Dim fi As New FileInfo(expfn), nfn As String = fi.DirectoryName & "\new-copy-" & fi.Name
-            MsgBox(Nosa("in_use2") & vbCrLf & vbCrLf & Nosa("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
+            MsgBox(LangText("in_use2") & vbCrLf & vbCrLf & LangText("export_new") & vbCrLf & nfn, MsgBoxStyle.Information)
             expfn = nfn
         End If
         ' Kill fails harmlessly where there is no such file; from here on an error means the file
         ' was not, or not fully, written, and it is shown instead of the success message.
         Err.Clear()
         If Strings.Right(expfn, 4).ToLower = ".xls" OrElse Strings.Right(expfn, 5).ToLower = ".xlsx" Then
-            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation) : Exit Sub
+            excel = CreateObject("Excel.Application") : If excel Is Nothing Then MsgBox(LangText("excel"), MsgBoxStyle.Exclamation) : Exit Sub
             excel.Workbooks.Add() : ws = excel.Worksheets(1)
             ' The whole sheet is set to text format before filling, so birthdays and the gender
             ' "1"/"0" stay as the strings written.
             ws.Cells.Select() : excel.Selection.NumberFormatLocal = "@" : ws.Cells(1, 1) = tlv.Columns(0).Text
-            ws.Cells(1, 2) = tlv.Columns(1).Text : ws.Cells(1, 3) = tlv.Columns(2).Text : ws.Cells(1, 4) = Nosa("fin") : ws.Cells(1, 5) = Nosa("min")
-            ws.Cells(1, 6) = Nosa("lan") : ws.Cells(1, 7) = tlv.Columns(4).Text : ws.Cells(1, 8) = tlv.Columns(5).Text : ws.Cells(1, 9) = tlv.Columns(6).Text
-            ws.Cells(1, 10) = tlv.Columns(7).Text : ws.Cells(1, 11) = Nosa("ut") : ws.Cells(1, 12) = Nosa("cc") : ws.Cells(1, 13) = Nosa("bcc")
+            ws.Cells(1, 2) = tlv.Columns(1).Text : ws.Cells(1, 3) = tlv.Columns(2).Text : ws.Cells(1, 4) = LangText("fin") : ws.Cells(1, 5) = LangText("min")
+            ws.Cells(1, 6) = LangText("lan") : ws.Cells(1, 7) = tlv.Columns(4).Text : ws.Cells(1, 8) = tlv.Columns(5).Text : ws.Cells(1, 9) = tlv.Columns(6).Text
+            ws.Cells(1, 10) = tlv.Columns(7).Text : ws.Cells(1, 11) = LangText("ut") : ws.Cells(1, 12) = LangText("cc") : ws.Cells(1, 13) = LangText("bcc")
             Dim rs As DataTable = ss.RetrieveSet("SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
                                                              "a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, " & _
                                                              "a.cc, a.bcc, b.name FROM emps a, enterstruc b WHERE a.dept = b.id")
@@ -428,12 +428,12 @@ Public Class EmpsManager
                 ws.Cells(excelrow, 7) = row(7).ToString : ws.Cells(excelrow, 8) = row(8).ToString : ws.Cells(excelrow, 9) = row(9).ToString
                 ws.cells(excelrow, 10) = row(14).ToString
                 ' The stored template markers "{DEFAULT}" and "BUILDIN_BIRTHDAY_TEMP" are written
-                ' as their Nosa text. Any other template is written as stored. The text branch
+                ' as their language text. Any other template is written as stored. The text branch
                 ' below follows the same rule.
                 If row(11).ToString = "{DEFAULT}" Then
-                    ws.Cells(excelrow, 11) = Nosa("dbt")
+                    ws.Cells(excelrow, 11) = LangText("dbt")
                 ElseIf row(11).ToString = "BUILDIN_BIRTHDAY_TEMP" Then
-                    ws.Cells(excelrow, 11) = Nosa("bbt")
+                    ws.Cells(excelrow, 11) = LangText("bbt")
                 Else : ws.Cells(excelrow, 11) = row(11).ToString
                 End If
                 ws.Cells(excelrow, 12) = row(12).ToString : ws.Cells(excelrow, 13) = row(13).ToString
@@ -455,7 +455,7 @@ Public Class EmpsManager
                 fdelim = ","
             Else
                 ' An empty answer, as from Cancel, ends the export before the file is written.
-                fdelim = InputBox(Nosa("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
+                fdelim = InputBox(LangText("separator"), , "{Tab}") : If fdelim.Length < 1 Then Exit Sub
                 If fdelim.ToLower = "{tab}" Then fdelim = vbTab
             End If
             ' The file is written as UTF-8 and replaces any file of that name.
@@ -464,11 +464,11 @@ Public Class EmpsManager
                 ' Only comma output wraps each field in double quotes; tab and custom delimiters
                 ' write fields bare.
                 If fdelim = "," Then
-                    textwr.WriteLine("""" & .Columns(0).Text & """" & fdelim & """" & .Columns(1).Text & """" & fdelim & """" & .Columns(2).Text & """" & fdelim & """" & Nosa("fin") & """" & fdelim & """" & Nosa("min") & """" & fdelim & """" & _
-                                     Nosa("lan") & """" & fdelim & """" & .Columns(4).Text & """" & fdelim & """" & .Columns(5).Text & """" & fdelim & """" & .Columns(6).Text & """" & fdelim & """" & .Columns(7).Text & """" & fdelim & """" & Nosa("ut") & """" & fdelim & """" & Nosa("cc") & """" & fdelim & """" & Nosa("bcc") & """")
+                    textwr.WriteLine("""" & .Columns(0).Text & """" & fdelim & """" & .Columns(1).Text & """" & fdelim & """" & .Columns(2).Text & """" & fdelim & """" & LangText("fin") & """" & fdelim & """" & LangText("min") & """" & fdelim & """" & _
+                                     LangText("lan") & """" & fdelim & """" & .Columns(4).Text & """" & fdelim & """" & .Columns(5).Text & """" & fdelim & """" & .Columns(6).Text & """" & fdelim & """" & .Columns(7).Text & """" & fdelim & """" & LangText("ut") & """" & fdelim & """" & LangText("cc") & """" & fdelim & """" & LangText("bcc") & """")
                 Else
-                    textwr.WriteLine(.Columns(0).Text & fdelim & .Columns(1).Text & fdelim & .Columns(2).Text & fdelim & Nosa("fin") & fdelim & Nosa("min") & fdelim & Nosa("lan") & fdelim & _
-                                     .Columns(4).Text & fdelim & .Columns(5).Text & fdelim & .Columns(6).Text & fdelim & .Columns(7).Text & fdelim & Nosa("ut") & fdelim & Nosa("cc") & fdelim & Nosa("bcc"))
+                    textwr.WriteLine(.Columns(0).Text & fdelim & .Columns(1).Text & fdelim & .Columns(2).Text & fdelim & LangText("fin") & fdelim & LangText("min") & fdelim & LangText("lan") & fdelim & _
+                                     .Columns(4).Text & fdelim & .Columns(5).Text & fdelim & .Columns(6).Text & fdelim & .Columns(7).Text & fdelim & LangText("ut") & fdelim & LangText("cc") & fdelim & LangText("bcc"))
                 End If
             End With
             Dim rs As DataTable = ss.RetrieveSet("SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
@@ -487,13 +487,13 @@ Public Class EmpsManager
                 End If
                 If row(11).ToString = "{DEFAULT}" Then
                     If fdelim = "," Then
-                        lineout = lineout & """" & Nosa("dbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
-                    Else : lineout = lineout & Nosa("dbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
+                        lineout = lineout & """" & LangText("dbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
+                    Else : lineout = lineout & LangText("dbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
                     End If
                 ElseIf row(11).ToString = "BUILDIN_BIRTHDAY_TEMP" Then
                     If fdelim = "," Then
-                        lineout = lineout & """" & Nosa("bbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
-                    Else : lineout = lineout & Nosa("bbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
+                        lineout = lineout & """" & LangText("bbt") & """" & fdelim & """" & row(12).ToString.Replace("""", """""") & """" & fdelim & """" & row(13).ToString.Replace("""", """""") & """"
+                    Else : lineout = lineout & LangText("bbt") & fdelim & row(12).ToString & fdelim & row(13).ToString
                     End If
                 Else
                     If fdelim = "," Then
@@ -506,7 +506,7 @@ Public Class EmpsManager
             textwr.Close()
         End If
         If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Exit Sub
-        MsgBox(Nosa("exped_emp"), MsgBoxStyle.Information)
+        MsgBox(LangText("exped_emp"), MsgBoxStyle.Information)
     End Sub
     Private Function CheckFields(ByRef fields() As String) As Boolean
         If startPath Like "*Debug" = False Then On Error Resume Next
@@ -528,24 +528,24 @@ Public Class EmpsManager
     End Function
     Private Sub LoadLangText()
         If startPath Like "*Debug" = False Then On Error Resume Next
-        ' AccessibleDescription, AccessibleName and column Tag hold Nosa keys. An empty key leaves
+        ' AccessibleDescription, AccessibleName and column Tag hold language keys. An empty key leaves
         ' the designer text in place.
-        Text = Nosa(AccessibleDescription)
+        Text = LangText(AccessibleDescription)
         For Each item As Object In ts.Items
             If TypeOf (item) Is ToolStripButton Then
                 With CType(item, ToolStripButton)
-                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = Nosa(.AccessibleDescription)
-                    If Not .AccessibleName Is Nothing AndAlso .AccessibleName.Length > 0 Then .ToolTipText = Nosa(.AccessibleName)
+                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = LangText(.AccessibleDescription)
+                    If Not .AccessibleName Is Nothing AndAlso .AccessibleName.Length > 0 Then .ToolTipText = LangText(.AccessibleName)
                 End With
             End If
         Next
         For Each clm As ColumnHeader In tlv.Columns
-            If Not clm.Tag Is Nothing AndAlso clm.Tag.ToString.Length > 0 Then clm.Text = Nosa(clm.Tag.ToString)
+            If Not clm.Tag Is Nothing AndAlso clm.Tag.ToString.Length > 0 Then clm.Text = LangText(clm.Tag.ToString)
         Next
         For Each item As Object In cms.Items
             If TypeOf (item) Is ToolStripMenuItem Then
                 With CType(item, ToolStripMenuItem)
-                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = Nosa(.AccessibleDescription)
+                    If Not .AccessibleDescription Is Nothing AndAlso .AccessibleDescription.Length > 0 Then .Text = LangText(.AccessibleDescription)
                 End With
             End If
         Next

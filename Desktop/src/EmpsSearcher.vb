@@ -78,33 +78,33 @@ Public Class EmpsSearcher
         If Not IsNumeric(mtbYearT.Text) Then mtbYearT.Text = (Now.Year - 8).ToString()
 
         If CInt(mtbF.Text) > 169 Then
-            MsgBox(Nosa("no_old_ct"), vbInformation)
+            MsgBox(LangText("no_old_ct"), vbInformation)
             mtbF.Select()
         ElseIf CInt(mtbF.Text) > CInt(mtbT.Text) Then
-            MsgBox(Nosa("from_to"), vbInformation)
+            MsgBox(LangText("from_to"), vbInformation)
             mtbF.Select()
 
 
         ElseIf CInt(mtbYearF.Text) > Now.Year Then
-            MsgBox(Nosa("invalid_birth"), vbInformation)
+            MsgBox(LangText("invalid_birth"), vbInformation)
             mtbYearF.Select()
         ElseIf Now.Year - CInt(mtbYearF.Text) > 169 Then
-            MsgBox(Nosa("no_old_ct"), vbInformation)
+            MsgBox(LangText("no_old_ct"), vbInformation)
             mtbYearF.Select()
         ElseIf CInt(mtbYearF.Text) > CInt(mtbYearT.Text) Then
-            MsgBox(Nosa("from_to"), vbInformation)
+            MsgBox(LangText("from_to"), vbInformation)
             mtbYearF.Select()
 
         ElseIf dtpF.Value > Now Then
-            MsgBox(Nosa("invalid_birth"), vbInformation)
+            MsgBox(LangText("invalid_birth"), vbInformation)
             dtpF.Select()
         ElseIf Now.Year() - dtpF.Value.Year() > 169 Then
             ' Only the year parts are compared, so this is a whole-year difference, not an exact
             ' age.
-            MsgBox(Nosa("no_old_ct"), vbInformation)
+            MsgBox(LangText("no_old_ct"), vbInformation)
             dtpF.Select()
         ElseIf dtpF.Value > dtpT.Value Then
-            MsgBox(Nosa("from_to"), vbInformation)
+            MsgBox(LangText("from_to"), vbInformation)
             dtpF.Select()
 
         Else
@@ -200,9 +200,9 @@ Public Class EmpsSearcher
 
 
                     ' Male is stored as 1 and female as 0. "All" adds no gender filter.
-                    If cbGender.Text = Nosa("male") Then
+                    If cbGender.Text = LangText("male") Then
                         .searchSQL &= "a.gender = 1 AND "
-                    ElseIf cbGender.Text = Nosa("female") Then
+                    ElseIf cbGender.Text = LangText("female") Then
                         .searchSQL &= "a.gender = 0 AND "
                     End If
 
@@ -212,11 +212,11 @@ Public Class EmpsSearcher
                           tbDept.Tag.ToString & "') AND "
 
                     ' The translated "all" entry leaves tempNameUsed empty, so no template filter is added.
-                    If cbTemp.Text = Nosa("dbt") Then
+                    If cbTemp.Text = LangText("dbt") Then
                         tempNameUsed = "{DEFAULT}"
-                    ElseIf cbTemp.Text = Nosa("bbt") Then
+                    ElseIf cbTemp.Text = LangText("bbt") Then
                         tempNameUsed = "BUILDIN_BIRTHDAY_TEMP"
-                    ElseIf cbTemp.Text = Nosa("all") Then
+                    ElseIf cbTemp.Text = LangText("all") Then
                     Else
                         tempNameUsed = cbTemp.Text.Replace("'", "''")
                     End If
@@ -249,8 +249,8 @@ Public Class EmpsSearcher
             Case "bDept"
                 SelectDept.ShowDialog()
             Case "bView"
-                If cbTemp.Text = Nosa("all") Then
-                    MsgBox(Nosa("sel_tmp"), vbInformation)
+                If cbTemp.Text = LangText("all") Then
+                    MsgBox(LangText("sel_tmp"), vbInformation)
                 Else
                     TempsManager.ShowDialog()
                 End If
@@ -267,8 +267,8 @@ Public Class EmpsSearcher
         LoadLangText()
         LoadTempNames(cbTemp, "B", True)
 
-        cbGender.Text = Nosa("all")
-        cbTemp.Text = Nosa("all")
+        cbGender.Text = LangText("all")
+        cbTemp.Text = LangText("all")
 
         tbDept.Text = EmpsManager.tv.Nodes("0").ToolTipText
         tbDept.Tag = "0"
@@ -311,7 +311,7 @@ Public Class EmpsSearcher
 
 
     ''' <summary>
-    ''' This sets each control's Text from Nosa, keyed by its AccessibleDescription. It covers
+    ''' This sets each control's Text from LangText, keyed by its AccessibleDescription. It covers
     ''' form-level controls and one level inside group boxes. Buttons in group boxes get a tooltip
     ''' keyed by AccessibleName. Afterwards it lines up the two columns by label width.
     ''' </summary>
@@ -325,13 +325,13 @@ Public Class EmpsSearcher
         Dim sc As Control
         Dim groupEnum As IEnumerator
 
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
 
         Do While formEnum.MoveNext()
             c = formEnum.Current
             If c.AccessibleDescription IsNot Nothing Then
                 If c.AccessibleDescription.Length > 0 Then
-                    c.Text = Nosa(c.AccessibleDescription)
+                    c.Text = LangText(c.AccessibleDescription)
                 End If
             End If
             If TypeOf (c) Is System.Windows.Forms.GroupBox Then
@@ -340,13 +340,13 @@ Public Class EmpsSearcher
                     sc = groupEnum.Current
                     If sc.AccessibleDescription IsNot Nothing Then
                         If sc.AccessibleDescription.Length > 0 Then
-                            sc.Text = Nosa(sc.AccessibleDescription)
+                            sc.Text = LangText(sc.AccessibleDescription)
                         End If
                     End If
                     If TypeOf (sc) Is System.Windows.Forms.Button Then
                         If sc.AccessibleName IsNot Nothing Then
                             If sc.AccessibleName.Length > 0 Then
-                                tt.SetToolTip(sc, Nosa(sc.AccessibleName))
+                                tt.SetToolTip(sc, LangText(sc.AccessibleName))
                             End If
                         End If
                     End If
@@ -362,9 +362,9 @@ Public Class EmpsSearcher
 
         With cbGender
             .Items.Clear()
-            .Items.Add(Nosa("all"))
-            .Items.Add(Nosa("male"))
-            .Items.Add(Nosa("female"))
+            .Items.Add(LangText("all"))
+            .Items.Add(LangText("male"))
+            .Items.Add(LangText("female"))
         End With
 
         ' Widths are read after the translated text is set, so each label has already auto-sized.

@@ -10,7 +10,7 @@ Public Class EnterStruc
             With EmpsManager
                 SelfService.LoadEnterStruc(.tv)
                 ' The reload drops the search node and the counts; both come back with the last search rerun, and the list shows the root.
-                .tv.Nodes.Add("sr", Nosa("found"), 2, 2).ToolTipText = Nosa("found")
+                .tv.Nodes.Add("sr", LangText("found"), 2, 2).ToolTipText = LangText("found")
                 .Search() : .CountEmps() : .tv.SelectedNode = .tv.Nodes("0")
             End With
         End If
@@ -61,11 +61,11 @@ Public Class EnterStruc
                 ' Each level adds two digits to the parent's id, so an id longer than 8 characters
                 ' is already at the fifth level and cannot take children.
                 If tv.SelectedNode.Name.Length > 8 Then
-                    MsgBox(Nosa("dept_limt"), vbInformation)
+                    MsgBox(LangText("dept_limt"), vbInformation)
                     Exit Sub
                 End If
 
-                deptName = InputBox(Nosa("input_dept")).Trim
+                deptName = InputBox(LangText("input_dept")).Trim
                 If deptName.Length < 1 Then Exit Sub
                 Dim newId As String = String.Empty
                 Dim newNode As TreeNode
@@ -74,7 +74,7 @@ Public Class EnterStruc
                         newId = ss.Retrieve1V("SELECT MAX(id) FROM enterstruc WHERE parent = '" & .Name & "'")
                         ' Sibling suffixes run from 00 to 99, so a last child ending in "99" means
                         ' all 100 slots are used.
-                        If Strings.Right(newId, 2) = "99" Then MsgBox(Nosa("more_100"), vbInformation) : Exit Sub
+                        If Strings.Right(newId, 2) = "99" Then MsgBox(LangText("more_100"), vbInformation) : Exit Sub
                         ' Pad to the old length to keep leading zeros: "0203" becomes "0204".
                         newId = Format(Long.Parse(newId) + 1, New String("0"c, newId.Length))
                     Else
@@ -95,7 +95,7 @@ Public Class EnterStruc
             Case "tsbRename"
 
 
-                deptName = InputBox(Nosa("input_dept"), , tv.SelectedNode.Text).Trim
+                deptName = InputBox(LangText("input_dept"), , tv.SelectedNode.Text).Trim
                 If deptName.Length < 1 Then Exit Sub
                 ' An unchanged name skips both database updates.
                 If deptName = tv.SelectedNode.Text Then Exit Sub
@@ -112,10 +112,10 @@ Public Class EnterStruc
 
 
                 If tv.SelectedNode.Name = "0" Then
-                    MsgBox(Nosa("del_enter"), vbInformation)
+                    MsgBox(LangText("del_enter"), vbInformation)
                     Exit Sub
                 End If
-                Select Case MsgBox(Nosa("del_all_dept"), vbYesNoCancel Or vbQuestion)
+                Select Case MsgBox(LangText("del_all_dept"), vbYesNoCancel Or vbQuestion)
                     Case vbYes
                         ' Child ids start with their parent's id, so this prefix match also
                         ' removes every sub department.
@@ -149,7 +149,7 @@ Public Class EnterStruc
 
         If Declarer.startPath Like "*Debug" Then Else On Error Resume Next
 
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
 
 
         For Each it As Object In ts.Items
@@ -157,8 +157,8 @@ Public Class EnterStruc
                 With DirectCast(it, ToolStripButton)
                     ' The accessible fields hold localization keys, and an empty key keeps the
                     ' designer caption.
-                    If .AccessibleDescription IsNot Nothing Then If .AccessibleDescription.Length > 0 Then .Text = Nosa(.AccessibleDescription)
-                    If .AccessibleName IsNot Nothing Then If .AccessibleName.Length > 0 Then .ToolTipText = Nosa(.AccessibleName)
+                    If .AccessibleDescription IsNot Nothing Then If .AccessibleDescription.Length > 0 Then .Text = LangText(.AccessibleDescription)
+                    If .AccessibleName IsNot Nothing Then If .AccessibleName.Length > 0 Then .ToolTipText = LangText(.AccessibleName)
                 End With
             End If
         Next

@@ -10,7 +10,7 @@ Public Class FestsManager
             Case "bSave" : Save()
             Case "bDel"
                 If tlv.SelectedItems.Count = 0 Then Exit Sub
-                If MsgBox(Nosa("del_fest_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Del()
+                If MsgBox(LangText("del_fest_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then Del()
             Case "bView" : TempsManager.ShowDialog()
             Case "bCons", "bEmps"
                 ' SelectPersons reads Tag ("bCons" for contacts) and writes the picked people into tbCons or tbEmps.
@@ -46,8 +46,8 @@ Public Class FestsManager
             cbMonth.SelectedIndex = CInt(r(1).ToString.Substring(0, 2)) - 1
             nudDay.Value = CInt(r(1).ToString.Substring(3, 2))
         End If
-        cbTemp.Text = If(r(3).ToString = "{DEFAULT}", Nosa("dft"), If(r(3).ToString = "BUILDIN_FEST_TEMP", Nosa("bft"), r(3).ToString))
-        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = Nosa("dft")
+        cbTemp.Text = If(r(3).ToString = "{DEFAULT}", LangText("dft"), If(r(3).ToString = "BUILDIN_FEST_TEMP", LangText("bft"), r(3).ToString))
+        If cbTemp.SelectedIndex < 0 Then cbTemp.Text = LangText("dft")
         rbA.Checked = r(4).ToString = "A"
         rbC.Checked = r(4).ToString = "C"
         rbE.Checked = r(4).ToString = "E"
@@ -69,7 +69,7 @@ Public Class FestsManager
         Dim lvi As ListViewItem = If(tlv.SelectedItems.Count > 0, tlv.SelectedItems(0), Nothing)
         Dim name As String = tbName.Text.Trim
         If name.Length = 0 Then
-            MsgBox(Nosa("need_fest_n"), MsgBoxStyle.Information)
+            MsgBox(LangText("need_fest_n"), MsgBoxStyle.Information)
             tbName.Select()
             Exit Sub
         End If
@@ -81,7 +81,7 @@ Public Class FestsManager
             If item IsNot lvi AndAlso item.Text.ToLower = name.ToLower Then shownTaken = True
         Next
         If shownTaken OrElse ss.Count("festivals", "TOLOWER(name) = TOLOWER(?) AND name <> ?", name, If(lvi Is Nothing, "", lvi.Tag)) > 0 Then
-            MsgBox(Nosa("dup_fest"), MsgBoxStyle.Information)
+            MsgBox(LangText("dup_fest"), MsgBoxStyle.Information)
             tbName.Select()
             Exit Sub
         End If
@@ -93,7 +93,7 @@ Public Class FestsManager
         Dim vals() As Object = {name,
             If(rbFixed.Checked, Format(cbMonth.SelectedIndex + 1, "00") & "-" & Format(nudDay.Value, "00"), ""),
             If(rbVar.Checked, Format(cbMonth.SelectedIndex + 1, "00") & "-" & nudNth.Value & "-" & (cbWday.SelectedIndex + 1), ""),
-            If(cbTemp.Text = Nosa("dft"), "{DEFAULT}", If(cbTemp.Text = Nosa("bft"), "BUILDIN_FEST_TEMP", cbTemp.Text)),
+            If(cbTemp.Text = LangText("dft"), "{DEFAULT}", If(cbTemp.Text = LangText("bft"), "BUILDIN_FEST_TEMP", cbTemp.Text)),
             If(rbC.Checked, "C", If(rbE.Checked, "E", If(rbD.Checked, "D", "A"))),
             tbCons.Text, tbEmps.Text, "BETWEEN " & nudFrom.Value & " AND " & nudTo.Value, cbGender.SelectedIndex, cat}
         If lvi Is Nothing Then
@@ -117,7 +117,7 @@ Public Class FestsManager
         If Not startPath Like "*Debug" Then On Error Resume Next
         tlv.Items.Clear()
         For Each r As DataRow In ss.RetrieveSet("SELECT name, fixeddate, variabledate FROM festivals").Rows
-            Dim lvi As ListViewItem = tlv.Items.Add(If(r(0).ToString Like "_*_", Nosa(r(0).ToString), r(0).ToString))
+            Dim lvi As ListViewItem = tlv.Items.Add(If(r(0).ToString Like "_*_", LangText(r(0).ToString), r(0).ToString))
             lvi.Tag = r(0).ToString
             Dim vd As String = r(2).ToString
             lvi.SubItems.Add(If(vd.Length = 6, MonthName(CInt(vd.Substring(0, 2))) & ", " & vd.Substring(3, 1) & ". " & WeekdayName(CInt(vd.Substring(5, 1)), False, FirstDayOfWeek.Sunday),
@@ -139,14 +139,14 @@ Public Class FestsManager
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Text = Nosa(AccessibleDescription)
+        Text = LangText(AccessibleDescription)
         For Each c As Control In Controls.Cast(Of Control).Concat(gbRec.Controls.Cast(Of Control))
             If c.AccessibleDescription IsNot Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
             End If
         Next
         For Each ct As ColumnHeader In tlv.Columns
-            ct.Text = Nosa(ct.Tag.ToString)
+            ct.Text = LangText(ct.Tag.ToString)
         Next
         ' The items are added in the order of the stored values: month 1, weekday 1 = Sunday,
         ' gender 0 female, 1 male, 2 all, category 0 to 7.
@@ -156,9 +156,9 @@ Public Class FestsManager
         cbWday.Items.AddRange(Globalization.CultureInfo.CurrentCulture.DateTimeFormat.DayNames)
         cbWday.SelectedIndex = 0
         cbGender.Items.Clear()
-        cbGender.Items.AddRange({Nosa("female"), Nosa("male"), Nosa("all")})
+        cbGender.Items.AddRange({LangText("female"), LangText("male"), LangText("all")})
         clbCat.Items.Clear()
-        clbCat.Items.AddRange({Nosa("friends"), Nosa("tx"), Nosa("ts"), Nosa("family"), Nosa("qs"), Nosa("ls"), Nosa("yw"), Nosa("other")})
+        clbCat.Items.AddRange({LangText("friends"), LangText("tx"), LangText("ts"), LangText("family"), LangText("qs"), LangText("ls"), LangText("yw"), LangText("other")})
         LoadTempNames(cbTemp, "F")
     End Sub
 

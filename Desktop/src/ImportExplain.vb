@@ -20,15 +20,15 @@ Public Class ImportExplain
         ' Employee texts win when both managers are visible; if neither is, these boxes keep their
         ' designer text.
         If EmpsManager.Visible Then
-            Text = Nosa("eie")
-            tbOF.Text = Nosa("ofee")
-            tbOR.Text = Nosa("nofee")
-            tbSU.Text = Nosa("suge")
+            Text = LangText("eie")
+            tbOF.Text = LangText("ofee")
+            tbOR.Text = LangText("nofee")
+            tbSU.Text = LangText("suge")
         ElseIf ContactsManager.Visible Then
-            Text = Nosa("eic")
-            tbOF.Text = Nosa("ofec")
-            tbOR.Text = Nosa("nofec")
-            tbSU.Text = Nosa("sugc")
+            Text = LangText("eic")
+            tbOF.Text = LangText("ofec")
+            tbOR.Text = LangText("nofec")
+            tbSU.Text = LangText("sugc")
         End If
     End Sub
 
@@ -43,11 +43,11 @@ Public Class ImportExplain
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        ' A non-empty AccessibleDescription is the Nosa key for that control's text; tbOR and tbSU
+        ' A non-empty AccessibleDescription is the language key for that control's text; tbOR and tbSU
         ' have none and are filled in Me_Load.
         For Each c As Control In Controls
             If Not c.AccessibleDescription Is Nothing AndAlso c.AccessibleDescription.Length > 0 Then
-                c.Text = Nosa(c.AccessibleDescription)
+                c.Text = LangText(c.AccessibleDescription)
             End If
         Next
         ' Cap each box at 360 pixels so the form height computed below stays bounded.

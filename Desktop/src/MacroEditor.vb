@@ -20,7 +20,7 @@ Partial Public Class MacroEditor
         LoadLangText()
         ' MacrosManager.Tag is "A" in add mode; otherwise it is the ListViewItem being edited.
         If MacrosManager.Tag.ToString = "A" Then
-            Me.Text = SelfService.Nosa("add_macro")
+            Me.Text = SelfService.LangText("add_macro")
             tbName.Text = ""
             tbName.Enabled = True
             tbText.Text = ""
@@ -28,7 +28,7 @@ Partial Public Class MacroEditor
             tbName.Select()
         Else
             Dim tg As ListViewItem = MacrosManager.Tag
-            Me.Text = SelfService.Nosa("edit_macro") & tg.Text
+            Me.Text = SelfService.LangText("edit_macro") & tg.Text
             tbName.Text = tg.Text
             tbText.Text = tg.SubItems(1).Text
             cbCate.Text = tg.SubItems(2).Text
@@ -50,7 +50,7 @@ Partial Public Class MacroEditor
         If Save() Then
             ' Save and add keeps the dialog open and switches to add mode, even after an edit.
             If b.Name = "bSA" Then
-                Me.Text = SelfService.Nosa("add_macro")
+                Me.Text = SelfService.LangText("add_macro")
                 tbName.Text = ""
                 tbName.Enabled = True
                 tbText.Text = ""
@@ -73,7 +73,7 @@ Partial Public Class MacroEditor
 
         Dim r As Boolean = False
         If tbName.Text.Trim.Length = 0 OrElse tbText.Text.Trim.Length = 0 Then
-            MsgBox(SelfService.Nosa("fill_macro"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("fill_macro"), MsgBoxStyle.Information)
             tbName.Select()
         Else
             ' A locked name cannot change, so no duplicate check is needed.
@@ -85,17 +85,17 @@ Partial Public Class MacroEditor
                 If lvi.Text = tbName.Text.Trim Then listHit = 1 : Exit For
             Next
             If ss.Count("macros", "'" & tbName.Text.Trim.Replace("'", "''") & "' = name") + listHit > 0 Then
-                ' The mode is read from the title, so the add title must equal Nosa("add_macro")
+                ' The mode is read from the title, so the add title must equal LangText("add_macro")
                 ' exactly; the edit title appends the name and never matches.
-                If Me.Text = SelfService.Nosa("add_macro") Then
-                    MsgBox(SelfService.Nosa("dup_macro"), MsgBoxStyle.Information)
+                If Me.Text = SelfService.LangText("add_macro") Then
+                    MsgBox(SelfService.LangText("dup_macro"), MsgBoxStyle.Information)
                     tbName.Select()
                     Return r
                 Else
                     ' When editing, matching the macro's own old name, ignoring case, is not a
                     ' duplicate.
                     If tbName.Text.Trim.ToLower <> MacrosManager.tlv.SelectedItems(0).Text.ToLower Then
-                        MsgBox(SelfService.Nosa("dup_macro"), MsgBoxStyle.Information)
+                        MsgBox(SelfService.LangText("dup_macro"), MsgBoxStyle.Information)
                         tbName.Select()
                         Return r
                     End If
@@ -117,7 +117,7 @@ Partial Public Class MacroEditor
         ' A write that fails (a locked file, for example) shows its error, and Save returns False
         ' with the list unchanged.
         Err.Clear()
-        If Me.Text = SelfService.Nosa("add_macro") Then
+        If Me.Text = SelfService.LangText("add_macro") Then
             ss.Modify("INSERT INTO macros(name, text, category, preset) SELECT '" & tbName.Text.Trim.Replace("'", "''") & "', '" & tbText.Text.Trim.Replace("'", "''") & "', '" & category & "', 'N'")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation) : Return False
             Dim alvi As New ListViewItem(tbName.Text.Trim)
@@ -155,15 +155,15 @@ Partial Public Class MacroEditor
         For Each ctl As Control In Me.Controls
             If Not ctl.AccessibleDescription Is Nothing Then
                 If ctl.AccessibleDescription.Length > 0 Then
-                    ctl.Text = SelfService.Nosa(ctl.AccessibleDescription)
+                    ctl.Text = SelfService.LangText(ctl.AccessibleDescription)
                 End If
             End If
         Next
 
         With cbCate.Items
             .Clear()
-            .Add(SelfService.Nosa("my_info"))
-            .Add(SelfService.Nosa("other_info"))
+            .Add(SelfService.LangText("my_info"))
+            .Add(SelfService.LangText("other_info"))
         End With
 
         ' Labels are right-aligned to the widest; with widths 76, 70 and 55, ls is 85, the labels

@@ -35,19 +35,19 @@ Public Class MacrosManager
                         End If
                     Next
                 Else
-                    MsgBox(Nosa("sel_mac_ed"), MsgBoxStyle.Information)
+                    MsgBox(LangText("sel_mac_ed"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 ' A selection of predefined rows only leaves nothing to edit.
-                If lv_it Is Nothing Then MsgBox(Nosa("sel_mac_ed"), MsgBoxStyle.Information) : Exit Sub
+                If lv_it Is Nothing Then MsgBox(LangText("sel_mac_ed"), MsgBoxStyle.Information) : Exit Sub
                 ' Me.Tag holds "A" for adding, or the item to edit, before the editor opens.
                 Me.Tag = lv_it
                 MacroEditor.ShowDialog()
             Case "bDel"
                 If tlv.SelectedItems.Count > 0 Then
-                    If MsgBox(Nosa("del_mac_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, vbNullString) <> MsgBoxResult.Yes Then Exit Sub
+                    If MsgBox(LangText("del_mac_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, vbNullString) <> MsgBoxResult.Yes Then Exit Sub
                 Else
-                    MsgBox(Nosa("sel_mac_d"), MsgBoxStyle.Information)
+                    MsgBox(LangText("sel_mac_d"), MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 For Each val As ListViewItem In tlv.SelectedItems
@@ -81,41 +81,41 @@ Public Class MacrosManager
         Dim lvi As ListViewItem
         For Each row As DataRow In dt.Rows
             name = row(0).ToString
-            ' A name with an underscore at both ends is a lookup key. The list shows its Nosa
+            ' A name with an underscore at both ends is a lookup key. The list shows its LangText
             ' text, and Tag keeps the raw key for later database deletes.
             If name Like "_*_" Then
-                lvi = tlv.Items.Add(Nosa(name))
+                lvi = tlv.Items.Add(LangText(name))
                 lvi.Tag = name
             Else
                 lvi = tlv.Items.Add(name)
             End If
             ' Time-based samples are built from Now rather than stored text. The match is on
-            ' display text, so it depends on the current Nosa translations.
+            ' display text, so it depends on the current translations.
             Select Case lvi.Text
-                Case Nosa("_long_")
+                Case LangText("_long_")
                     lvi.SubItems.Add(Format(Now, "D"))
-                Case Nosa("_longt_")
+                Case LangText("_longt_")
                     lvi.SubItems.Add(Format(Now, "T"))
-                Case Nosa("_longdt_")
+                Case LangText("_longdt_")
                     lvi.SubItems.Add(Format(Now, "D") & " " & Format(Now, "T"))
-                Case Nosa("_short_")
+                Case LangText("_short_")
                     lvi.SubItems.Add(Format(Now, "d"))
-                Case Nosa("_shortt_")
+                Case LangText("_shortt_")
                     lvi.SubItems.Add(Format(Now, "t"))
-                Case Nosa("_shortdt_")
+                Case LangText("_shortdt_")
                     lvi.SubItems.Add(Format(Now, "d") & " " & Format(Now, "t"))
-                Case Nosa("_birth_")
+                Case LangText("_birth_")
                     ' The sample birthday is today minus 29 years, so a run on 2024-05-01 shows
                     ' 1995-05-01.
                     lvi.SubItems.Add(Format(Now.AddYears(-29), defDF))
-                Case Nosa("_mftitle_")
+                Case LangText("_mftitle_")
                     lvi.SubItems.Add(mr & "/" & miss)
-                Case Nosa("_fest_date_")
+                Case LangText("_fest_date_")
                     lvi.SubItems.Add(Format(New Date(Now.Year, 12, 25), defDF))
                 Case Else
                     name = row(1).ToString
                     If name Like "_*_" Then
-                        lvi.SubItems.Add(Nosa(name))
+                        lvi.SubItems.Add(LangText(name))
                     Else
                         lvi.SubItems.Add(name)
                     End If
@@ -123,15 +123,15 @@ Public Class MacrosManager
             name = row(2).ToString
             Select Case name
                 Case "R"
-                    lvi.SubItems.Add(Nosa("rec_info"))
+                    lvi.SubItems.Add(LangText("rec_info"))
                 Case "F"
-                    lvi.SubItems.Add(Nosa("fest_info"))
+                    lvi.SubItems.Add(LangText("fest_info"))
                 Case "S"
-                    lvi.SubItems.Add(Nosa("send_dt"))
+                    lvi.SubItems.Add(LangText("send_dt"))
                 Case "M"
-                    lvi.SubItems.Add(Nosa("my_info"))
+                    lvi.SubItems.Add(LangText("my_info"))
                 Case "O"
-                    lvi.SubItems.Add(Nosa("other_info"))
+                    lvi.SubItems.Add(LangText("other_info"))
             End Select
             ' Gray text is the only marker of a predefined macro. The edit, delete and selection
             ' checks all test ForeColor against Color.Gray, so the colour must stay exactly Gray.
@@ -179,17 +179,17 @@ Public Class MacrosManager
         ' This runs every 1600 ms and refreshes only the date/time samples in sub-item 1.
         For Each d As ListViewItem In tlv.Items
             Select Case d.Text
-                Case Nosa("_long_")
+                Case LangText("_long_")
                     d.SubItems.Item(1).Text = Format(Now, "D")
-                Case Nosa("_longt_")
+                Case LangText("_longt_")
                     d.SubItems.Item(1).Text = Format(Now, "T")
-                Case Nosa("_longdt_")
+                Case LangText("_longdt_")
                     d.SubItems.Item(1).Text = Format(Now, "D") & " " & Format(Now, "T")
-                Case Nosa("_short_")
+                Case LangText("_short_")
                     d.SubItems.Item(1).Text = Format(Now, "d")
-                Case Nosa("_shortt_")
+                Case LangText("_shortt_")
                     d.SubItems.Item(1).Text = Format(Now, "t")
-                Case Nosa("_shortdt_")
+                Case LangText("_shortdt_")
                     d.SubItems.Item(1).Text = Format(Now, "d") & " " & Format(Now, "t")
             End Select
         Next
@@ -210,15 +210,15 @@ Public Class MacrosManager
 
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Me.Text = Nosa(Me.AccessibleDescription)
+        Me.Text = LangText(Me.AccessibleDescription)
         For Each c As Control In Me.Controls
             If c.AccessibleDescription IsNot Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
             End If
         Next c
         For Each ct As ColumnHeader In tlv.Columns
             If ct.Tag IsNot Nothing Then
-                If ct.Tag.ToString.Length > 0 Then ct.Text = Nosa(ct.Tag.ToString)
+                If ct.Tag.ToString.Length > 0 Then ct.Text = LangText(ct.Tag.ToString)
             End If
         Next ct
         ' Spare width beyond 40 px is split 30/30/40 across the columns. With 650 width and 619

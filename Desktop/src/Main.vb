@@ -33,15 +33,15 @@ Public Class Main
     Public Sub LoadLangText()
         If startPath Like "*Debug" = False Then On Error Resume Next
         Text = meTitle
-        tsbContacts.Text = Nosa("main_contacts")
-        tsbEmps.Text = Nosa("main_emps")
-        tsbFests.Text = Nosa("main_fests")
-        tsbTemps.Text = Nosa("main_temps")
-        tsbMacros.Text = Nosa("main_macros")
-        tsbLog.Text = Nosa("main_log")
-        tsbOptions.Text = Nosa("main_options")
-        tsbLicense.Text = Nosa("main_license")
-        tsbUpdate.Text = Nosa("main_update")
-        tsbAbout.Text = Nosa("about")
+        tsbContacts.Text = LangText("main_contacts")
+        tsbEmps.Text = LangText("main_emps")
+        tsbFests.Text = LangText("main_fests")
+        tsbTemps.Text = LangText("main_temps")
+        tsbMacros.Text = LangText("main_macros")
+        tsbLog.Text = LangText("main_log")
+        tsbOptions.Text = LangText("main_options")
+        tsbLicense.Text = LangText("main_license")
+        tsbUpdate.Text = LangText("main_update")
+        tsbAbout.Text = LangText("about")
     End Sub
 End Class

@@ -24,7 +24,7 @@ Public Class MultiUpdate
         If Not startPath Like "*Debug" Then On Error Resume Next
         LoadLangText()
         LoadTempNames(cbTemp, "B", False)
-        cbTemp.Text = Nosa("dbt")
+        cbTemp.Text = LangText("dbt")
         tbCC.Text = ""
         tbBCC.Text = ""
     End Sub
@@ -68,15 +68,15 @@ Public Class MultiUpdate
                 SelectPersons.ShowDialog()
             Case "bSaveTemp"
                 ' Only Yes continues. No and Cancel both leave without writing.
-                If MsgBox(Nosa("update_temp"), vbQuestion + vbYesNoCancel) <>
+                If MsgBox(LangText("update_temp"), vbQuestion + vbYesNoCancel) <>
                         vbYes Then Exit Sub
 
                 ' The localized default and built-in names are stored as the tokens "{DEFAULT}"
                 ' and "BUILDIN_BIRTHDAY_TEMP". Any other name is stored as typed, with single
                 ' quotes doubled.
                 sql = "UPDATE " & table & " SET template = '" &
-                            IIf(cbTemp.Text = Nosa("dbt"), "{DEFAULT}",
-                                IIf(cbTemp.Text = Nosa("bbt"), "BUILDIN_BIRTHDAY_TEMP",
+                            IIf(cbTemp.Text = LangText("dbt"), "{DEFAULT}",
+                                IIf(cbTemp.Text = LangText("bbt"), "BUILDIN_BIRTHDAY_TEMP",
                                     cbTemp.Text)).ToString.Replace("'", "''") & "' WHERE ("
                 ss.Modify(sql & where)
                 ' A write that fails (a locked file, for example) shows its error and leaves the
@@ -101,17 +101,17 @@ Public Class MultiUpdate
                         .SelectedNode = tvn
                     End With
                 End If
-                MsgBox(Nosa("update_succ"), vbInformation)
+                MsgBox(LangText("update_succ"), vbInformation)
                 Close()
             Case "bSaveCC"
                 ' An empty box stores an empty string, not NULL, after its own erase prompt.
                 If tbCC.Text.Length < 1 Then
-                    If MsgBox(Nosa("erase_cc"), vbQuestion + vbYesNoCancel) <>
+                    If MsgBox(LangText("erase_cc"), vbQuestion + vbYesNoCancel) <>
                             vbYes Then Exit Sub
 
                     sql = "UPDATE " & table & " SET cc = '' WHERE ("
                 Else
-                    If MsgBox(Nosa("update_cc"), vbQuestion + vbYesNoCancel) <>
+                    If MsgBox(LangText("update_cc"), vbQuestion + vbYesNoCancel) <>
                             vbYes Then Exit Sub
 
                     sql = "UPDATE " & table & " SET cc = '" & tbCC.Text.Replace("'", "''") & "' WHERE ("
@@ -133,16 +133,16 @@ Public Class MultiUpdate
                         .SelectedNode = tvn
                     End With
                 End If
-                MsgBox(Nosa("update_succ"), vbInformation)
+                MsgBox(LangText("update_succ"), vbInformation)
                 Close()
             Case "bSaveBCC"
                 If tbBCC.Text.Length < 1 Then
-                    If MsgBox(Nosa("erase_bcc"), vbQuestion + vbYesNoCancel) <>
+                    If MsgBox(LangText("erase_bcc"), vbQuestion + vbYesNoCancel) <>
                             vbYes Then Exit Sub
 
                     sql = "UPDATE " & table & " SET bcc = '' WHERE ("
                 Else
-                    If MsgBox(Nosa("update_bcc"), vbQuestion + vbYesNoCancel) <>
+                    If MsgBox(LangText("update_bcc"), vbQuestion + vbYesNoCancel) <>
                             vbYes Then Exit Sub
 
                     sql = "UPDATE " & table & " SET bcc = '" & tbBCC.Text.Replace("'", "''") & "' WHERE ("
@@ -164,7 +164,7 @@ Public Class MultiUpdate
                         .SelectedNode = tvn
                     End With
                 End If
-                MsgBox(Nosa("update_succ"), vbInformation)
+                MsgBox(LangText("update_succ"), vbInformation)
                 Close()
             Case "bView"
                 TempsManager.ShowDialog()
@@ -177,19 +177,19 @@ Public Class MultiUpdate
     ''' </summary>
     Private Sub LoadLangText()
         If Not startPath Like "*Debug" Then On Error Resume Next
-        Text = Nosa(AccessibleDescription)
+        Text = LangText(AccessibleDescription)
         For Each c As Control In Controls
             If c.AccessibleDescription IsNot Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = LangText(c.AccessibleDescription)
             End If
             If TypeOf (c) Is GroupBox Then
                 For Each cc As Control In c.Controls
                     If cc.AccessibleDescription IsNot Nothing Then
-                        If cc.AccessibleDescription.Length > 0 Then cc.Text = Nosa(cc.AccessibleDescription)
+                        If cc.AccessibleDescription.Length > 0 Then cc.Text = LangText(cc.AccessibleDescription)
                     End If
                     If TypeOf (cc) Is Button Then
                         If cc.AccessibleName IsNot Nothing Then
-                            If cc.AccessibleName.Length > 0 Then tt.SetToolTip(cc, Nosa(cc.AccessibleName))
+                            If cc.AccessibleName.Length > 0 Then tt.SetToolTip(cc, LangText(cc.AccessibleName))
                         End If
                     End If
                 Next

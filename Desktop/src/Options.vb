@@ -25,7 +25,7 @@ Public Class Options
         ' The second letter names the list a button works on: S accounts, P proxies, G signatures.
         Dim lv As ListView = IIf(n Like "bS*", tlvSMTPs, IIf(n Like "bP*", tlvProxies, tlvSigns))
         If InStr("|Edit|Copy|Del|Def|Test|", "|" & Mid(n, 3) & "|") > 0 AndAlso lv.SelectedItems.Count = 0 Then
-            MsgBox(Nosa("sel_row_first"), MsgBoxStyle.Information)
+            MsgBox(LangText("sel_row_first"), MsgBoxStyle.Information)
             Exit Sub
         End If
         Select Case n
@@ -37,7 +37,7 @@ Public Class Options
                 Tag = CType(sender, Control).Tag
                 ProxyEditor.ShowDialog()
             Case "bSDel", "bPDel", "bGDel"
-                If MsgBox(Nosa("opt_del_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+                If MsgBox(LangText("opt_del_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
                 Dim li As ListViewItem = lv.SelectedItems(0)
                 Select Case n
                     Case "bSDel" : ss.Modify("DELETE FROM smtps WHERE TOLOWER(email) = ?", li.SubItems(2).Text.ToLower)
@@ -51,9 +51,9 @@ Public Class Options
                 SetDefault(lv, lv.SelectedItems(0))
             Case "bSTest"
                 ' With proxies on, the account is tried through the default proxy.
-                MsgBox(Nosa(IIf(TestSMTP(lv.SelectedItems(0).Tag.ToString, IIf(cbUseProxy.Checked, defProxy, "")), "opt_test_ok", "opt_test_fail")), MsgBoxStyle.Information)
+                MsgBox(LangText(IIf(TestSMTP(lv.SelectedItems(0).Tag.ToString, IIf(cbUseProxy.Checked, defProxy, "")), "opt_test_ok", "opt_test_fail")), MsgBoxStyle.Information)
             Case "bPTest"
-                MsgBox(Nosa(IIf(TestProxy(lv.SelectedItems(0).Tag.ToString), "opt_test_ok", "opt_test_fail")), MsgBoxStyle.Information)
+                MsgBox(LangText(IIf(TestProxy(lv.SelectedItems(0).Tag.ToString), "opt_test_ok", "opt_test_fail")), MsgBoxStyle.Information)
             Case "bGNew"
                 tlvSigns.SelectedItems.Clear()
                 tbSName.Text = String.Empty
@@ -63,7 +63,7 @@ Public Class Options
             Case "bGSave"
                 SaveSign()
             Case "bGBrowse"
-                Using ofd As New OpenFileDialog With {.Filter = Nosa("sign_filter")}
+                Using ofd As New OpenFileDialog With {.Filter = LangText("sign_filter")}
                     If ofd.ShowDialog() = DialogResult.OK Then tbSContent.Text = ofd.FileName : rbSFile.Checked = True
                 End Using
             Case "bGMacro"
@@ -176,13 +176,13 @@ Public Class Options
         Dim typ As String = IIf(rbSText.Checked, "T", "F")
         If tlvSigns.SelectedItems.Count > 0 Then li = tlvSigns.SelectedItems(0)
         If nm.Length = 0 Then
-            MsgBox(Nosa("opt_lost_sign"), MsgBoxStyle.Information)
+            MsgBox(LangText("opt_lost_sign"), MsgBoxStyle.Information)
             tbSName.Select()
             Exit Sub
         End If
         ' Names are unique without regard to case, as TempsManager looks them up.
         If ss.Count("signs", "TOLOWER(name) = ?", nm.ToLower) > 0 AndAlso (li Is Nothing OrElse li.Text.ToLower <> nm.ToLower) Then
-            MsgBox(Nosa("opt_dup_sign"), MsgBoxStyle.Information)
+            MsgBox(LangText("opt_dup_sign"), MsgBoxStyle.Information)
             tbSName.Select()
             Exit Sub
         End If
@@ -242,7 +242,7 @@ Public Class Options
     Private Function SaveSettings() As Boolean
         If Not startPath Like "*Debug" Then On Error Resume Next
         If cbCCMe.Checked AndAlso Not TMailMessage.CheckEmailAddress(tbCCEmail.Text.Trim) Then
-            MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
             tc.SelectedTab = tpSend
             tbCCEmail.Select()
             Return False
@@ -262,8 +262,8 @@ Public Class Options
         ov.SetAppSetting("CC_EMAIL", tbCCEmail.Text.Trim)
         ov.SetAppSetting("DATE_FORMAT", cbDF.Text)
         ' The shown default titles are stored as their keys, so they follow the language.
-        ov.SetAppSetting("MALE_TITLE", IIf(tbMale.Text = Nosa("_mr_"), "_mr_", tbMale.Text))
-        ov.SetAppSetting("FEMALE_TITLE", IIf(tbFemale.Text = Nosa("_ms_"), "_ms_", tbFemale.Text))
+        ov.SetAppSetting("MALE_TITLE", IIf(tbMale.Text = LangText("_mr_"), "_mr_", tbMale.Text))
+        ov.SetAppSetting("FEMALE_TITLE", IIf(tbFemale.Text = LangText("_ms_"), "_ms_", tbFemale.Text))
         ov.SetAppSetting("DEFAULT_FONT", cbFont.Text)
         ov.SetAppSetting("DEFAULT_SIZE", cbSize.Text)
         ov.SetAppSetting("MAIL_TYPE", IIf(rbPlain.Checked, "P", "R"))
@@ -278,16 +278,16 @@ Public Class Options
         ' columns' Tag; the call goes down through the tab pages.
         If c Is Nothing Then
             c = Me
-            Text = Nosa(AccessibleDescription)
+            Text = LangText(AccessibleDescription)
             For Each ch As ColumnHeader In tlvSMTPs.Columns.Cast(Of ColumnHeader).Concat(tlvProxies.Columns.Cast(Of ColumnHeader)).Concat(tlvSigns.Columns.Cast(Of ColumnHeader))
-                ch.Text = Nosa(ch.Tag.ToString)
+                ch.Text = LangText(ch.Tag.ToString)
             Next
             For Each i As ToolStripItem In cmsMacros.Items
-                i.Text = Nosa(i.AccessibleDescription)
+                i.Text = LangText(i.AccessibleDescription)
             Next
         End If
         For Each x As Control In c.Controls
-            If x.AccessibleDescription IsNot Nothing AndAlso x.AccessibleDescription.Length > 0 Then x.Text = Nosa(x.AccessibleDescription)
+            If x.AccessibleDescription IsNot Nothing AndAlso x.AccessibleDescription.Length > 0 Then x.Text = LangText(x.AccessibleDescription)
             LoadLangText(x)
         Next
     End Sub

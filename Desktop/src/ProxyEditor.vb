@@ -19,7 +19,7 @@ Partial Public Class ProxyEditor
         Select Case CType(sender, Control).Name
             Case "bSA"
                 If Save() = False Then Exit Sub
-                Me.Text = SelfService.Nosa("add_proxy")
+                Me.Text = SelfService.LangText("add_proxy")
                 Me.tbAddr.Text = ""
                 Me.tbPort.Text = "1080"
                 Me.cbProtocol.SelectedIndex = 0
@@ -58,7 +58,7 @@ Partial Public Class ProxyEditor
         ' Resetting to "1080" raises this event again, and that value passes.
         If Me.tbPort.Text.Length < 6 AndAlso IsNumeric(Me.tbPort.Text) AndAlso CInt(Me.tbPort.Text) >= 1 AndAlso CInt(Me.tbPort.Text) <= 65535 AndAlso Me.tbPort.Text.IndexOf(".") = -1 AndAlso Me.tbPort.Text.IndexOf(" ") = -1 Then Exit Sub
 
-        MsgBox(SelfService.Nosa("port_err"), MsgBoxStyle.Information)
+        MsgBox(SelfService.LangText("port_err"), MsgBoxStyle.Information)
         Me.tbPort.Text = "1080"
     End Sub
 
@@ -70,7 +70,7 @@ Partial Public Class ProxyEditor
                 Dim fields() As String = Split(o.Tag.ToString, vbTab)
                 ' "E" shows server:port in the title. "C" prefills from the selected row but gets
                 ' the add title, so Save inserts a new row.
-                Me.Text = IIf(Options.Tag.ToString = "E", SelfService.Nosa("edit_proxy") & fields(0) & ":" & fields(1), SelfService.Nosa("add_proxy")).ToString
+                Me.Text = IIf(Options.Tag.ToString = "E", SelfService.LangText("edit_proxy") & fields(0) & ":" & fields(1), SelfService.LangText("add_proxy")).ToString
                 Me.tbAddr.Text = fields(0)
                 Me.tbPort.Text = fields(1)
                 ' fields(2) is not read, because the protocol list holds only Socks5.
@@ -80,7 +80,7 @@ Partial Public Class ProxyEditor
                 Me.tbPasswd.Text = fields(5)
                 Me.tbAddr.Select()
             Case "A" '添加
-                Me.Text = SelfService.Nosa("add_proxy")
+                Me.Text = SelfService.LangText("add_proxy")
                 Me.tbAddr.Text = ""
                 Me.tbPort.Text = "1080"
                 Me.cbProtocol.SelectedIndex = 0
@@ -115,7 +115,7 @@ Partial Public Class ProxyEditor
         ' The mode comes from the window title, not from Options.Tag. A write that fails (a locked
         ' file, for example) shows its error, and Save returns False with the list unchanged.
         Err.Clear()
-        If Me.Text = SelfService.Nosa("add_proxy") Then
+        If Me.Text = SelfService.LangText("add_proxy") Then
             ss.Modify("INSERT INTO proxies(server, port, protocol, auth, user, passwd) SELECT '" _
                       & Me.tbAddr.Text.Trim.Replace("'", "''") & "', " _
                       & Me.tbPort.Text & ", '" _
@@ -184,13 +184,13 @@ Partial Public Class ProxyEditor
         user = Me.tbUser.Text.Trim
 
         If server.Length = 0 Then
-            MsgBox(SelfService.Nosa("lost_server"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("lost_server"), MsgBoxStyle.Information)
             Me.tbAddr.Select()
         ElseIf port.Length = 0 Then
-            MsgBox(SelfService.Nosa("lost_port"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("lost_port"), MsgBoxStyle.Information)
             Me.tbPort.Select()
         ElseIf Me.cbAuth.Checked = True AndAlso user.Length = 0 Then
-            MsgBox(SelfService.Nosa("lost_user"), MsgBoxStyle.Information)
+            MsgBox(SelfService.LangText("lost_user"), MsgBoxStyle.Information)
             Me.tbUser.Select()
         Else
             ' A proxy is identified by server (case-insensitive), port and user.
@@ -201,8 +201,8 @@ Partial Public Class ProxyEditor
 
                 Dim li As ListViewItem = Options.tlvProxies.SelectedItems.Item(0)
 
-                If (Me.Text = SelfService.Nosa("add_proxy")) Then
-                    MsgBox(SelfService.Nosa("dup_proxy"), MsgBoxStyle.Information)
+                If (Me.Text = SelfService.LangText("add_proxy")) Then
+                    MsgBox(SelfService.LangText("dup_proxy"), MsgBoxStyle.Information)
                     Me.tbAddr.Select()
 
                     Return result
@@ -210,7 +210,7 @@ Partial Public Class ProxyEditor
 
                 ' In edit mode a match is allowed only when it is the row being edited.
                 If (server & port & user).ToLower <> (li.Text & li.SubItems(1).Text & li.SubItems(2).Text).ToLower Then
-                    MsgBox(SelfService.Nosa("dup_proxy"), MsgBoxStyle.Information)
+                    MsgBox(SelfService.LangText("dup_proxy"), MsgBoxStyle.Information)
                     Me.tbAddr.Select()
 
                     Return result
@@ -233,7 +233,7 @@ Partial Public Class ProxyEditor
         For Each c As Control In Me.Controls
             If c.AccessibleDescription IsNot Nothing Then
                 If c.AccessibleDescription.Length > 0 Then
-                    c.Text = SelfService.Nosa(c.AccessibleDescription)
+                    c.Text = SelfService.LangText(c.AccessibleDescription)
                 End If
             End If
         Next

@@ -24,9 +24,9 @@ Partial Public Class SMTPEditor
         Select Case CType(sender, Control).Name
             Case "bSA"
                 ' Save must succeed before the form resets. Resetting the title to
-                ' Nosa("add_smtp") makes the next Save insert, even after an edit.
+                ' LangText("add_smtp") makes the next Save insert, even after an edit.
                 If Not Save() Then Exit Sub
-                Text = Nosa("add_smtp")
+                Text = LangText("add_smtp")
                 tbServer.Text = String.Empty
                 tbPort.Text = "25"
                 rbNone.Checked = True
@@ -39,7 +39,7 @@ Partial Public Class SMTPEditor
                 tbSEmail.Text = tbUser.Text
                 tbRREmail.Text = tbUser.Text
                 tbRRREmail.Text = tbUser.Text
-                tbDisp.Text = Nosa("your_name")
+                tbDisp.Text = LangText("your_name")
                 tbSDisp.Text = tbDisp.Text
                 tbRRDisp.Text = tbDisp.Text
                 tbRRRDisp.Text = tbDisp.Text
@@ -94,7 +94,7 @@ Partial Public Class SMTPEditor
                    tbPort.Text.IndexOf(" ") > -1 Then GoTo PortErr
                 Exit Sub
 PortErr:
-                MsgBox(Nosa("port_err"), MsgBoxStyle.Information)
+                MsgBox(LangText("port_err"), MsgBoxStyle.Information)
                 ' Writing "25" re-enters this handler, and since "25" is valid it stops there.
                 tbPort.Text = "25"
             Case "tbUser"
@@ -140,35 +140,35 @@ PortErr:
         replyEmail = tbRREmail.Text.Trim
         receiptEmail = tbRRREmail.Text.Trim
         If server.Length = 0 Then
-            MsgBox(Nosa("lost_server"), MsgBoxStyle.Information)
+            MsgBox(LangText("lost_server"), MsgBoxStyle.Information)
             tbServer.Select()
         ElseIf port.Length = 0 Then
-            MsgBox(Nosa("lost_port"), MsgBoxStyle.Information)
+            MsgBox(LangText("lost_port"), MsgBoxStyle.Information)
             tbPort.Select()
         ElseIf cbAuth.Checked AndAlso user.Length = 0 Then
-            MsgBox(Nosa("lost_user"), MsgBoxStyle.Information)
+            MsgBox(LangText("lost_user"), MsgBoxStyle.Information)
             tbUser.Select()
         ElseIf email.Length = 0 Then
-            MsgBox(Nosa("lost_email"), MsgBoxStyle.Information)
+            MsgBox(LangText("lost_email"), MsgBoxStyle.Information)
             tbEmail.Select()
         ElseIf Not TMailMessage.CheckEmailAddress(email) Then
-            MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
             tbEmail.Select()
         ElseIf senderEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(senderEmail) Then
-            MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
             tbSEmail.Select()
         ElseIf replyEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(replyEmail) Then
-            MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
             tbRREmail.Select()
         ElseIf receiptEmail.Length > 0 AndAlso Not TMailMessage.CheckEmailAddress(receiptEmail) Then
-            MsgBox(Nosa("invalid_ea"), MsgBoxStyle.Information)
+            MsgBox(LangText("invalid_ea"), MsgBoxStyle.Information)
             tbRRREmail.Select()
         ElseIf ss.Count("smtps", "'" & email.ToLower.Replace("'", "''") & "' = TOLOWER(email)") > 0 Then
-            If Me.Text = Nosa("add_smtp") Then
-                MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
+            If Me.Text = LangText("add_smtp") Then
+                MsgBox(LangText("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
             ElseIf email.ToLower <> Options.tlvSMTPs.SelectedItems(0).SubItems(2).Text.ToLower Then
-                MsgBox(Nosa("dup_smtp"), MsgBoxStyle.Information)
+                MsgBox(LangText("dup_smtp"), MsgBoxStyle.Information)
                 tbEmail.Select()
             Else
                 Check = True
@@ -209,11 +209,11 @@ PortErr:
               tbRRDisp.Text.Trim & vbTab &
               tbRREmail.Text.Trim
         ' Insert or update is decided by the window title. InitInter and the Save & Add button set
-        ' it to Nosa("add_smtp") for new and copied accounts, so a copy is inserted, not updated.
+        ' it to LangText("add_smtp") for new and copied accounts, so a copy is inserted, not updated.
         ' A write that fails (a locked file, for example) shows its error, and Save stays False
         ' with the list unchanged.
         Err.Clear()
-        If Me.Text = Nosa("add_smtp") Then
+        If Me.Text = LangText("add_smtp") Then
             ss.Modify("INSERT INTO smtps(server, port, protocol, auth, user, passwd, dname, email, " &
                       "receiptname, receiptemail, sendername,  senderemail, replyname, replyemail) " &
                       "SELECT '" & tbServer.Text.Trim.Replace("'", "''") & "', " & _
@@ -317,7 +317,7 @@ PortErr:
             Case "E", "C"
                 li = Options.tlvSMTPs.SelectedItems(0)
                 sa = Split(CStr(li.Tag), vbTab)
-                Text = CStr(IIf(Options.Tag.ToString = "E", Nosa("edit_smtp") & sa(7), Nosa("add_smtp")))
+                Text = CStr(IIf(Options.Tag.ToString = "E", LangText("edit_smtp") & sa(7), LangText("add_smtp")))
                 tbServer.Text = sa(0)
                 ' Setting tbUser raises its TextChanged handler. That handler rewrites tbDisp and
                 ' tbEmail, and through them the sender, reply and receipt boxes. The stored values
@@ -369,10 +369,10 @@ PortErr:
                 tbSEmail.Text = tbUser.Text
                 tbRREmail.Text = tbUser.Text
                 tbRRREmail.Text = tbUser.Text
-                Text = Nosa("add_smtp")
+                Text = LangText("add_smtp")
                 cbAuth.Checked = True
                 tbPasswd.Text = String.Empty
-                tbDisp.Text = Nosa("your_name")
+                tbDisp.Text = LangText("your_name")
                 tbSDisp.Text = tbDisp.Text
                 tbRRDisp.Text = tbDisp.Text
                 tbRRRDisp.Text = tbDisp.Text
@@ -389,11 +389,11 @@ PortErr:
             ' walked.
             For Each tctl As Control In .Controls
                 If tctl.AccessibleDescription IsNot Nothing AndAlso
-                   tctl.AccessibleDescription.Length > 0 Then tctl.Text = Nosa(tctl.AccessibleDescription)
+                   tctl.AccessibleDescription.Length > 0 Then tctl.Text = LangText(tctl.AccessibleDescription)
                 If TypeOf tctl Is GroupBox Then
                     For Each tctl2 As Control In tctl.Controls
                         If tctl2.AccessibleDescription IsNot Nothing AndAlso
-                           tctl2.AccessibleDescription.Length > 0 Then tctl2.Text = Nosa(tctl2.AccessibleDescription)
+                           tctl2.AccessibleDescription.Length > 0 Then tctl2.Text = LangText(tctl2.AccessibleDescription)
                     Next
                 End If
             Next

@@ -172,9 +172,9 @@ Module Searcher
                     Do While .Read
                         Err.Clear()
                         festName = .GetValue(0).ToString
-                        ' Names that begin and end with an underscore are passed through Nosa
+                        ' Names that begin and end with an underscore are passed through LangText
                         ' before use.
-                        If festName Like "_*_" Then festName = Nosa(festName)
+                        If festName Like "_*_" Then festName = LangText(festName)
 
                         ' A non-empty fixeddate selects the fixed-date path. Otherwise the
                         ' matching date is found from variabledate.

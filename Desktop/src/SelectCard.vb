@@ -33,7 +33,7 @@ Public Class SelectCard
 
                     ' The card is rendered as a linked image in the preview, then copied and
                     ' pasted into the design view through the clipboard, which it replaces.
-                    .wbPreview.DocumentText = "<a href=""" & My.Settings.u_home_clean & """ target=""_blank""><img src=""" & My.Settings.u_home_clean & "greeting-cards/" & elem.GetAttribute("value") & """ alt=""" & SelfService.Nosa("amsbe_home") & """ title=""" & SelfService.Nosa("amsbe_home") & """ border=""0"" /></a>"
+                    .wbPreview.DocumentText = "<a href=""" & My.Settings.u_home_clean & """ target=""_blank""><img src=""" & My.Settings.u_home_clean & "greeting-cards/" & elem.GetAttribute("value") & """ alt=""" & SelfService.LangText("amsbe_home") & """ title=""" & SelfService.LangText("amsbe_home") & """ border=""0"" /></a>"
                     ' Each DoEvents lets the preview catch up before the next command acts on it.
                     Application.DoEvents()
                     .wbPreview.Document.ExecCommand("SelectAll", False, vbNull)
@@ -71,9 +71,9 @@ Public Class SelectCard
         ' For example, lang "en" loads the page address ending in en.htm.
         Me.wbCards.Navigate(My.Settings.u_sel_card_lang & My.Settings.lang & ".htm")
 
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
-        Me.bOK.Text = SelfService.Nosa(Me.bOK.AccessibleDescription)
-        Me.bCancel.Text = SelfService.Nosa(Me.bCancel.AccessibleDescription)
+        Me.Text = SelfService.LangText(Me.AccessibleDescription)
+        Me.bOK.Text = SelfService.LangText(Me.bOK.AccessibleDescription)
+        Me.bCancel.Text = SelfService.LangText(Me.bCancel.AccessibleDescription)
 
     End Sub
 

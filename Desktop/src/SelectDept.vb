@@ -57,9 +57,9 @@ Public Class SelectDept
         Me.ilTV.Images.Add(My.Resources.enterprise16)
         Me.ilTV.Images.Add(My.Resources.dept16)
 
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
-        Me.bOK.Text = SelfService.Nosa(Me.bOK.AccessibleDescription)
-        Me.bCancel.Text = SelfService.Nosa(Me.bCancel.AccessibleDescription)
+        Me.Text = SelfService.LangText(Me.AccessibleDescription)
+        Me.bOK.Text = SelfService.LangText(Me.bOK.AccessibleDescription)
+        Me.bCancel.Text = SelfService.LangText(Me.bCancel.AccessibleDescription)
 
         SelfService.LoadEnterStruc(Me.tv)
 

@@ -13,21 +13,21 @@ Public Class SelectPersons
         LoadLangText()
 
         ' Only the first visible manager is used. LoadPersons chooses the contacts or employees
-        ' query by comparing Text with nosa("sel_con"), so the title must be set before it runs.
+        ' query by comparing Text with LangText("sel_con"), so the title must be set before it runs.
         If My.Forms.ContactsManager.Visible Then
-            Text = nosa("sel_con")
+            Text = LangText("sel_con")
             ' Column 7 has no Tag, so LoadLangText leaves it alone and its caption is set here.
-            tlv.Columns(7).Text = nosa("categ")
+            tlv.Columns(7).Text = LangText("categ")
         ElseIf My.Forms.EmpsManager.Visible Then
-            Text = nosa("sel_emp")
-            tlv.Columns(7).Text = nosa("dept")
+            Text = LangText("sel_emp")
+            tlv.Columns(7).Text = LangText("dept")
         ElseIf My.Forms.FestsManager.Visible Then
             If My.Forms.FestsManager.Tag.ToString = "bCons" Then
-                Text = nosa("sel_con")
-                tlv.Columns(7).Text = nosa("categ")
+                Text = LangText("sel_con")
+                tlv.Columns(7).Text = LangText("categ")
             Else
-                Text = nosa("sel_emp")
-                tlv.Columns(7).Text = nosa("dept")
+                Text = LangText("sel_emp")
+                tlv.Columns(7).Text = LangText("dept")
             End If
         End If
 
@@ -159,7 +159,7 @@ Public Class SelectPersons
 
         tlv.Items.Clear()
 
-        If Text = nosa("sel_con") Then
+        If Text = LangText("sel_con") Then
             ' Age in years to one decimal, e.g. 10957.5 days / 365.25 = 30.0.
             dt = ss.RetrieveSet("SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " &
                 "fname, mname, lname, nickname, title, gender, category, template, cc, bcc FROM contacts")
@@ -170,7 +170,7 @@ Public Class SelectPersons
                 "emps a, enterstruc b WHERE a.dept = b.id")
         End If
 
-        Dim cat As String = nosa("other")
+        Dim cat As String = LangText("other")
 
         For Each dr As Data.DataRow In dt.Rows
 
@@ -185,34 +185,34 @@ Public Class SelectPersons
             lvi.SubItems.Add(dr(8).ToString)
 
             ' Only "1" shows as male, and any other value shows as female.
-            lvi.SubItems.Add(IIf(dr(9).ToString = "1", nosa("male"), nosa("female")).ToString)
+            lvi.SubItems.Add(IIf(dr(9).ToString = "1", LangText("male"), LangText("female")).ToString)
 
-            If Text = nosa("sel_con") Then
+            If Text = LangText("sel_con") Then
                 Select Case dr(10).ToString
                     Case "1"
-                        cat = nosa("tx")
+                        cat = LangText("tx")
                     Case "2"
-                        cat = nosa("ts")
+                        cat = LangText("ts")
                     Case "3"
-                        cat = nosa("family")
+                        cat = LangText("family")
                     Case "4"
-                        cat = nosa("qs")
+                        cat = LangText("qs")
                     Case "5"
-                        cat = nosa("ls")
+                        cat = LangText("ls")
                     Case "6"
-                        cat = nosa("yw")
+                        cat = LangText("yw")
                     Case "0"
-                        cat = nosa("friends")
+                        cat = LangText("friends")
                     ' Also reached for an empty value, so cat never keeps the previous row's
                     ' category.
                     Case Else ' if no value
-                        cat = nosa("other")
+                        cat = LangText("other")
                 End Select
                 lvi.SubItems.Add(cat)
             Else
 
-                ' The stored name _my_com_ is shown through nosa rather than as written.
-                deptName = dr(14).ToString : If deptName = "_my_com_" Then deptName = nosa("_my_com_")
+                ' The stored name _my_com_ is shown through LangText rather than as written.
+                deptName = dr(14).ToString : If deptName = "_my_com_" Then deptName = LangText("_my_com_")
 
                 lvi.SubItems.Add(deptName) ' show as text in lvi
 
@@ -263,11 +263,11 @@ Public Class SelectPersons
         For Each ctr As Control In Controls
             ' The AccessibleDescription is the lookup key, and controls with an empty one keep
             ' their designer text.
-            If ctr.AccessibleDescription IsNot Nothing Then If ctr.AccessibleDescription.Length > 0 Then ctr.Text = nosa(ctr.AccessibleDescription)
+            If ctr.AccessibleDescription IsNot Nothing Then If ctr.AccessibleDescription.Length > 0 Then ctr.Text = LangText(ctr.AccessibleDescription)
         Next
 
         For Each clh As ColumnHeader In tlv.Columns
-            If clh.Tag IsNot Nothing Then If clh.Tag.ToString.Length > 0 Then clh.Text = nosa(clh.Tag.ToString)
+            If clh.Tag IsNot Nothing Then If clh.Tag.ToString.Length > 0 Then clh.Text = LangText(clh.Tag.ToString)
         Next
 
         ' Spare width after all columns. Past a 40 px margin it is shared 20/20/10/10/10/10/10/10

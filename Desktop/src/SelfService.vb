@@ -47,9 +47,9 @@ Module SelfService
 		mr = ov.GetAppSetting("MALE_TITLE")
 		' The stored "_mr_" placeholder is translated at read time, while a custom title is kept
 		' verbatim.
-		If mr = "_mr_" Then mr = Nosa(mr)
+		If mr = "_mr_" Then mr = LangText(mr)
 		miss = ov.GetAppSetting("FEMALE_TITLE")
-		If miss = "_ms_" Then miss = Nosa(miss)
+		If miss = "_ms_" Then miss = LangText(miss)
 		defFont = ov.GetAppSetting("DEFAULT_FONT")
 		defSize = ov.GetAppSetting("DEFAULT_SIZE")
 		sendFest = ov.GetAppSetting("SEND_FEST") = "Y"
@@ -127,19 +127,19 @@ Module SelfService
 		With cb
 			.Items.Clear()
 			' The search entry is always first, ahead of the built-in template names.
-			If search Then .Items.Add(Nosa("all"))
+			If search Then .Items.Add(LangText("all"))
 			Select Case type
 				Case "B"
-					.Items.Add(Nosa("dbt"))
-					.Items.Add(Nosa("bbt"))
+					.Items.Add(LangText("dbt"))
+					.Items.Add(LangText("bbt"))
 				Case "F"
-					.Items.Add(Nosa("dft"))
-					.Items.Add(Nosa("bft"))
+					.Items.Add(LangText("dft"))
+					.Items.Add(LangText("bft"))
 				Case "A"
-					.Items.Add(Nosa("dbt"))
-					.Items.Add(Nosa("dft"))
-					.Items.Add(Nosa("bbt"))
-					.Items.Add(Nosa("bft"))
+					.Items.Add(LangText("dbt"))
+					.Items.Add(LangText("dft"))
+					.Items.Add(LangText("bbt"))
+					.Items.Add(LangText("bft"))
 			End Select
 		End With
 		Select Case type
@@ -176,19 +176,19 @@ Module SelfService
 			' new version; there is no numeric ordering.
 			If lastVer.Length > 2 AndAlso lastVer.Length < 10 Then
 				If lastVer <> "14.0" Then
-					If MsgBox(Nosa("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground) = vbOK Then
+					If MsgBox(LangText("new_ver_found"), vbQuestion + vbOKCancel + vbMsgBoxSetForeground) = vbOK Then
 						OpenRes(My.Settings.u_updates)
 						OpenRes(My.Settings.u_installer)
 						Application.Exit()
 					End If
 				Else
-					If Not silent Then MsgBox(Nosa("no_new_ver"), vbInformation)
+					If Not silent Then MsgBox(LangText("no_new_ver"), vbInformation)
 				End If
 			Else
-				If Not silent Then MsgBox(Nosa("internet_err"), vbExclamation)
+				If Not silent Then MsgBox(LangText("internet_err"), vbExclamation)
 			End If
 		Catch ex As Exception
-			If Not silent Then MsgBox(Nosa("internet_err"), vbExclamation)
+			If Not silent Then MsgBox(LangText("internet_err"), vbExclamation)
 		End Try
 	End Sub
 
@@ -204,7 +204,7 @@ Module SelfService
 		' Id '0' is the root. Every deeper level appends two characters to its parent's id, for
 		' example "01" → "0102" → "010203".
 		Dim s As String = ss.Retrieve1V("SELECT name FROM enterstruc WHERE '0' = id")
-		If s = "_my_com_" Then s = Nosa("_my_com_")
+		If s = "_my_com_" Then s = LangText("_my_com_")
 		n = New TreeNode(s, 0, 0)
 		n.Name = "0"
 		n.ToolTipText = n.Text
@@ -267,7 +267,7 @@ Module SelfService
 			If CDec("14.0") > CDec(maxVer) Then
 				' Yes opens the purchase page and No opens the download for maxVer. All three
 				' answers end the program.
-				Select Case MsgBox(Nosa("upgrade_expired"), vbQuestion + vbYesNoCancel + vbMsgBoxSetForeground)
+				Select Case MsgBox(LangText("upgrade_expired"), vbQuestion + vbYesNoCancel + vbMsgBoxSetForeground)
 					Case vbYes : Purchase()
 					Case vbNo : OpenRes(My.Settings.u_max_ver & maxVer & ".zip")
 				End Select
@@ -526,28 +526,28 @@ Module SelfService
 		Select Case licenseType
 			' "F" has two texts depending on whether the main form asks. Unknown types fall back
 			' to the free text.
-			Case "F" : If mainForm Then Return Nosa("free_buy") Else Return Nosa("free6")
-			Case "P1" : Return Nosa("p1")
-			Case "P2" : Return Nosa("p2")
-			Case "P5" : Return Nosa("p5")
-			Case "C07" : Return Nosa("c07")
-			Case "C1" : Return Nosa("c1")
-			Case "C2" : Return Nosa("c2")
-			Case "C5" : Return Nosa("c5")
-			Case "C7" : Return Nosa("c7")
-			Case "C10" : Return Nosa("c10")
-			Case "CU" : Return Nosa("cu")
-			Case "E01" : Return Nosa("e01")
-			Case "E02" : Return Nosa("e02")
-			Case "E05" : Return Nosa("e05")
-			Case "E07" : Return Nosa("e07")
-			Case "E1" : Return Nosa("e1")
-			Case "E2" : Return Nosa("e2")
-			Case "E5" : Return Nosa("e5")
-			Case "E7" : Return Nosa("e7")
-			Case "E10" : Return Nosa("e10")
-			Case "EU" : Return Nosa("eu")
-			Case Else : Return Nosa("free6")
+			Case "F" : If mainForm Then Return LangText("free_buy") Else Return LangText("free6")
+			Case "P1" : Return LangText("p1")
+			Case "P2" : Return LangText("p2")
+			Case "P5" : Return LangText("p5")
+			Case "C07" : Return LangText("c07")
+			Case "C1" : Return LangText("c1")
+			Case "C2" : Return LangText("c2")
+			Case "C5" : Return LangText("c5")
+			Case "C7" : Return LangText("c7")
+			Case "C10" : Return LangText("c10")
+			Case "CU" : Return LangText("cu")
+			Case "E01" : Return LangText("e01")
+			Case "E02" : Return LangText("e02")
+			Case "E05" : Return LangText("e05")
+			Case "E07" : Return LangText("e07")
+			Case "E1" : Return LangText("e1")
+			Case "E2" : Return LangText("e2")
+			Case "E5" : Return LangText("e5")
+			Case "E7" : Return LangText("e7")
+			Case "E10" : Return LangText("e10")
+			Case "EU" : Return LangText("eu")
+			Case Else : Return LangText("free6")
 		End Select
 	End Function
 
@@ -579,7 +579,7 @@ Module SelfService
 			s = r(0).ToString
 			' In VB Like, "_" is literal, so only names that begin and end with an underscore are
 			' translated. User-made names show as typed.
-			If s Like "_*_" Then s = Nosa(s)
+			If s Like "_*_" Then s = LangText(s)
 			Select Case r(2).ToString
 				Case "R"
 					If inter = "Main" Then
@@ -669,7 +669,7 @@ Module SelfService
 	''' </summary>
 	''' <param name="entry">given text</param>
 	''' <returns>fetched string</returns>
-	Public Function Nosa(entry As String) As String
+	Public Function LangText(entry As String) As String
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' An unknown key comes back unchanged, so a missing translation shows the raw key rather
 		' than an empty string.
@@ -914,9 +914,9 @@ Module SelfService
 		' Titles are re-read so the "_mr_"/"_ms_" placeholders are translated into the new
 		' language.
 		mr = ov.GetAppSetting("MALE_TITLE")
-		If mr = "_mr_" Then mr = Nosa(mr)
+		If mr = "_mr_" Then mr = LangText(mr)
 		miss = ov.GetAppSetting("FEMALE_TITLE")
-		If miss = "_ms_" Then miss = Nosa(miss)
+		If miss = "_ms_" Then miss = LangText(miss)
 	End Sub
 
 	''' <summary>

@@ -31,12 +31,12 @@ Partial Public Class TempsManager
         Select Case lbTemps.SelectedIndex
             Case 1
                 sCmd = "SELECT name, subject, attachs, type, priority, receipt, content FROM templates WHERE name = 'BUILDIN_BIRTHDAY_TEMP'"
-                tbName.Text = Nosa("bbt")
+                tbName.Text = LangText("bbt")
                 cbDBT.Checked = defBT = "BUILDIN_BIRTHDAY_TEMP"
                 cbDFT.Checked = False
             Case 2
                 sCmd = "SELECT name, subject, attachs, type, priority, receipt, content FROM templates WHERE name = 'BUILDIN_FEST_TEMP'"
-                tbName.Text = Nosa("bft")
+                tbName.Text = LangText("bft")
                 cbDFT.Checked = defFT = "BUILDIN_FEST_TEMP"
                 cbDBT.Checked = False
             Case Is > 2
@@ -129,9 +129,9 @@ Partial Public Class TempsManager
         Dim dt As DataTable = ss.RetrieveSet("SELECT name, type, content FROM signs")
         For Each dr As DataRow In dt.Rows
             If dr(0).ToString = defSign Then
-                ' The default signature shows with the Nosa("def") suffix, which the click handler
+                ' The default signature shows with the LangText("def") suffix, which the click handler
                 ' strips before the lookup.
-                tsmiSign.DropDownItems.Add(dr(0).ToString & Nosa("def"))
+                tsmiSign.DropDownItems.Add(dr(0).ToString & LangText("def"))
             Else
                 tsmiSign.DropDownItems.Add(dr(0).ToString)
             End If
@@ -150,7 +150,7 @@ Partial Public Class TempsManager
 
         ' Quotes are doubled for the SQL literal, and the default marker added in LoadSigns is
         ' removed so the stored name is matched.
-        Dim sn As String = e.ClickedItem.Text.Replace("'", "''").Replace(Nosa("def"), "")
+        Dim sn As String = e.ClickedItem.Text.Replace("'", "''").Replace(LangText("def"), "")
 
         ' The result is the type letter, "|", then the content, so Substring(2) below is the
         ' content alone. An empty result or "T|" (text type with empty content) inserts nothing.
@@ -239,7 +239,7 @@ Partial Public Class TempsManager
         Dim oOFD As New OpenFileDialog
         Dim sFile As String = String.Empty
 
-        oOFD.Filter = Nosa("sign_filter")
+        oOFD.Filter = LangText("sign_filter")
         oOFD.Multiselect = False
         oOFD.ShowDialog()
         sFile = oOFD.FileName
@@ -284,7 +284,7 @@ Partial Public Class TempsManager
                 Dim oOFD As New OpenFileDialog
                 Dim sFile As String = String.Empty
 
-                oOFD.Filter = Nosa("img_all")
+                oOFD.Filter = LangText("img_all")
                 oOFD.Multiselect = False
                 oOFD.ShowDialog()
                 sFile = oOFD.FileName
@@ -306,7 +306,7 @@ Partial Public Class TempsManager
 
                 Dim oOFD As New OpenFileDialog
 
-                oOFD.Filter = Nosa("audio_all")
+                oOFD.Filter = LangText("audio_all")
                 oOFD.Multiselect = False
                 oOFD.ShowDialog()
                 sFile = oOFD.FileName
@@ -316,7 +316,7 @@ Partial Public Class TempsManager
                     ' Cancel or an empty answer returns "" and leaves without changes. Anything
                     ' IsNumeric rejects asks again. A value such as "2.5" passes and CInt turns it
                     ' into 2.
-                    sCount = InputBox(Nosa("play_times"), , "1")
+                    sCount = InputBox(LangText("play_times"), , "1")
                     If sCount.Length < 1 Then
                         Exit Sub
                     End If
@@ -526,13 +526,13 @@ NextAtt:
                 With CType(oItem, ToolStripButton)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = LangText(.AccessibleDescription)
                         End If
                     End If
 
                     If .AccessibleName IsNot Nothing Then
                         If .AccessibleName.Length > 0 Then
-                            .ToolTipText = Nosa(.AccessibleName)
+                            .ToolTipText = LangText(.AccessibleName)
                         End If
                     End If
                 End With
@@ -543,13 +543,13 @@ NextAtt:
                 With CType(oItem, ToolStripDropDownButton)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = LangText(.AccessibleDescription)
                         End If
                     End If
 
                     If .AccessibleName IsNot Nothing Then
                         If .AccessibleName.Length > 0 Then
-                            .ToolTipText = Nosa(.AccessibleName)
+                            .ToolTipText = LangText(.AccessibleName)
                         End If
                     End If
 
@@ -558,7 +558,7 @@ NextAtt:
                             With CType(child, ToolStripMenuItem)
                                 If .AccessibleDescription IsNot Nothing Then
                                     If .AccessibleDescription.Length > 0 Then
-                                        .Text = Nosa(.AccessibleDescription)
+                                        .Text = LangText(.AccessibleDescription)
                                     End If
                                 End If
                             End With
@@ -574,7 +574,7 @@ NextAtt:
                 With CType(oItem, ToolStripMenuItem)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = LangText(.AccessibleDescription)
                         End If
                     End If
                 End With
@@ -585,13 +585,13 @@ NextAtt:
             With oItem
                 If .AccessibleDescription IsNot Nothing Then
                     If .AccessibleDescription.Length > 0 Then
-                        .Text = Nosa(.AccessibleDescription)
+                        .Text = LangText(.AccessibleDescription)
                     End If
                 End If
 
                 If .AccessibleName IsNot Nothing Then
                     If .AccessibleName.Length > 0 Then
-                        tt.SetToolTip(oItem, Nosa(.AccessibleName))
+                        tt.SetToolTip(oItem, LangText(.AccessibleName))
                     End If
                 End If
             End With
@@ -603,13 +603,13 @@ NextAtt:
                     With child
                         If .AccessibleDescription IsNot Nothing Then
                             If .AccessibleDescription.Length > 0 Then
-                                .Text = Nosa(.AccessibleDescription)
+                                .Text = LangText(.AccessibleDescription)
                             End If
                         End If
 
                         If .AccessibleName IsNot Nothing Then
                             If .AccessibleName.Length > 0 Then
-                                tt.SetToolTip(child, Nosa(.AccessibleName))
+                                tt.SetToolTip(child, LangText(.AccessibleName))
                             End If
                         End If
                     End With
@@ -618,19 +618,19 @@ NextAtt:
         Next
 
 
-        tpDesign.Text = Nosa(tpDesign.AccessibleDescription)
-        tpSource.Text = Nosa(tpSource.AccessibleDescription)
-        tpPreview.Text = Nosa(tpPreview.AccessibleDescription)
+        tpDesign.Text = LangText(tpDesign.AccessibleDescription)
+        tpSource.Text = LangText(tpSource.AccessibleDescription)
+        tpPreview.Text = LangText(tpPreview.AccessibleDescription)
 
-        tt.SetToolTip(bHide, Nosa(bHide.AccessibleName))
-        tt.SetToolTip(bShow, Nosa(bShow.AccessibleName))
+        tt.SetToolTip(bHide, LangText(bHide.AccessibleName))
+        tt.SetToolTip(bShow, LangText(bShow.AccessibleName))
 
 
         For Each oItem As Control In pColor.Controls
             With oItem
                 If .AccessibleDescription IsNot Nothing Then
                     If .AccessibleDescription.Length > 0 Then
-                        .Text = Nosa(.AccessibleDescription)
+                        .Text = LangText(.AccessibleDescription)
                     End If
                 End If
             End With
@@ -640,7 +640,7 @@ NextAtt:
             With oItem
                 If .AccessibleName IsNot Nothing Then
                     If .AccessibleName.Length > 0 Then
-                        tt.SetToolTip(oItem, Nosa(.AccessibleName))
+                        tt.SetToolTip(oItem, LangText(.AccessibleName))
                     End If
                 End If
             End With
@@ -653,7 +653,7 @@ NextAtt:
                 With CType(oItem, ToolStripMenuItem)
                     If .AccessibleDescription IsNot Nothing Then
                         If .AccessibleDescription.Length > 0 Then
-                            .Text = Nosa(.AccessibleDescription)
+                            .Text = LangText(.AccessibleDescription)
                         End If
                     End If
                 End With

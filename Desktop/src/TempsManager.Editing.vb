@@ -187,7 +187,7 @@ Partial Public Class TempsManager
         lbTemps.Enabled = Not enable
         If _action = "E" Then
             ' A built-in template keeps its name, so the name box stays locked when one is edited.
-            If lbTemps.Text = Nosa("bbt") OrElse lbTemps.Text = Nosa("bft") Then
+            If lbTemps.Text = LangText("bbt") OrElse lbTemps.Text = LangText("bft") Then
                 tbName.Enabled = False
             Else
                 tbName.Enabled = enable
@@ -288,21 +288,21 @@ Partial Public Class TempsManager
         Dim sSQL As String = String.Empty
         ' The subject is checked before the name, so a blank subject is reported first.
         If tbSubject.Text.Trim.Length < 1 Then
-            MsgBox(Nosa("no_subject"), MsgBoxStyle.Information)
+            MsgBox(LangText("no_subject"), MsgBoxStyle.Information)
             tbSubject.Select()
             Return False
         End If
         Dim sName As String = tbName.Text.Trim
         If sName.Length < 1 Then
-            MsgBox(Nosa("need_tmp_n"), MsgBoxStyle.Information)
+            MsgBox(LangText("need_tmp_n"), MsgBoxStyle.Information)
             tbName.Select()
             Return False
         End If
         If tbName.Enabled Then
             ' Reserved names are checked only when the name box is enabled. A locked built-in
             ' keeps its display name without tripping this check.
-            If sName = Nosa("bbt") OrElse sName = Nosa("bft") Then
-                MsgBox(Nosa("dup_tmp"), MsgBoxStyle.Information)
+            If sName = LangText("bbt") OrElse sName = LangText("bft") Then
+                MsgBox(LangText("dup_tmp"), MsgBoxStyle.Information)
                 tbName.Select()
                 Return False
             End If
@@ -312,7 +312,7 @@ Partial Public Class TempsManager
         Dim cnt As Integer = ss.Count("templates", "TOLOWER(name) = '" & sName.Replace("'", "''").ToLower & "'")
         If _action = "A" OrElse _action = "C" Then
             If cnt > 0 Then
-                MsgBox(Nosa("dup_tmp"), MsgBoxStyle.Information)
+                MsgBox(LangText("dup_tmp"), MsgBoxStyle.Information)
                 tbName.Select()
                 Return False
             End If
@@ -320,7 +320,7 @@ Partial Public Class TempsManager
             ' While editing, a match is accepted if the name is unchanged apart from letter case,
             ' because the count ignores case and includes the record being edited.
             If tbName.Enabled AndAlso lbTemps.Text.ToLower <> sName.ToLower AndAlso cnt > 0 Then
-                MsgBox(Nosa("dup_tmp"), MsgBoxStyle.Information)
+                MsgBox(LangText("dup_tmp"), MsgBoxStyle.Information)
                 tbName.Select()
                 Return False
             End If
@@ -437,8 +437,8 @@ Partial Public Class TempsManager
         If Not startPath Like "*Debug" Then On Error Resume Next
         lbTemps.Items.Clear()
         lbTemps.Items.Add("")
-        lbTemps.Items.Add(Nosa("bbt"))
-        lbTemps.Items.Add(Nosa("bft"))
+        lbTemps.Items.Add(LangText("bbt"))
+        lbTemps.Items.Add(LangText("bft"))
         ' Built-in rows are skipped here because they are already listed under their display names
         ' at indexes 1 and 2.
         Dim rds As DataTable = ss.RetrieveSet("SELECT name FROM templates WHERE name NOT LIKE 'BUILDIN_%_TEMP'")

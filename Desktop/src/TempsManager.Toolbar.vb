@@ -31,9 +31,9 @@ Partial Public Class TempsManager
             Case "tsbDel"
                 ' The current default birthday and holiday templates cannot be deleted.
                 If lbTemps.Text = Declarer.defBT OrElse lbTemps.Text = Declarer.defFT Then
-                    MsgBox(SelfService.Nosa("del_default"), MsgBoxStyle.Information)
+                    MsgBox(SelfService.LangText("del_default"), MsgBoxStyle.Information)
                 Else
-                    If MsgBox(SelfService.Nosa("del_tmp"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
+                    If MsgBox(SelfService.LangText("del_tmp"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then Exit Sub
 
                     ' Single quotes are doubled so a name with an apostrophe stays inside the SQL
                     ' literal. The match ignores case, because both sides are lowercased.
@@ -72,7 +72,7 @@ Partial Public Class TempsManager
                     ' The text is trimmed, so a selection with surrounding spaces no longer equals
                     ' SelectedText, and the search starts from the beginning.
                     If tbBody.SelectedText.Length < 1 Then
-                        findWhat = InputBox(SelfService.Nosa("find_what")).Trim
+                        findWhat = InputBox(SelfService.LangText("find_what")).Trim
                     Else
                         findWhat = tbBody.SelectedText.Trim
                     End If
@@ -98,9 +98,9 @@ Partial Public Class TempsManager
                     End If
                 End If
             Case "tsbExpand"
-                If tsbExpand.Text = SelfService.Nosa("expand") Then
-                    tsbExpand.Text = SelfService.Nosa("restore")
-                    tsbExpand.ToolTipText = SelfService.Nosa("restore_tip")
+                If tsbExpand.Text = SelfService.LangText("expand") Then
+                    tsbExpand.Text = SelfService.LangText("restore")
+                    tsbExpand.ToolTipText = SelfService.LangText("restore_tip")
                     tsbExpand.Image = My.Resources.restore48
 
                     Buttons_Click(bHide, EventArgs.Empty)
@@ -119,8 +119,8 @@ Partial Public Class TempsManager
                     ' tab control is computed from it.
                     tlvAtts.Height = 22
 
-                    tsbExpand.Text = SelfService.Nosa("expand")
-                    tsbExpand.ToolTipText = SelfService.Nosa("expand_tip")
+                    tsbExpand.Text = SelfService.LangText("expand")
+                    tsbExpand.ToolTipText = SelfService.LangText("expand_tip")
                     tsbExpand.Image = My.Resources.expand48
 
                     Buttons_Click(bShow, EventArgs.Empty)
@@ -235,7 +235,7 @@ Partial Public Class TempsManager
                 tbBody.Width = pAll.Width
             Case "bFiles"
                 Dim ofd = New OpenFileDialog
-                ofd.Filter = SelfService.Nosa("all_files")
+                ofd.Filter = SelfService.LangText("all_files")
                 ofd.Multiselect = True
 
                 ofd.ShowDialog()
@@ -298,37 +298,37 @@ Partial Public Class TempsManager
         ' "dbt" and "dft" entries map to the default template, or to the built-in template's
         ' display name when that default is the built-in one.
         If My.Forms.EmpsSearcher.Visible Then
-            lbTemps.Text = IIf(My.Forms.EmpsSearcher.cbTemp.Text = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
+            lbTemps.Text = IIf(My.Forms.EmpsSearcher.cbTemp.Text = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
                               My.Forms.EmpsSearcher.cbTemp.Text).ToString
         ElseIf My.Forms.ContactsSearcher.Visible Then
-            lbTemps.Text = IIf(My.Forms.ContactsSearcher.cbTemp.Text = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
+            lbTemps.Text = IIf(My.Forms.ContactsSearcher.cbTemp.Text = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
                               My.Forms.ContactsSearcher.cbTemp.Text).ToString
         ElseIf My.Forms.FestsManager.Visible Then
-            lbTemps.Text = IIf(My.Forms.FestsManager.cbTemp.Text = SelfService.Nosa("dft"),
-                              IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.Nosa("bft"), Declarer.defFT),
+            lbTemps.Text = IIf(My.Forms.FestsManager.cbTemp.Text = SelfService.LangText("dft"),
+                              IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.LangText("bft"), Declarer.defFT),
                               My.Forms.FestsManager.cbTemp.Text).ToString
         ElseIf My.Forms.EmpEditor.Visible Then
-            lbTemps.Text = IIf(My.Forms.EmpEditor.cbTemp.Text = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
+            lbTemps.Text = IIf(My.Forms.EmpEditor.cbTemp.Text = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
                               My.Forms.EmpEditor.cbTemp.Text).ToString
         ElseIf My.Forms.ContactEditor.Visible Then
-            lbTemps.Text = IIf(My.Forms.ContactEditor.cbTemp.Text = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
+            lbTemps.Text = IIf(My.Forms.ContactEditor.cbTemp.Text = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
                               My.Forms.ContactEditor.cbTemp.Text).ToString
         ElseIf My.Forms.MultiUpdate.Visible Then
-            lbTemps.Text = IIf(My.Forms.MultiUpdate.cbTemp.Text = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
+            lbTemps.Text = IIf(My.Forms.MultiUpdate.cbTemp.Text = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
                               My.Forms.MultiUpdate.cbTemp.Text).ToString
         ElseIf My.Forms.QueueLogManager.Visible Then
             ' This branch needs a selected row in the queue log; the template name is read from
             ' its fourth column.
             Dim stmp As String = My.Forms.QueueLogManager.tlv.SelectedItems(0).SubItems(3).Text
-            lbTemps.Text = IIf(stmp = SelfService.Nosa("dbt"),
-                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.Nosa("bbt"), Declarer.defBT),
-                              IIf(stmp = SelfService.Nosa("dft"),
-                                  IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.Nosa("bft"), Declarer.defFT),
+            lbTemps.Text = IIf(stmp = SelfService.LangText("dbt"),
+                              IIf(Declarer.defBT = "BUILDIN_BIRTHDAY_TEMP", SelfService.LangText("bbt"), Declarer.defBT),
+                              IIf(stmp = SelfService.LangText("dft"),
+                                  IIf(Declarer.defFT = "BUILDIN_FEST_TEMP", SelfService.LangText("bft"), Declarer.defFT),
                                   stmp)).ToString
         End If
 
@@ -344,9 +344,9 @@ Partial Public Class TempsManager
             tsbCancel.Enabled = False
             tsddbInsert.Enabled = False
 
-            Text = SelfService.Nosa("view_tmp") + lbTemps.Text
+            Text = SelfService.LangText("view_tmp") + lbTemps.Text
         Else
-            Text = SelfService.Nosa("etm")
+            Text = SelfService.LangText("etm")
         End If
     End Sub
 

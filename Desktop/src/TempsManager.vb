@@ -65,7 +65,7 @@ Partial Public Class TempsManager
         ' --- have unstylized template, then ask
         If rbPlain.Checked AndAlso _needPromptR2P Then
             ' Both No and Cancel keep the formatted text by switching back to rich mode.
-            If MsgBox(SelfService.Nosa("lose_format"), vbQuestion + vbYesNoCancel) <> vbYes Then
+            If MsgBox(SelfService.LangText("lose_format"), vbQuestion + vbYesNoCancel) <> vbYes Then
                 _doNothing = True
                 rbRich.Checked = True
                 Exit Sub
@@ -151,14 +151,14 @@ Partial Public Class TempsManager
         If CType(sender, Control).Name = "cbDBT" OrElse CType(sender, Control).Name = "cbDFT" Then
             If lbTemps.SelectedIndex = 1 AndAlso cbDFT.Checked AndAlso _action = "E" Then 'birth fest
                 cbDFT.Checked = False
-                MsgBox(SelfService.Nosa("birth_fest"), vbInformation)
+                MsgBox(SelfService.LangText("birth_fest"), vbInformation)
             ElseIf lbTemps.SelectedIndex = 2 AndAlso cbDBT.Checked AndAlso _action = "E" Then 'fest birth
                 cbDBT.Checked = False
-                MsgBox(SelfService.Nosa("fest_birth"), vbInformation)
+                MsgBox(SelfService.LangText("fest_birth"), vbInformation)
             ElseIf cbDBT.Checked AndAlso cbDFT.Checked Then 'both
                 cbDBT.Checked = False
                 cbDFT.Checked = False
-                MsgBox(SelfService.Nosa("not_both"), vbInformation)
+                MsgBox(SelfService.LangText("not_both"), vbInformation)
             End If
         End If
     End Sub
@@ -175,7 +175,7 @@ Partial Public Class TempsManager
         ' An enabled save button means unsaved changes, so closing is refused until they are saved
         ' or cancelled.
         If tsbSave.Enabled Then
-            MsgBox(SelfService.Nosa("save_cancel"), vbInformation)
+            MsgBox(SelfService.LangText("save_cancel"), vbInformation)
             e.Cancel = True
         End If
     End Sub

@@ -7,7 +7,7 @@ Public Class ViewUpgradeLicense
         LoadLangText()
         lLicenseType.Text = GetLicenseText(licenseType)
         ' "user@company", or the one that is set; a free licence shows "anybody", as About does.
-        lCUName.Text = IIf(licenseType = "F", Nosa("anybody"), (licensedUser & "@" & licensedCompany).Trim("@"c)).ToString
+        lCUName.Text = IIf(licenseType = "F", LangText("anybody"), (licensedUser & "@" & licensedCompany).Trim("@"c)).ToString
     End Sub
 
     Private Sub bPurchase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bPurchase.Click
@@ -17,9 +17,9 @@ Public Class ViewUpgradeLicense
 
     Private Sub LoadLangText()
         If startPath Like "*Debug" = False Then On Error Resume Next
-        Text = Nosa("main_license")
-        lLicensed.Text = Nosa("licensed_to")
-        bPurchase.Text = Nosa("buy_license")
-        bOK.Text = Nosa("ok")
+        Text = LangText("main_license")
+        lLicensed.Text = LangText("licensed_to")
+        bPurchase.Text = LangText("buy_license")
+        bOK.Text = LangText("ok")
     End Sub
 End Class

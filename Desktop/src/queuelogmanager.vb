@@ -26,10 +26,10 @@ Public Class QueueLogManager
             Case "bOK"
             Case Else
                 If tlv.Items.Count < 1 Then
-                    MsgBox(SelfService.Nosa("no_data"), MsgBoxStyle.Information) : Exit Sub
+                    MsgBox(SelfService.LangText("no_data"), MsgBoxStyle.Information) : Exit Sub
                 End If
                 If tlv.SelectedItems.Count < 1 Then
-                    MsgBox(SelfService.Nosa("sel_row_first"), MsgBoxStyle.Information) : Exit Sub
+                    MsgBox(SelfService.LangText("sel_row_first"), MsgBoxStyle.Information) : Exit Sub
                 End If
         End Select
 
@@ -38,9 +38,9 @@ Public Class QueueLogManager
                 ' Both sides are "yyyy-MM-dd" strings, so text order matches date order. A row may
                 ' be deleted only if its sent date is on or before today minus 15 days.
                 If Format(Microsoft.VisualBasic.Today.AddDays(-15), "yyyy-MM-dd") < tlv.SelectedItems(0).SubItems(1).Text.Substring(0, 10) Then
-                    MsgBox(SelfService.Nosa("log15"), MsgBoxStyle.Information) : Exit Sub
+                    MsgBox(SelfService.LangText("log15"), MsgBoxStyle.Information) : Exit Sub
                 End If
-                If MsgBox(SelfService.Nosa("del_log_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
+                If MsgBox(SelfService.LangText("del_log_p"), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     ss.Modify("DELETE FROM queuelog WHERE sn = " & CLng(Val(tlv.SelectedItems(0).Text)))
                     tlv.Items.Remove(tlv.SelectedItems(0))
                     tlv.Select()
@@ -53,9 +53,9 @@ Public Class QueueLogManager
             Case "bViewTemp"
                 ' Built-in templates skip the database check. Custom names are compared in lower
                 ' case, with quotes doubled.
-                If Not Utility.General.InStrings(tlv.SelectedItems(0).SubItems(3).Text, {SelfService.Nosa("bbt"), SelfService.Nosa("bft"), SelfService.Nosa("dbt"), SelfService.Nosa("dft")}) Then
+                If Not Utility.General.InStrings(tlv.SelectedItems(0).SubItems(3).Text, {SelfService.LangText("bbt"), SelfService.LangText("bft"), SelfService.LangText("dbt"), SelfService.LangText("dft")}) Then
                     If ss.Count("templates", "TOLOWER(name) = '" & tlv.SelectedItems(0).SubItems(3).Text.Replace("'", "''").ToLower & "'") < 1 Then
-                        MsgBox(SelfService.Nosa("temp_no_exist"), MsgBoxStyle.Information) : Exit Sub
+                        MsgBox(SelfService.LangText("temp_no_exist"), MsgBoxStyle.Information) : Exit Sub
                     End If
                 End If
                 TempsManager.ShowDialog()
@@ -63,13 +63,13 @@ Public Class QueueLogManager
                 Dim lvi As ListViewItem = tlv.SelectedItems(0)
                 ' Resending a message that was already sent needs confirmation.
                 If lvi.SubItems(5).Text = rbSuccess.Text Then
-                    If MsgBox(SelfService.Nosa("resend_p"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
+                    If MsgBox(SelfService.LangText("resend_p"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
                 End If
                 ' Both dates become yyyyMMdd integers. The first 10 characters of the
                 ' type-and-date text must hold a yyyy-MM-dd date. A greeting date before today
                 ' asks for confirmation.
                 If CInt(Format(Now, "yyyyMMdd")) > CInt(lvi.SubItems(4).Text.Substring(0, 10).Replace("-", "")) Then
-                    If MsgBox(SelfService.Nosa("passed_greeting"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
+                    If MsgBox(SelfService.LangText("passed_greeting"), MsgBoxStyle.Question + MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
                 End If
                 ' On an empty table IFNULL gives 0, so the first SN is 1.
                 Dim sn As String = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
@@ -80,7 +80,7 @@ Public Class QueueLogManager
                 "SELECT " & sn & ", template, typedate, 'W', '', 0, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo FROM queuelog WHERE sn = " & CLng(Val(tlv.SelectedItems(0).Text))
                 ss.Modify(sqlInsert)
                 Filter()
-                MsgBox(SelfService.Nosa("queue_again"), MsgBoxStyle.Information)
+                MsgBox(SelfService.LangText("queue_again"), MsgBoxStyle.Information)
             Case "bViewRecs"
                 ' Items 8 to 15 are cto, ccc, cbcc, cobo, eto, ecc, ebcc and eobo, in the order
                 ' used below.
@@ -97,7 +97,7 @@ Public Class QueueLogManager
                     "* CC" & vbCrLf & dt.Rows(0).Item(13).ToString & vbCrLf & vbCrLf & _
                     "* BCC" & vbCrLf & dt.Rows(0).Item(14).ToString & vbCrLf & vbCrLf & _
                     "* One by One" & vbCrLf & dt.Rows(0).Item(15).ToString
-                    If MsgBox(recipients & vbCrLf & vbCrLf & SelfService.Nosa("copy_info"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+                    If MsgBox(recipients & vbCrLf & vbCrLf & SelfService.LangText("copy_info"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         Clipboard.Clear()
                         Clipboard.SetText(recipients)
                     End If
@@ -105,7 +105,7 @@ Public Class QueueLogManager
             Case "bFR"
                 Dim dt As DataTable = ss.RetrieveSet("SELECT reason FROM queuelog WHERE sn = " & CLng(Val(tlv.SelectedItems(0).Text)))
                 If dt.Rows.Count > 0 Then
-                    If MsgBox(dt.Rows(0).Item(0).ToString & vbCrLf & vbCrLf & SelfService.Nosa("copy_reason"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+                    If MsgBox(dt.Rows(0).Item(0).ToString & vbCrLf & vbCrLf & SelfService.LangText("copy_reason"), MsgBoxStyle.Information + MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         Clipboard.Clear()
                         Clipboard.SetText(dt.Rows(0).Item(0).ToString)
                     End If
@@ -221,17 +221,17 @@ Public Class QueueLogManager
                 Case "{DEFAULT}"
                     ' A tab-F-tab field in the type-date marks a festival.
                     If lvi.SubItems(4).Text Like "*" & vbTab & "F" & vbTab & "*" Then
-                        lvi.SubItems(3).Text = SelfService.Nosa("dft")
+                        lvi.SubItems(3).Text = SelfService.LangText("dft")
                     Else
-                        lvi.SubItems(3).Text = SelfService.Nosa("dbt")
+                        lvi.SubItems(3).Text = SelfService.LangText("dbt")
                     End If
                 Case "BUILDIN_BIRTHDAY_TEMP"
-                    lvi.SubItems(3).Text = SelfService.Nosa("bbt")
+                    lvi.SubItems(3).Text = SelfService.LangText("bbt")
                 Case "BUILDIN_FEST_TEMP"
-                    lvi.SubItems(3).Text = SelfService.Nosa("bft")
+                    lvi.SubItems(3).Text = SelfService.LangText("bft")
             End Select
-            lvi.SubItems(4).Text = lvi.SubItems(4).Text.Replace(vbTab & "BC" & vbTab, SelfService.Nosa("cb"))
-            lvi.SubItems(4).Text = lvi.SubItems(4).Text.Replace(vbTab & "BE" & vbTab, SelfService.Nosa("eb"))
+            lvi.SubItems(4).Text = lvi.SubItems(4).Text.Replace(vbTab & "BC" & vbTab, SelfService.LangText("cb"))
+            lvi.SubItems(4).Text = lvi.SubItems(4).Text.Replace(vbTab & "BE" & vbTab, SelfService.LangText("eb"))
             If lvi.SubItems(4).Text Like "*" & vbTab & "F" & vbTab & "*" Then
                 ' Example: "A", tab, "F", tab, "B" displays as "A B". The middle field is dropped.
                 ar = Split(lvi.SubItems(4).Text, vbTab)
@@ -284,18 +284,18 @@ Public Class QueueLogManager
         Else
             On Error Resume Next
         End If
-        Me.Text = SelfService.Nosa(Me.AccessibleDescription)
+        Me.Text = SelfService.LangText(Me.AccessibleDescription)
 
         ' Texts are looked up by AccessibleDescription. Controls without one, such as lSep, keep
         ' their designer text. Only one level inside a GroupBox is searched.
         For Each c As Control In Me.Controls
             If Not c.AccessibleDescription Is Nothing Then
-                If c.AccessibleDescription.Length > 0 Then c.Text = SelfService.Nosa(c.AccessibleDescription)
+                If c.AccessibleDescription.Length > 0 Then c.Text = SelfService.LangText(c.AccessibleDescription)
             End If
             If TypeOf (c) Is GroupBox Then
                 For Each c2 As Control In c.Controls
                     If Not c2.AccessibleDescription Is Nothing Then
-                        If c2.AccessibleDescription.Length > 0 Then c2.Text = SelfService.Nosa(c2.AccessibleDescription)
+                        If c2.AccessibleDescription.Length > 0 Then c2.Text = SelfService.LangText(c2.AccessibleDescription)
                     End If
                 Next
             End If
@@ -303,7 +303,7 @@ Public Class QueueLogManager
 
         For Each lvh As ColumnHeader In tlv.Columns
             If Not lvh.Tag Is Nothing Then
-                If lvh.Tag.ToString.Length > 0 Then lvh.Text = SelfService.Nosa(lvh.Tag.ToString)
+                If lvh.Tag.ToString.Length > 0 Then lvh.Text = SelfService.LangText(lvh.Tag.ToString)
             End If
         Next
 

@@ -108,7 +108,7 @@ Module Searcher
                 For Each dr As DataRow In ds2.Rows
                     Err.Clear()
                     festName = dr.Item(0).ToString
-                    If festName Like "_*_" Then festName = SelfService.Nosa(festName)
+                    If festName Like "_*_" Then festName = SelfService.LangText(festName)
 
                     If dr.Item(1).ToString.Length > 0 Then
                         md = dr.Item(1).ToString

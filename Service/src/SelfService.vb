@@ -16,9 +16,9 @@ Module SelfService
         defProxy = ov.GetAppSetting("DEFAULT_PROXY")
         defDF = ov.GetAppSetting("DATE_FORMAT")
         mr = ov.GetAppSetting("MALE_TITLE")
-        If mr = "_mr_" Then mr = Nosa(mr)
+        If mr = "_mr_" Then mr = LangText(mr)
         miss = ov.GetAppSetting("FEMALE_TITLE")
-        If miss = "_ms_" Then miss = Nosa(miss)
+        If miss = "_ms_" Then miss = LangText(miss)
         sendFest = ov.GetAppSetting("SEND_FEST") = "Y"
         festSM = ov.GetAppSetting("FESTIVAL_SENDING_METHOD")
         recQty = CInt(ov.GetAppSetting("REC_QTY"))
@@ -185,7 +185,7 @@ exitTestSMTP:
             'Do Nothing
         Else
             If ss.Count("templates", "TOLOWER(name) = '" & field.Replace("'", "''").ToLower & "'") < 1 Then
-                QueueChecker = Nosa("temp_no_exist")
+                QueueChecker = LangText("temp_no_exist")
                 Exit Function
             End If
         End If
@@ -198,7 +198,7 @@ exitTestSMTP:
         If field Like "*" & vbTab & "BC" & vbTab & "*" Then
             'chk contact
             If ss.Count("contacts", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
-                QueueChecker = Nosa("no_con")
+                QueueChecker = LangText("no_con")
                 Exit Function
             Else
                 GoTo chk_reci
@@ -207,7 +207,7 @@ exitTestSMTP:
         If field Like "*" & vbTab & "BE" & vbTab & "*" Then
             'chk employee
             If ss.Count("emps", String.Format("TOLOWER(fullname) = '{0}' AND TOLOWER(email) = '{1}'", tss(0), tss(1))) < 1 Then
-                QueueChecker = Nosa("no_emp")
+                QueueChecker = LangText("no_emp")
                 Exit Function
             Else
                 GoTo chk_reci
@@ -221,7 +221,7 @@ exitTestSMTP:
         For Each dr As DataRow In dt.Rows
             fName = dr(0).ToString
             If fName Like "_*_" Then 'e.g. _new_year_
-                If Nosa(fName).ToLower = field.Substring(13).ToLower Then
+                If LangText(fName).ToLower = field.Substring(13).ToLower Then
                     fExist = True
                     Exit For
                 Else
@@ -236,14 +236,14 @@ exitTestSMTP:
         Next
 
         If Not fExist Then ' fExist = False
-            QueueChecker = Nosa("no_fest")
+            QueueChecker = LangText("no_fest")
             Exit Function
         End If
 
 chk_reci:
         If ss.Retrieve1V("SELECT IFNULL(cto, '') || IFNULL(ccc, '') || IFNULL(cbcc, '') || IFNULL(cobo, '') || " & _
                          "IFNULL(eto, '') || IFNULL(ecc, '') || IFNULL(ebcc, '') || IFNULL(eobo, '') FROM queuelog WHERE sn = " & Val(sn)).Length < 1 Then
-            QueueChecker = Nosa("no_reci")
+            QueueChecker = LangText("no_reci")
         End If
 
     End Function
@@ -393,24 +393,24 @@ exitConnectSMTP:
                 .Body = .Body.Replace("{Male/female title}", mftitle)
                 .Subject = .Subject.Replace("{Male/female title}", mftitle)
 
-                .Body = .Body.Replace("{" & Nosa("_first_") & "}", fname)
-                .Subject = .Subject.Replace("{" & Nosa("_first_") & "}", fname)
-                .Body = .Body.Replace("{" & Nosa("_last_") & "}", lname)
-                .Subject = .Subject.Replace("{" & Nosa("_last_") & "}", lname)
-                .Body = .Body.Replace("{" & Nosa("_full_") & "}", .[To](0).DisplayName)
-                .Subject = .Subject.Replace("{" & Nosa("_full_") & "}", .[To](0).DisplayName)
-                .Body = .Body.Replace("{" & Nosa("_nick_") & "}", nname)
-                .Subject = .Subject.Replace("{" & Nosa("_nick_") & "}", nname)
-                .Body = .Body.Replace("{" & Nosa("_title_") & "}", ttitle)
-                .Subject = .Subject.Replace("{" & Nosa("_title_") & "}", ttitle)
-                .Body = .Body.Replace("{" & Nosa("_birth_") & "}", bdate)
-                .Subject = .Subject.Replace("{" & Nosa("_birth_") & "}", bdate)
-                .Body = .Body.Replace("{" & Nosa("_age_") & "}", age.ToString)
-                .Subject = .Subject.Replace("{" & Nosa("_age_") & "}", age.ToString)
-                .Body = .Body.Replace("{" & Nosa("_email_") & "}", .[To](0).Address)
-                .Subject = .Subject.Replace("{" & Nosa("_email_") & "}", .[To](0).Address)
-                .Body = .Body.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
-                .Subject = .Subject.Replace("{" & Nosa("_mftitle_") & "}", mftitle)
+                .Body = .Body.Replace("{" & LangText("_first_") & "}", fname)
+                .Subject = .Subject.Replace("{" & LangText("_first_") & "}", fname)
+                .Body = .Body.Replace("{" & LangText("_last_") & "}", lname)
+                .Subject = .Subject.Replace("{" & LangText("_last_") & "}", lname)
+                .Body = .Body.Replace("{" & LangText("_full_") & "}", .[To](0).DisplayName)
+                .Subject = .Subject.Replace("{" & LangText("_full_") & "}", .[To](0).DisplayName)
+                .Body = .Body.Replace("{" & LangText("_nick_") & "}", nname)
+                .Subject = .Subject.Replace("{" & LangText("_nick_") & "}", nname)
+                .Body = .Body.Replace("{" & LangText("_title_") & "}", ttitle)
+                .Subject = .Subject.Replace("{" & LangText("_title_") & "}", ttitle)
+                .Body = .Body.Replace("{" & LangText("_birth_") & "}", bdate)
+                .Subject = .Subject.Replace("{" & LangText("_birth_") & "}", bdate)
+                .Body = .Body.Replace("{" & LangText("_age_") & "}", age.ToString)
+                .Subject = .Subject.Replace("{" & LangText("_age_") & "}", age.ToString)
+                .Body = .Body.Replace("{" & LangText("_email_") & "}", .[To](0).Address)
+                .Subject = .Subject.Replace("{" & LangText("_email_") & "}", .[To](0).Address)
+                .Body = .Body.Replace("{" & LangText("_mftitle_") & "}", mftitle)
+                .Subject = .Subject.Replace("{" & LangText("_mftitle_") & "}", mftitle)
             End If
 
             sql = "SELECT typedate FROM queuelog WHERE sn = " & sn
@@ -426,10 +426,10 @@ exitConnectSMTP:
                 .Body = .Body.Replace("{Festival date}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
                 .Subject = .Subject.Replace("{Festival date}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
 
-                .Body = .Body.Replace("{" & Nosa("_fest_name_") & "}", Split(q_date_type, vbTab)(2))
-                .Subject = .Subject.Replace("{" & Nosa("_fest_name_") & "}", Split(q_date_type, vbTab)(2))
-                .Body = .Body.Replace("{" & Nosa("_fest_date_") & "}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
-                .Subject = .Subject.Replace("{" & Nosa("_fest_date_") & "}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
+                .Body = .Body.Replace("{" & LangText("_fest_name_") & "}", Split(q_date_type, vbTab)(2))
+                .Subject = .Subject.Replace("{" & LangText("_fest_name_") & "}", Split(q_date_type, vbTab)(2))
+                .Body = .Body.Replace("{" & LangText("_fest_date_") & "}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
+                .Subject = .Subject.Replace("{" & LangText("_fest_date_") & "}", Format(CDate(Split(q_date_type, vbTab)(0)), defDF))
             End If
 
             .Body = .Body.Replace("{Long Date}", Format(NewNow, "D"))
@@ -460,20 +460,20 @@ exitConnectSMTP:
             .Subject = .Subject.Replace("{Long date time}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
             .Subject = .Subject.Replace("{Short date time}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
 
-            .Body = .Body.Replace("{" & Nosa("_long_") & "}", Format(NewNow, "D"))
-            .Body = .Body.Replace("{" & Nosa("_short_") & "}", Format(NewNow, "d"))
-            .Body = .Body.Replace("{" & Nosa("_longt_") & "}", Format(NewNow, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortt_") & "}", Format(NewNow, "t"))
+            .Body = .Body.Replace("{" & LangText("_long_") & "}", Format(NewNow, "D"))
+            .Body = .Body.Replace("{" & LangText("_short_") & "}", Format(NewNow, "d"))
+            .Body = .Body.Replace("{" & LangText("_longt_") & "}", Format(NewNow, "T"))
+            .Body = .Body.Replace("{" & LangText("_shortt_") & "}", Format(NewNow, "t"))
 
-            .Body = .Body.Replace("{" & Nosa("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
-            .Body = .Body.Replace("{" & Nosa("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
-            .Subject = .Subject.Replace("{" & Nosa("_long_") & "}", Format(NewNow, "D"))
-            .Subject = .Subject.Replace("{" & Nosa("_short_") & "}", Format(NewNow, "d"))
-            .Subject = .Subject.Replace("{" & Nosa("_longt_") & "}", Format(NewNow, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortt_") & "}", Format(NewNow, "t"))
+            .Body = .Body.Replace("{" & LangText("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
+            .Body = .Body.Replace("{" & LangText("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
+            .Subject = .Subject.Replace("{" & LangText("_long_") & "}", Format(NewNow, "D"))
+            .Subject = .Subject.Replace("{" & LangText("_short_") & "}", Format(NewNow, "d"))
+            .Subject = .Subject.Replace("{" & LangText("_longt_") & "}", Format(NewNow, "T"))
+            .Subject = .Subject.Replace("{" & LangText("_shortt_") & "}", Format(NewNow, "t"))
 
-            .Subject = .Subject.Replace("{" & Nosa("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
-            .Subject = .Subject.Replace("{" & Nosa("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
+            .Subject = .Subject.Replace("{" & LangText("_longdt_") & "}", Format(NewNow, "D") & " " & Format(NewNow, "T"))
+            .Subject = .Subject.Replace("{" & LangText("_shortdt_") & "}", Format(NewNow, "d") & " " & Format(NewNow, "t"))
 
             '=============== End of Default Predefined Macros ==============
             Dim macrosDT As DataTable = ss.RetrieveSet("SELECT name, text, category, preset FROM macros WHERE preset = 'N'")
@@ -488,7 +488,7 @@ exitConnectSMTP:
                 End If
 
                 If q_date_type Like "_*_" Then 'e.g. _photo_file_
-                    q_date_type = Nosa(q_date_type)
+                    q_date_type = LangText(q_date_type)
                 End If
 
                 .Body = .Body.Replace("{" & q_date_type & "}", dr.Item(1).ToString)
@@ -518,14 +518,14 @@ exitConnectSMTP:
     End Function
 
     '------------------------------------------
-    '  Nosa()
+    '  LangText()
     '------------------------------------------
-    Public Function Nosa(entry As String) As String
+    Public Function LangText(entry As String) As String
         On Error Resume Next
         If xeL(entry.ToLower) IsNot Nothing Then
-            Nosa = xeL(entry.ToLower).GetAttribute("text")
+            LangText = xeL(entry.ToLower).GetAttribute("text")
         Else
-            Nosa = entry
+            LangText = entry
         End If
     End Function
 

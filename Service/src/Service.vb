@@ -66,13 +66,13 @@ Public Class Service
             If CheckConnection() Then GoTo Connected
             Threading.Thread.Sleep(60000)
         Next
-        WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & Nosa("internet_err"))
+        WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & LangText("internet_err"))
 Connected:
         With ss
             .DbFile = dataPath & "\" & "amsbev2.db"
             ' Without the database, or when it cannot be opened, the thread ends here and the worker threads never start.
             If Not FileIO.FileSystem.FileExists(.DbFile) Then
-                WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & Nosa("database_lost") & vbCrLf & .DbFile & vbCrLf & Nosa("stop_execution"))
+                WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & LangText("database_lost") & vbCrLf & .DbFile & vbCrLf & LangText("stop_execution"))
                 Exit Sub
             End If
             .DbPwd = "<DB_PASSWORD>"
@@ -80,7 +80,7 @@ Connected:
             .Connect()
             If Err.Number <> 0 Then
                 Dim errDesc As String = Err.Description
-                WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & errDesc & vbCrLf & .DbFile & vbCrLf & Nosa("stop_execution"))
+                WriteLog(Format(NewNow(), "D") & " " & Format(NewNow(), "T") & " " & errDesc & vbCrLf & .DbFile & vbCrLf & LangText("stop_execution"))
                 Exit Sub
             End If
         End With

@@ -61,7 +61,7 @@ Public Class ContactTests
         Dim m = Open(False)
         m.tv.SelectedNode = m.tv.Nodes("tnContacts").Nodes("3")
         Dim e = Editor(m, "A")
-        Assert.Equal(SelfService.Nosa("family"), e.cbCategory.Text)
+        Assert.Equal(SelfService.LangText("family"), e.cbCategory.Text)
         e.tbFName.Text = "Ann"
         e.tbLName.Text = "Lee"
         Assert.Equal("Ann Lee,Lee Ann,Lee, Ann", String.Join(",", e.cbFullName.Items.Cast(Of String)))
@@ -86,8 +86,8 @@ Public Class ContactTests
     Public Sub EditRenamesTheContactAndTheOtherListsFollow()
         Dim m = Open(True)
         Dim e = Editor(m, "E", "Ann Lee")
-        Assert.Equal(SelfService.Nosa("ec") & "Ann Lee <ann@example.com>", e.Text)
-        Assert.Equal("Ann|Lee|Annie|Dr.|" & SelfService.Nosa("female") & "|" & SelfService.Nosa("friends") & "|" & SelfService.Nosa("bbt"),
+        Assert.Equal(SelfService.LangText("ec") & "Ann Lee <ann@example.com>", e.Text)
+        Assert.Equal("Ann|Lee|Annie|Dr.|" & SelfService.LangText("female") & "|" & SelfService.LangText("friends") & "|" & SelfService.LangText("bbt"),
                      String.Join("|", e.tbFName.Text, e.tbLName.Text, e.tbNickname.Text, e.tbTitle.Text, e.cbGender.Text, e.cbCategory.Text, e.cbTemp.Text))
         e.cbFullName.Text = "Ann Lee-Ray"
         e.bSC.PerformClick()
@@ -128,7 +128,7 @@ Public Class ContactTests
         mu.Show()
         mu.bSaveCC.PerformClick()
         t.Stop()
-        Assert.Equal(SelfService.Nosa("erase_cc"), said(0))
+        Assert.Equal(SelfService.LangText("erase_cc"), said(0))
         Assert.Contains("readonly", said(1))
         Assert.Equal(2, said.Count)
         Assert.True(mu.Visible)
@@ -152,8 +152,8 @@ Public Class ContactTests
     Public Sub CopyOpensTheRowAsANewContact()
         Dim m = Open(True)
         Dim e = Editor(m, "C", "Ann Lee")
-        Assert.Equal(SelfService.Nosa("add_con"), e.Text)
-        Assert.Equal("Ann Lee|ann@example.com|Annie|" & SelfService.Nosa("friends"), String.Join("|", e.cbFullName.Text, e.tbEmail.Text, e.tbNickname.Text, e.cbCategory.Text))
+        Assert.Equal(SelfService.LangText("add_con"), e.Text)
+        Assert.Equal("Ann Lee|ann@example.com|Annie|" & SelfService.LangText("friends"), String.Join("|", e.cbFullName.Text, e.tbEmail.Text, e.tbNickname.Text, e.cbCategory.Text))
         e.Close() : m.Close()
     End Sub
 
@@ -164,7 +164,7 @@ Public Class ContactTests
         e.Tag = "bBCC"
         Dim sp As SelectPersons = Forms.SelectPersons
         sp.Show()
-        Assert.Equal(SelfService.Nosa("sel_con"), sp.Text)
+        Assert.Equal(SelfService.LangText("sel_con"), sp.Text)
         Assert.Equal("Family", sp.tlv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Cara Diaz").SubItems(7).Text)
         For Each lvi As ListViewItem In sp.tlv.Items : lvi.Checked = True : Next
         sp.bOK.PerformClick()
@@ -182,7 +182,7 @@ Public Class ContactTests
         Dim sp As SelectPersons = Forms.SelectPersons
         sp.Show()
         With sp.tlv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Dan Roe")
-            Assert.Equal("|" & SelfService.Nosa("male") & "|" & SelfService.Nosa("family"), .SubItems(2).Text & "|" & .SubItems(6).Text & "|" & .SubItems(7).Text)
+            Assert.Equal("|" & SelfService.LangText("male") & "|" & SelfService.LangText("family"), .SubItems(2).Text & "|" & .SubItems(6).Text & "|" & .SubItems(7).Text)
         End With
         sp.Close() : e.Close() : m.Close()
     End Sub

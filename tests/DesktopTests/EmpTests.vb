@@ -58,7 +58,7 @@ Public Class EmpTests
         Assert.Equal(Format(Now.AddYears(-25), "yyyy-MM-dd"), ss.Retrieve1V("SELECT birthday FROM emps"))
         Assert.Equal("Sales (1)", m.tv.Nodes("0").Nodes("01").Text)
         Assert.Equal("Ann Lee", Names(m))
-        Assert.Equal(SelfService.Nosa("add_emp"), e.Text)
+        Assert.Equal(SelfService.LangText("add_emp"), e.Text)
         Assert.Equal("", e.tbFName.Text & e.cbFullName.Text & e.tbEmail.Text)
         e.Close() : m.Close()
     End Sub
@@ -68,7 +68,7 @@ Public Class EmpTests
         Dim m = Open(False)
         m.tv.SelectedNode = m.tv.Nodes("sr")
         Dim e = Editor(m, "A")
-        Assert.Equal(SelfService.Nosa("_my_com_") & "|0", e.tbDept.Text & "|" & e.tbDept.Tag.ToString)
+        Assert.Equal(SelfService.LangText("_my_com_") & "|0", e.tbDept.Text & "|" & e.tbDept.Tag.ToString)
         Dim sd As SelectDept = Forms.SelectDept
         sd.Show()
         sd.tv.SelectedNode = sd.tv.Nodes.Find("0101", True)(0)
@@ -84,8 +84,8 @@ Public Class EmpTests
         ss.Modify("INSERT INTO festivals(name, employees) VALUES('F', ?)", ann)
         ss.Modify("INSERT INTO queuelog(sn, eto, typedate, state) VALUES(1, ?, ?, 'S')", ann, "2026-03-04" & vbTab & "BE" & vbTab & "Ann Lee <ann@example.com>")
         Dim e = Editor(m, "E", "Ann Lee")
-        Assert.Equal(SelfService.Nosa("ee") & "Ann Lee <ann@example.com>", e.Text)
-        Assert.Equal("Clerk|Sales|" & SelfService.Nosa("bbt"), e.tbTitle.Text & "|" & e.tbDept.Text & "|" & e.cbTemp.Text)
+        Assert.Equal(SelfService.LangText("ee") & "Ann Lee <ann@example.com>", e.Text)
+        Assert.Equal("Clerk|Sales|" & SelfService.LangText("bbt"), e.tbTitle.Text & "|" & e.tbDept.Text & "|" & e.cbTemp.Text)
         e.Tag = "bCC"
         Dim sp As SelectPersons = Forms.SelectPersons
         sp.Show()
@@ -110,7 +110,7 @@ Public Class EmpTests
     Public Sub CopyOpensTheRowAsANewEmployee()
         Dim m = Open(True)
         Dim e = Editor(m, "C", "Ann Lee")
-        Assert.Equal(SelfService.Nosa("add_emp"), e.Text)
+        Assert.Equal(SelfService.LangText("add_emp"), e.Text)
         Assert.Equal("Ann Lee|Clerk|Sales|01", e.cbFullName.Text & "|" & e.tbTitle.Text & "|" & e.tbDept.Text & "|" & e.tbDept.Tag.ToString)
         e.tbEmail.Text = "ann2@example.com"
         ' Save and Close first meets the limit (three employees, and 0 from the executable-size
@@ -126,10 +126,10 @@ Public Class EmpTests
     Public Sub TheTemplateIsPreviewedReadOnly()
         Dim m = Open(False)
         Dim e = Editor(m, "A")
-        e.cbTemp.Text = SelfService.Nosa("bbt")
+        e.cbTemp.Text = SelfService.LangText("bbt")
         Dim tm As TempsManager = Forms.TempsManager
         tm.Show()
-        Assert.Equal(SelfService.Nosa("bbt"), tm.lbTemps.Text)
+        Assert.Equal(SelfService.LangText("bbt"), tm.lbTemps.Text)
         Assert.False(tm.tsbEdit.Enabled)
         tm.Close() : e.Close() : m.Close()
     End Sub
@@ -171,7 +171,7 @@ Public Class EmpTests
         es.bSearch.PerformClick()
         Assert.Equal("sr", m.tv.SelectedNode.Name)
         Assert.Equal("Bob Ray", Names(m))
-        Assert.Equal(SelfService.Nosa("found") & " (1)", m.tv.Nodes("sr").Text)
+        Assert.Equal(SelfService.LangText("found") & " (1)", m.tv.Nodes("sr").Text)
         ' A CC saved by Multi-update is what the editor then opens from the search results.
         Dim t = Answer()
         Dim mu As MultiUpdate = Forms.MultiUpdate
@@ -271,7 +271,7 @@ Public Class EmpTests
         t.Stop()
         es.Close()
         Assert.Equal("Lab (0)", m.tv.Nodes("0").Nodes("03").Text)
-        Assert.Equal(SelfService.Nosa("found") & " (1)", m.tv.Nodes("sr").Text)
+        Assert.Equal(SelfService.LangText("found") & " (1)", m.tv.Nodes("sr").Text)
         Assert.Equal(3, m.tlv.Items.Count)
         m.tv.SelectedNode = m.tv.Nodes("sr")
         Assert.Equal("Sales|01", m.tlv.Items(0).SubItems(7).Text & "|" & m.tlv.Items(0).SubItems(7).Tag.ToString)

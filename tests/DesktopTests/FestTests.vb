@@ -45,7 +45,7 @@ Public Class FestTests
     <Fact>
     Public Sub AddStoresAFixedOrVariableDateWithItsTemplate()
         Dim f = Open()
-        Add(f, "Firm Day", New Date(2026, 7, 15), False, Sub() f.cbTemp.Text = SelfService.Nosa("bft"))
+        Add(f, "Firm Day", New Date(2026, 7, 15), False, Sub() f.cbTemp.Text = SelfService.LangText("bft"))
         Add(f, "Team Day", New Date(2027, 3, 16), True)
         Assert.Equal("07-15||BUILDIN_FEST_TEMP|A|||BETWEEN 0 AND 169|2|A", ss.Retrieve1V(Fest, "Firm Day"))
         Assert.Equal("|" & TDateTime.GetWeekdayOrdinal(New Date(2027, 3, 16)) & "|{DEFAULT}|A|||BETWEEN 0 AND 169|2|A", ss.Retrieve1V(Fest, "Team Day"))
@@ -62,7 +62,7 @@ Public Class FestTests
         t.Start()
         Add(f, "CHRISTMAS", New Date(2026, 12, 24), False)
         t.Stop()
-        Assert.Equal(SelfService.Nosa("dup_fest"), said)
+        Assert.Equal(SelfService.LangText("dup_fest"), said)
         Assert.Equal(0, ss.Count("festivals", "name = 'CHRISTMAS'"))
         f.Close()
     End Sub
@@ -91,10 +91,10 @@ Public Class FestTests
     <Fact>
     Public Sub TheTemplateIsPreviewedReadOnly()
         Dim f = Open()
-        f.cbTemp.Text = SelfService.Nosa("bft")
+        f.cbTemp.Text = SelfService.LangText("bft")
         Dim tm As TempsManager = Forms.TempsManager
         tm.Show()
-        Assert.Equal(SelfService.Nosa("bft"), tm.lbTemps.Text)
+        Assert.Equal(SelfService.LangText("bft"), tm.lbTemps.Text)
         Assert.False(tm.tsbEdit.Enabled)
         tm.Close()
         f.Close()
@@ -103,7 +103,7 @@ Public Class FestTests
     <Fact>
     Public Sub EditKeepsTheKeyAndARenameGoesOnToTheQueueLog()
         Dim f = Open()
-        ss.Modify("INSERT INTO queuelog(sn, template, typedate, state) VALUES(1, '{DEFAULT}', ?, 'W')", "2026-12-25" & vbTab & "F" & vbTab & SelfService.Nosa("_sd_"))
+        ss.Modify("INSERT INTO queuelog(sn, template, typedate, state) VALUES(1, '{DEFAULT}', ?, 'W')", "2026-12-25" & vbTab & "F" & vbTab & SelfService.LangText("_sd_"))
         SelectFest(f, "_sd_")
         f.rbE.Checked = True
         f.bSave.PerformClick()

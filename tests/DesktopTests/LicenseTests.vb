@@ -10,9 +10,9 @@ Public Class LicenseTests
             Forms.ViewUpgradeLicense = Nothing
             Dim v As ViewUpgradeLicense = Forms.ViewUpgradeLicense
             v.Show()
-            Assert.Equal(SelfService.Nosa("free6"), v.lLicenseType.Text)
+            Assert.Equal(SelfService.LangText("free6"), v.lLicenseType.Text)
             Assert.Equal("Ann@Acme", v.lCUName.Text)
-            Assert.Equal(SelfService.Nosa("buy_license"), v.bPurchase.Text)
+            Assert.Equal(SelfService.LangText("buy_license"), v.bPurchase.Text)
             Assert.Equal("", licenseType)
             v.Close()
         Finally
@@ -28,8 +28,8 @@ Public Class LicenseTests
             Forms.About = Nothing
             Dim a As About = Forms.About
             a.Show()
-            Assert.Equal(SelfService.Nosa("version") & "14.0 (" & SelfService.Nosa("build") & "052)", a.lVer.Text)
-            Assert.Equal(SelfService.Nosa("free6"), a.lLicenseType.Text)
+            Assert.Equal(SelfService.LangText("version") & "14.0 (" & SelfService.LangText("build") & "052)", a.lVer.Text)
+            Assert.Equal(SelfService.LangText("free6"), a.lLicenseType.Text)
             Assert.Equal("Acme", a.lCUName.Text)
             a.Close()
         Finally

@@ -30,16 +30,16 @@ Public Class MacroTests
     <Fact>
     Public Sub TheListShowsLiveTimeSamplesAndLocksThePresetMacros()
         Dim m = Open()
-        Dim longDate = Item(m, SelfService.Nosa("_long_"))
+        Dim longDate = Item(m, SelfService.LangText("_long_"))
         Assert.Equal(Format(Now, "D"), longDate.SubItems(1).Text)
-        Assert.Equal(SelfService.Nosa("send_dt"), longDate.SubItems(2).Text)
+        Assert.Equal(SelfService.LangText("send_dt"), longDate.SubItems(2).Text)
         longDate.SubItems(1).Text = "old"
         Dim until = Now.AddSeconds(3)
         While longDate.SubItems(1).Text = "old" AndAlso Now < until : Application.DoEvents() : End While
         Assert.Equal(Format(Now, "D"), longDate.SubItems(1).Text)
         longDate.Selected = True
         Assert.False(m.bEdit.Enabled Or m.bDel.Enabled)
-        Item(m, SelfService.Nosa("_web_")).Selected = True
+        Item(m, SelfService.LangText("_web_")).Selected = True
         Assert.True(m.bEdit.Enabled And m.bDel.Enabled)
         m.Close()
     End Sub

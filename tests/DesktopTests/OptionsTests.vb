@@ -114,9 +114,9 @@ Public Class OptionsTests
         ' The macro menu shows the macros as they are when it is opened.
         ss.Modify("UPDATE macros SET text = 'Jane' WHERE name = '_my_first_'")
         o.Buttons_Click(o.bGMacro, EventArgs.Empty)
-        Assert.Contains(SelfService.Nosa("_my_first_"), o.tsmiMy.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
+        Assert.Contains(SelfService.LangText("_my_first_"), o.tsmiMy.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
         o.cmsMacros.Close()
-        Dim full = o.tsmiRec.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = SelfService.Nosa("_full_"))
+        Dim full = o.tsmiRec.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = SelfService.LangText("_full_"))
         o.Macros_DropDownItemClicked(o.tsmiRec, New ToolStripItemClickedEventArgs(full))
         o.Buttons_Click(o.bGSave, EventArgs.Empty)
         o.Buttons_Click(o.bGDef, EventArgs.Empty)
@@ -127,7 +127,7 @@ Public Class OptionsTests
         o.rbSFile.Checked = True
         o.tbSContent.Text = "/tmp/sign.htm"
         o.Buttons_Click(o.bGSave, EventArgs.Empty)
-        Assert.Equal("Mine 2|T|Regards," & vbLf & "{" & SelfService.Nosa("_full_") & "};From file|F|/tmp/sign.htm",
+        Assert.Equal("Mine 2|T|Regards," & vbLf & "{" & SelfService.LangText("_full_") & "};From file|F|/tmp/sign.htm",
                      ss.Retrieve1V("SELECT group_concat(name || '|' || type || '|' || content, ';') FROM signs"))
         Assert.Equal("Mine 2", ov.GetAppSetting("DEFAULT_SIGN"))
         Assert.Equal("Mine 2", defSign)
@@ -143,7 +143,7 @@ Public Class OptionsTests
         o.cbDF.Text = "dd.MM." : o.tbMale.Text = "Herr" : o.cbFont.Text = "Arial" : o.cbSize.Text = "12"
         o.rbRich.Checked = True : o.cbStartPos.Checked = True
         o.Buttons_Click(o.bOK, EventArgs.Empty)
-        Assert.Equal({"True", "False", "07:30", "3", "False", "2", "30", "10", "5", "True", "O", "True", "me@test.example", "dd.MM.", "Herr", SelfService.Nosa("_ms_"), "Arial", "12", "R", "Y"},
+        Assert.Equal({"True", "False", "07:30", "3", "False", "2", "30", "10", "5", "True", "O", "True", "me@test.example", "dd.MM.", "Herr", SelfService.LangText("_ms_"), "Arial", "12", "R", "Y"},
                      {useProxy, addSign, sendTime, aheadDays, weekend2Friday, tryTimes, tryInterval, recQty, oboInterval, sendFest, festSM, ccMe, ccEmail, defDF, mr, miss, defFont, defSize, defMailType, startPos}.Select(Function(v) CStr(v)))
         ' The shown default title is stored as its key, so it follows the language.
         Assert.Equal("_ms_", ov.GetAppSetting("FEMALE_TITLE"))
@@ -159,8 +159,8 @@ Public Class OptionsTests
         Assert.Equal("Herr", o.tbMale.Text)
         o.Buttons_Click(o.bRestore, EventArgs.Empty)
         Assert.Equal({"_mr_", "00:00", "N"}, {"MALE_TITLE", "SEND_TIME", "USE_PROXY"}.Select(Function(k) ov.GetAppSetting(k)))
-        Assert.Equal(SelfService.Nosa("_mr_"), mr)
-        Assert.Equal(SelfService.Nosa("_mr_"), o.tbMale.Text)
+        Assert.Equal(SelfService.LangText("_mr_"), mr)
+        Assert.Equal(SelfService.LangText("_mr_"), o.tbMale.Text)
         Assert.Equal("00:00", Format(o.dtpSendTime.Value, "HH:mm"))
         Assert.False(o.cbUseProxy.Checked)
     End Sub
@@ -189,7 +189,7 @@ Public Class OptionsTests
             o.Buttons_Click(o.bOK, EventArgs.Empty)
             Application.DoEvents()
             Assert.Equal("xx", Global.My.MySettings.Default.lang)
-            Assert.Equal("Jawohl", SelfService.Nosa("ok"))
+            Assert.Equal("Jawohl", SelfService.LangText("ok"))
             Assert.Equal("Optionen", main.tsbOptions.Text)
             Assert.True(editor.IsDisposed)
         Finally

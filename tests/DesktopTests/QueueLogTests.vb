@@ -17,7 +17,7 @@ Public Class QueueLogTests
         q.Show()
         ' SN 10 sorts after 2: numbers by value.
         Assert.Equal("1,2,10", Sns(q))
-        Assert.Equal(SelfService.Nosa("dbt") & "|" & q.rbQueue.Text, q.tlv.Items(0).SubItems(3).Text & "|" & q.tlv.Items(0).SubItems(5).Text)
+        Assert.Equal(SelfService.LangText("dbt") & "|" & q.rbQueue.Text, q.tlv.Items(0).SubItems(3).Text & "|" & q.tlv.Items(0).SubItems(5).Text)
         q.rbFailure.Checked = True
         Assert.Equal("10", Sns(q))
         Assert.True(q.bFR.Enabled)

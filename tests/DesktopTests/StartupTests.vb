@@ -11,18 +11,18 @@ Public Class StartupTests
         Assert.Equal(60, tryInterval)
         Assert.True(weekend2Friday)
         Assert.False(sendFest)
-        Assert.Equal(SelfService.Nosa("_mr_"), mr)
+        Assert.Equal(SelfService.LangText("_mr_"), mr)
         Assert.NotEqual("_mr_", mr)
         ' UpgradeDb finds nothing to upgrade on the shipped schema.
         Assert.Equal(1, ss.Count("appsettings", "property = 'SEND_FEST'"))
     End Sub
 
     <Fact>
-    Public Sub NosaReadsTheLanguageFileAndGivesBackAMissingKey()
+    Public Sub LangTextReadsTheLanguageFileAndGivesBackAMissingKey()
         TestDb.Fresh()
-        Assert.Equal(xeL("ok").GetAttribute("text"), SelfService.Nosa("OK"))
-        Assert.NotEqual("ok", SelfService.Nosa("ok"))
-        Assert.Equal("no_such_key_here", SelfService.Nosa("no_such_key_here"))
+        Assert.Equal(xeL("ok").GetAttribute("text"), SelfService.LangText("OK"))
+        Assert.NotEqual("ok", SelfService.LangText("ok"))
+        Assert.Equal("no_such_key_here", SelfService.LangText("no_such_key_here"))
     End Sub
 
     <Fact>
@@ -44,7 +44,7 @@ Public Class StartupTests
         ss.Modify("INSERT INTO enterstruc VALUES('01', 'Sales', '0'), ('0101', 'North', '01'), ('010101', 'Town', '0101'), ('02', 'Office', '0')")
         Dim tv As New TreeView
         SelfService.LoadEnterStruc(tv)
-        Assert.Equal(SelfService.Nosa("_my_com_"), tv.Nodes("0").Text)
+        Assert.Equal(SelfService.LangText("_my_com_"), tv.Nodes("0").Text)
         Assert.Equal(2, tv.Nodes("0").Nodes.Count)
         Assert.Equal("Town", tv.Nodes("0").Nodes("01").Nodes("0101").Nodes("010101").Text)
     End Sub

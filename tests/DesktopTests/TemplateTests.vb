@@ -164,13 +164,13 @@ Public Class TemplateTests
         Forms.QueueLogManager = Nothing
         Dim q As QueueLogManager = Forms.QueueLogManager
         q.Show()
-        Assert.Equal(SelfService.Nosa("dft"), q.tlv.SelectedItems(0).SubItems(3).Text)
+        Assert.Equal(SelfService.LangText("dft"), q.tlv.SelectedItems(0).SubItems(3).Text)
         Forms.TempsManager = Nothing
         Dim t As TempsManager = Forms.TempsManager
         t.Show()
         Assert.Equal("Fiesta", t.lbTemps.Text)
         Assert.Equal("Hi", t.tbBody.Text)
-        Assert.Equal(SelfService.Nosa("view_tmp") & "Fiesta", t.Text)
+        Assert.Equal(SelfService.LangText("view_tmp") & "Fiesta", t.Text)
         Assert.False(t.lbTemps.Enabled Or t.tsbNew.Enabled Or t.tsbEdit.Enabled Or t.tsbSave.Enabled Or t.tsddbInsert.Enabled)
         t.Close() : q.Close()
     End Sub

@@ -130,7 +130,7 @@ Public Class QueueTests
 
             Assert.Equal({Day & vbTab & "F" & vbTab & "Winter Party", Day & vbTab & "F" & vbTab & "Nobody Day"}, ss.RetrieveSet("SELECT typedate FROM queuelog ORDER BY sn").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
             Assert.Equal("S", Row(1)(0).ToString)
-            Assert.Equal({"F", SelfService.Nosa("no_reci")}, {Row(2)(0).ToString, Row(2)(2).ToString})
+            Assert.Equal({"F", SelfService.LangText("no_reci")}, {Row(2)(0).ToString, Row(2)(2).ToString})
             Assert.Equal({"ann@x.example", "bob@x.example", "cy@x.example"}, smtp.Rcpts.OrderBy(Function(a) a))
             Assert.All(Readable(smtp), Sub(m) Assert.Contains("For Winter Party", m))
             Select Case method
@@ -215,8 +215,8 @@ Public Class QueueTests
             Queue(1, "Gone", Day & vbTab & "BC" & vbTab & Person("Ann Lee"), vbTab & Person("Ann Lee") & vbTab)
             Queue(2, "{DEFAULT}", Day & vbTab & "BC" & vbTab & Person("Hal Gone"), vbTab & Person("Hal Gone") & vbTab)
             RunService()
-            Assert.Equal({"F", "1", SelfService.Nosa("temp_no_exist")}, {Row(1)(0).ToString, Row(1)(1).ToString, Row(1)(2).ToString})
-            Assert.Equal({"F", "1", SelfService.Nosa("no_con")}, {Row(2)(0).ToString, Row(2)(1).ToString, Row(2)(2).ToString})
+            Assert.Equal({"F", "1", SelfService.LangText("temp_no_exist")}, {Row(1)(0).ToString, Row(1)(1).ToString, Row(1)(2).ToString})
+            Assert.Equal({"F", "1", SelfService.LangText("no_con")}, {Row(2)(0).ToString, Row(2)(1).ToString, Row(2)(2).ToString})
             Assert.Empty(Readable(smtp))
         End Using
     End Sub
@@ -254,8 +254,8 @@ Public Class QueueTests
         Queue(4, "{DEFAULT}", Day & vbTab & "F" & vbTab & "No Such Day", ann)
         Queue(5, "BUILDIN_BIRTHDAY_TEMP", Day & vbTab & "BC" & vbTab & Person("Ann Lee"))
         Queue(6, "BUILDIN_BIRTHDAY_TEMP", Day & vbTab & "BE" & vbTab & Person("Cy Dale"), eto:=vbTab & Person("Cy Dale") & vbTab)
-        Queue(7, "{DEFAULT}", Day & vbTab & "F" & vbTab & SelfService.Nosa("_new_year_"), ann)
-        Assert.Equal({"temp_no_exist", "no_con", "no_emp", "no_fest", "no_reci"}.Select(Function(k) SelfService.Nosa(k)),
+        Queue(7, "{DEFAULT}", Day & vbTab & "F" & vbTab & SelfService.LangText("_new_year_"), ann)
+        Assert.Equal({"temp_no_exist", "no_con", "no_emp", "no_fest", "no_reci"}.Select(Function(k) SelfService.LangText(k)),
                      Enumerable.Range(1, 5).Select(Function(sn) SelfService.QueueChecker(sn.ToString)))
         Assert.Equal("", SelfService.QueueChecker("6"))
         Assert.Equal("", SelfService.QueueChecker("7"))

@@ -43,13 +43,13 @@ Class MyApplication
         '3> CONNECT TO THE DATA BASE
         With ss : .DbFile = newDbFile : If Not FileIO.FileSystem.FileExists(.DbFile) Then
                 ' End stops the process at once, because every later step needs this database.
-                MsgBox(SelfService.Nosa("database_lost") & vbCrLf & .DbFile & vbCrLf & SelfService.Nosa("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
+                MsgBox(SelfService.LangText("database_lost") & vbCrLf & .DbFile & vbCrLf & SelfService.LangText("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
                 End
             End If
             ' A database that will not open stops the start as a missing one does.
             Err.Clear()
             .DbPwd = "YOUR_DB_PASSWORD" : .Connect()
-            If Err.Number <> 0 Then MsgBox(Err.Description & vbCrLf & .DbFile & vbCrLf & SelfService.Nosa("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : End
+            If Err.Number <> 0 Then MsgBox(Err.Description & vbCrLf & .DbFile & vbCrLf & SelfService.LangText("stop_execution"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : End
         End With
 
         '4> UPGRADE DATABASE FROM PREVIOUS VERSIONS TO CURRENT
@@ -79,7 +79,7 @@ Class MyApplication
             ' At exit Mono stops this background thread with an error in its wait. The thread ends
             ' here, as the next check would never return and the program would not end.
             If Err.Number <> 0 Then Exit Sub
-            If i = 5 Then checkedInternet = True : MsgBox(SelfService.Nosa("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : GoTo MainJob
+            If i = 5 Then checkedInternet = True : MsgBox(SelfService.LangText("internet_err"), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground) : GoTo MainJob
         Next
 MainJob:
         ' Reached on success and after the fifth failure, so the version check always runs.
