@@ -11,10 +11,10 @@ Module Searcher
         Dim ds, ds2 As DataTable
         Dim md As String
         Dim sn As String = String.Empty
-        Dim typedates As String = String.Empty
+        Dim typeDate As String = String.Empty
         Dim wherebd As String = String.Empty
         Dim wherebd2 As String = String.Empty
-        Dim col As Collection
+        Dim dates As Collection
         Dim festName As String
 
         Do
@@ -22,19 +22,19 @@ Module Searcher
 
             wherebd = "'"
             wherebd2 = "'"
-            col = New Collection
+            dates = New Collection
             For i As Integer = 0 To aheadDays
-                col.Add(Format(Today.AddDays(i), "yyyy-MM-dd"))
-                wherebd += Right(col.Item(i + 1).ToString, 5) + "', '"
+                dates.Add(Format(Today.AddDays(i), "yyyy-MM-dd"))
+                wherebd += Right(dates.Item(i + 1).ToString, 5) + "', '"
                 wherebd2 += TDateTime.GetWeekdayOrdinal(Today.AddDays(i)) + "!!"
             Next
             If Weekday(Today, FirstDayOfWeek.Sunday) = FirstDayOfWeek.Friday Then
                 If weekend2Friday Then
-                    col.Add(Format(Today.AddDays(1 + aheadDays), "yyyy-MM-dd"))
-                    wherebd += Right(col.Item(col.Count).ToString, 5) + "', '"
+                    dates.Add(Format(Today.AddDays(1 + aheadDays), "yyyy-MM-dd"))
+                    wherebd += Right(dates.Item(dates.Count).ToString, 5) + "', '"
                     wherebd2 += TDateTime.GetWeekdayOrdinal(Today.AddDays(1 + aheadDays)) + "!!"
-                    col.Add(Format(Today.AddDays(2 + aheadDays), "yyyy-MM-dd"))
-                    wherebd += Right(col.Item(col.Count).ToString, 5) + "', '"
+                    dates.Add(Format(Today.AddDays(2 + aheadDays), "yyyy-MM-dd"))
+                    wherebd += Right(dates.Item(dates.Count).ToString, 5) + "', '"
                     wherebd2 += TDateTime.GetWeekdayOrdinal(Today.AddDays(2 + aheadDays)) + "!!"
                 End If
             End If
@@ -49,19 +49,19 @@ Module Searcher
             For Each dr As DataRow In ds.Rows
                 md = Right(dr.Item(2).ToString, 5)
                 If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
-                For Each d As String In col
+                For Each d As String In dates
                     If md = Right(d, 5) Then
-                        typedates = d + vbTab + "BC" + vbTab _
+                        typeDate = d + vbTab + "BC" + vbTab _
                         + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">"
                         Exit For
                     End If
                 Next
-                If ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
+                If ss.Count("queuelog", "TOLOWER(typedate) = '" + typeDate.ToLower + "'") < 1 Then
                     sn = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
                     sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " _
                     + "SELECT " + sn + ", " _
                     + "'" + dr.Item(11).ToString.Replace("'", "''") + "', " _
-                    + "'" + typedates + "', " _
+                    + "'" + typeDate + "', " _
                     + "'W', '', 0, " _
                     + "'" + vbTab + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">" + vbTab + "', " _
                     + "'" + dr.Item(12).ToString.Replace("'", "''") + "', " _
@@ -76,19 +76,19 @@ Module Searcher
             For Each dr As DataRow In ds.Rows
                 md = Right(dr.Item(2).ToString, 5)
                 If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
-                For Each d As String In col
+                For Each d As String In dates
                     If md = Right(d, 5) Then
-                        typedates = d + vbTab + "BE" + vbTab _
+                        typeDate = d + vbTab + "BE" + vbTab _
                         + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">"
                         Exit For
                     End If
                 Next
-                If ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
+                If ss.Count("queuelog", "TOLOWER(typedate) = '" + typeDate.ToLower + "'") < 1 Then
                     sn = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
                     sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " _
                     + "SELECT " + sn + ", " _
                     + "'" + dr.Item(11).ToString.Replace("'", "''") + "', " _
-                    + "'" + typedates + "', " _
+                    + "'" + typeDate + "', " _
                     + "'W', '', 0, " _
                     + "'', '', '', '', " _
                     + "'" + vbTab + dr.Item(0).ToString.Replace("'", "''") + " <" + dr.Item(1).ToString.Replace("'", "''") + ">" + vbTab + "', " _
@@ -113,16 +113,16 @@ Module Searcher
                     If dr.Item(1).ToString.Length > 0 Then
                         md = dr.Item(1).ToString
                         If md = "02-29" And Date.DaysInMonth(Today.Year, 2) = 28 Then md = "02-28"
-                        For Each d As String In col
+                        For Each d As String In dates
                             If md = Right(d, 5) Then
-                                typedates = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
+                                typeDate = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                 Exit For
                             End If
                         Next
                     Else
-                        For Each d As String In col
+                        For Each d As String In dates
                             If TDateTime.GetWeekdayOrdinal(CDate(d)) Like "*" & dr.Item(2).ToString & "*" Then
-                                typedates = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
+                                typeDate = d & vbTab & "F" & vbTab & festName.Replace("'", "''")
                                 Exit For
                             End If
                         Next
@@ -192,12 +192,12 @@ Module Searcher
                         ' Read before NewNow, whose own error handling clears Err.
                         Dim errDesc As String = Err.Description
                         SelfService.WriteLog(Format(SelfService.NewNow(), "D") & " " & Format(SelfService.NewNow(), "T") & " " & festName & vbCrLf & errDesc)
-                    ElseIf ss.Count("queuelog", "TOLOWER(typedate) = '" + typedates.ToLower + "'") < 1 Then
+                    ElseIf ss.Count("queuelog", "TOLOWER(typedate) = '" + typeDate.ToLower + "'") < 1 Then
                         sn = ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog")
                         sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " _
                                 + "SELECT " + sn + ", " _
                                 + "'" + dr.Item(3).ToString.Replace("'", "''") + "', " _
-                                + "'" + typedates + "', " _
+                                + "'" + typeDate + "', " _
                                 + "'W', '', 0, " _
                                 + "'" + IIf(festSM = "T", contactList, "").ToString.Replace("'", "''") + "', " _
                                 + "'', " _
