@@ -12,7 +12,7 @@ Module Searcher
         ' with an error is not queued, so it is tried again on the next pass.
         If Not (startPath Like "*Debug") Then On Error Resume Next
 
-        Dim sq As String = String.Empty
+        Dim sql As String = String.Empty
         Dim contactList As String = String.Empty
         Dim festName As String = String.Empty
         Dim empList As String = String.Empty
@@ -95,7 +95,7 @@ Module Searcher
                             ' sn is taken as current MAX + 1 in a separate query. State 'W' with
                             ' times 0 marks a fresh entry. Contacts fill the cto/ccc/cbcc columns
                             ' and leave the employee columns empty.
-                            sq = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
+                            sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(11).ToString.Replace("'", "''") & "', " & _
@@ -106,7 +106,7 @@ Module Searcher
                                                              "'" & .GetValue(12).ToString.Replace("'", "''") & "', " & _
                                                              "'" & .GetValue(13).ToString.Replace("'", "''") & "', " & _
                                                              "'', '', '', '', ''"
-                            If Err.Number = 0 Then ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sql)
                         End If
                     End While
                 End If
@@ -136,7 +136,7 @@ Module Searcher
                         Next
                         If ss.Count("queuelog", "TOLOWER(typedate) = '" & typeDate.ToLower & "'") < 1 Then
                             ' Employees fill eto/ecc/ebcc and leave the contact columns empty.
-                            sq = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
+                            sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(11).ToString.Replace("'", "''") & "', " & _
@@ -148,7 +148,7 @@ Module Searcher
                                                              "'" & .GetValue(12).ToString.Replace("'", "''") & "', " & _
                                                              "'" & .GetValue(13).ToString.Replace("'", "''") & "', " & _
                                                              "''"
-                            If Err.Number = 0 Then ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sql)
                         End If
                     End While
                 End If
@@ -162,10 +162,10 @@ Module Searcher
             ' A festival matches either by a fixed MM-dd in the window, or by a variabledate
             ' exactly 6 characters long that appears anywhere inside the "!!"-joined
             ' weekday-ordinal string. Other lengths never match through the variable path.
-            sq = "SELECT name, fixeddate, variabledate, template, rectype, contacts, employees, age, gender, category " & _
+            sql = "SELECT name, fixeddate, variabledate, template, rectype, contacts, employees, age, gender, category " & _
                 "FROM festivals WHERE IFNULL(fixeddate, '') IN(" & sIn & ") OR (" & sDate & " LIKE '%' || IFNULL(variabledate, '') || '%' AND LENGTH(IFNULL(variabledate, '')) = 6)"
 
-            dr = ss.RetrieveSet(sq)
+            dr = ss.RetrieveSet(sql)
 
             With dr
                 If .HasRows Then
@@ -214,11 +214,11 @@ Module Searcher
                         Select Case .GetValue(4).ToString
                             Case "A" 'All contacts and employees
                                 contactList = vbTab : empList = vbTab
-                                sq = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
+                                sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
                                     "fname, mname, lname, nickname, title, gender, category, template, cc, bcc " & _
                                     "FROM contacts" & sCtgWhere
 
-                                dr2 = ss.RetrieveSet(sq)
+                                dr2 = ss.RetrieveSet(sql)
 
                                 With dr2
                                     If .HasRows Then
@@ -231,11 +231,11 @@ Module Searcher
                                 dr2.Close()
                                 dr2 = Nothing
 
-                                sq = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
+                                sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
                                     "a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, a.bcc, b.name " & _
                                     "FROM emps a, enterstruc b WHERE a.dept = b.id" & sEmpWhere
 
-                                dr2 = ss.RetrieveSet(sq)
+                                dr2 = ss.RetrieveSet(sql)
 
                                 With dr2
                                     If .HasRows Then
@@ -256,11 +256,11 @@ Module Searcher
 
                             Case "C" 'Contacts only
                                 contactList = vbTab : empList = ""
-                                sq = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
+                                sql = "SELECT fullname, email, birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(birthday)) / 365.25, 1), " & _
                                     "fname, mname, lname, nickname, title, gender, category, template, cc, bcc " & _
                                     "FROM contacts" & sCtgWhere
 
-                                dr2 = ss.RetrieveSet(sq)
+                                dr2 = ss.RetrieveSet(sql)
 
                                 With dr2
                                     If .HasRows Then
@@ -279,11 +279,11 @@ Module Searcher
 
                             Case "E" 'Employees only
                                 contactList = "" : empList = vbTab
-                                sq = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
+                                sql = "SELECT a.fullname, a.email, a.birthday, ROUND((JULIANDAY('NOW') - JULIANDAY(a.birthday)) / 365.25, 1), " & _
                                     "a.fname, a.mname, a.lname, a.nickname, a.title, a.gender, a.dept, a.template, a.cc, a.bcc, b.name " & _
                                     "FROM emps a, enterstruc b WHERE a.dept = b.id" & sEmpWhere
 
-                                dr2 = ss.RetrieveSet(sq)
+                                dr2 = ss.RetrieveSet(sql)
 
                                 With dr2
                                     If .HasRows Then
@@ -312,7 +312,7 @@ Module Searcher
                         ' cto/eto, B in cbcc/ebcc, O in cobo/eobo. Any other value queues the
                         ' festival with no recipients. ccc and ecc are always empty here.
                         If ss.Count("queuelog", "TOLOWER(typedate) = '" & typeDate.ToLower & "'") < 1 Then
-                            sq = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
+                            sql = "INSERT INTO queuelog(sn, template, typedate, state, reason, times, " & _
                                                 "cto, ccc, cbcc, cobo, eto, ecc, ebcc, eobo) " & _
                                                 "SELECT " & ss.Retrieve1V("SELECT IFNULL(MAX(sn), 0) + 1 FROM queuelog") & ", " & _
                                                              "'" & .GetValue(3).ToString.Replace("'", "''") & "', " & _
@@ -327,7 +327,7 @@ Module Searcher
                                                              "'', " & _
                                                              "'" & IIf(festSM = "B", empList, "").ToString.Replace("'", "''") & "', " & _
                                                              "'" & IIf(festSM = "O", empList, "").ToString.Replace("'", "''") & "'"
-                            If Err.Number = 0 Then ss.Modify(sq)
+                            If Err.Number = 0 Then ss.Modify(sql)
                         End If
 
                     Loop
